@@ -1,0 +1,1752 @@
+Partial Class AuctionForm
+    Inherits System.Windows.Forms.Form
+
+    'メモ: 以下のプロシージャは Windows フォーム デザイナーで必要です。
+    'Windows フォーム デザイナーを使用して変更できます。  
+    'コード エディターを使って変更しないでください。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me._components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(AuctionForm))
+        Me.UpdateTimer = New System.Windows.Forms.Timer(Me._components)
+        Me.SearchTextBox = New System.Windows.Forms.TextBox()
+        Me.NoteTextBox = New System.Windows.Forms.TextBox()
+        Me.SubmitButton = New System.Windows.Forms.Button()
+        Me.MainMenu = New System.Windows.Forms.MenuStrip()
+        Me.FileMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SettingsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ReloadMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.StealthModeMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.HelpMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ExitMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuSeparator = New System.Windows.Forms.ToolStripSeparator()
+        Me.OpenMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ClearMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.LogMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AboutMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.HintToolTip = New System.Windows.Forms.ToolTip(Me._components)
+        Me.RunButton = New System.Windows.Forms.Button()
+        Me.ConfirmButton = New System.Windows.Forms.Button()
+        Me.CancelButton = New System.Windows.Forms.Button()
+        Me.NextButton = New System.Windows.Forms.Button()
+        Me.LogComboBox = New System.Windows.Forms.ComboBox()
+        Me.GetTimeButton = New System.Windows.Forms.Button()
+        Me.CountDownTextBox = New System.Windows.Forms.TextBox()
+        Me.PcOffCheckBox = New System.Windows.Forms.CheckBox()
+        Me.RefreshButton2 = New System.Windows.Forms.Button()
+        Me.LeftButton = New System.Windows.Forms.Button()
+        Me.LoginButton = New System.Windows.Forms.Button()
+        Me.RightButton = New System.Windows.Forms.Button()
+        Me.FavoriteButton = New System.Windows.Forms.Button()
+        Me.PageMoveButton = New System.Windows.Forms.Button()
+        Me.IdSearchButton = New System.Windows.Forms.Button()
+        Me.MyPageButton = New System.Windows.Forms.Button()
+        Me.BackButton = New System.Windows.Forms.Button()
+        Me.ApplyButton = New System.Windows.Forms.Button()
+        Me.SaveButton = New System.Windows.Forms.Button()
+        Me.ExecuteButton = New System.Windows.Forms.Button()
+        Me.RememberCheckBox = New System.Windows.Forms.CheckBox()
+        Me.RefreshButton = New System.Windows.Forms.Button()
+        Me.CloseButton = New System.Windows.Forms.Button()
+        Me.ToolbarPanel = New System.Windows.Forms.Panel()
+        Me.ErrorLabel = New System.Windows.Forms.Label()
+        Me.GridPanel = New System.Windows.Forms.Panel()
+        Me.FilterPanel = New System.Windows.Forms.Panel()
+        Me.PriceTextBox = New System.Windows.Forms.TextBox()
+        Me.AutoBidCheckBox = New System.Windows.Forms.CheckBox()
+        Me.LogPanel = New System.Windows.Forms.Panel()
+        Me.DetailPanel = New System.Windows.Forms.Panel()
+        Me.BuyButton = New System.Windows.Forms.Button()
+        Me.FooterPanel = New System.Windows.Forms.Panel()
+        Me.BodyPanel = New System.Windows.Forms.Panel()
+        Me.SidePanel = New System.Windows.Forms.Panel()
+        Me.EmailTextBox = New System.Windows.Forms.TextBox()
+        Me.ItemPanel = New System.Windows.Forms.Panel()
+        Me.EvaluateButton = New System.Windows.Forms.Button()
+        Me.SellButton = New System.Windows.Forms.Button()
+        Me.MyAuctionButton = New System.Windows.Forms.Button()
+        Me.BoostCheckBox = New System.Windows.Forms.CheckBox()
+        Me.MainSplitter = New System.Windows.Forms.SplitContainer()
+        Me.ResultTextBox = New System.Windows.Forms.TextBox()
+        Me.RightSplitter = New System.Windows.Forms.SplitContainer()
+        Me.ContentSplitter = New System.Windows.Forms.SplitContainer()
+        Me.DetailBrowser = New System.Windows.Forms.WebBrowser()
+        Me.OuterSplitter = New System.Windows.Forms.SplitContainer()
+        Me.ListBrowser = New System.Windows.Forms.WebBrowser()
+        Me.SecondaryBrowser = New System.Windows.Forms.WebBrowser()
+        Me.MainBrowser = New System.Windows.Forms.WebBrowser()
+        Me.OptionOneRadio = New System.Windows.Forms.RadioButton()
+        Me.OptionTwoRadio = New System.Windows.Forms.RadioButton()
+        Me.OptionThreeRadio = New System.Windows.Forms.RadioButton()
+        Me.StopButton = New System.Windows.Forms.Button()
+        Me.TrayIcon = New System.Windows.Forms.NotifyIcon(Me._components)
+        Me.TrayContextMenu = New System.Windows.Forms.ContextMenuStrip(Me._components)
+        Me.TrayMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.StatusLabel = New System.Windows.Forms.Label()
+        Me.PollTimer = New System.Windows.Forms.Timer(Me._components)
+        Me.CountdownTimer = New System.Windows.Forms.Timer(Me._components)
+        Me.LeftSplitter = New System.Windows.Forms.SplitContainer()
+        Me.HeaderPanel = New System.Windows.Forms.Panel()
+        Me.TimeLabel2 = New System.Windows.Forms.Label()
+        Me.CommentTextBox = New System.Windows.Forms.TextBox()
+        Me.TitleLabel = New System.Windows.Forms.Label()
+        Me.SubtitleLabel = New System.Windows.Forms.Label()
+        Me.ItemLabel = New System.Windows.Forms.Label()
+        Me.CountLabel = New System.Windows.Forms.Label()
+        Me.OptionFourRadio = New System.Windows.Forms.RadioButton()
+        Me.StatusPanel = New System.Windows.Forms.Panel()
+        Me.TwelfthLabel = New System.Windows.Forms.Label()
+        Me.QuantityComboBox = New System.Windows.Forms.ComboBox()
+        Me.HelpLabel = New System.Windows.Forms.Label()
+        Me.AmountTextBox = New System.Windows.Forms.TextBox()
+        Me.NoticeLabel = New System.Windows.Forms.Label()
+        Me.WarningLabel = New System.Windows.Forms.Label()
+        Me.ExpiryLabel = New System.Windows.Forms.Label()
+        Me.SellerLabel = New System.Windows.Forms.Label()
+        Me.OptionFiveRadio = New System.Windows.Forms.RadioButton()
+        Me.TitleLabel2 = New System.Windows.Forms.Label()
+        Me.BottomPanel = New System.Windows.Forms.Panel()
+        Me.EleventhLabel = New System.Windows.Forms.Label()
+        Me.ThirteenthLabel = New System.Windows.Forms.Label()
+        Me.AuctionIdTextBox = New System.Windows.Forms.TextBox()
+        Me.UrlTextBox = New System.Windows.Forms.TextBox()
+        Me.OffRadioButton = New System.Windows.Forms.RadioButton()
+        Me.FirstPanel = New System.Windows.Forms.Panel()
+        Me.DummyPassTextBox = New System.Windows.Forms.TextBox()
+        Me.DummyIdTextBox = New System.Windows.Forms.TextBox()
+        Me.ThirdLabel = New System.Windows.Forms.Label()
+        Me.FourthLabel = New System.Windows.Forms.Label()
+        Me.FourteenthLabel = New System.Windows.Forms.Label()
+        Me.ResetButton = New System.Windows.Forms.Button()
+        Me.TimeLabel = New System.Windows.Forms.Label()
+        Me.PriceLabel = New System.Windows.Forms.Label()
+        Me.UserTextBox = New System.Windows.Forms.TextBox()
+        Me.Browser = New System.Windows.Forms.WebBrowser()
+        Me.ThirdButton = New System.Windows.Forms.Button()
+        Me.MainMenu.SuspendLayout()
+        Me.ToolbarPanel.SuspendLayout()
+        Me.GridPanel.SuspendLayout()
+        Me.FilterPanel.SuspendLayout()
+        Me.DetailPanel.SuspendLayout()
+        Me.FooterPanel.SuspendLayout()
+        Me.BodyPanel.SuspendLayout()
+        Me.SidePanel.SuspendLayout()
+        Me.MainSplitter.Panel1.SuspendLayout()
+        Me.MainSplitter.Panel2.SuspendLayout()
+        Me.MainSplitter.SuspendLayout()
+        Me.RightSplitter.Panel1.SuspendLayout()
+        Me.RightSplitter.Panel2.SuspendLayout()
+        Me.RightSplitter.SuspendLayout()
+        Me.ContentSplitter.Panel1.SuspendLayout()
+        Me.ContentSplitter.Panel2.SuspendLayout()
+        Me.ContentSplitter.SuspendLayout()
+        Me.OuterSplitter.Panel1.SuspendLayout()
+        Me.OuterSplitter.Panel2.SuspendLayout()
+        Me.OuterSplitter.SuspendLayout()
+        Me.TrayContextMenu.SuspendLayout()
+        Me.LeftSplitter.Panel1.SuspendLayout()
+        Me.LeftSplitter.Panel2.SuspendLayout()
+        Me.LeftSplitter.SuspendLayout()
+        Me.HeaderPanel.SuspendLayout()
+        Me.StatusPanel.SuspendLayout()
+        Me.BottomPanel.SuspendLayout()
+        Me.FirstPanel.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'UpdateTimer
+        '
+        Me.UpdateTimer.Enabled = True
+        '
+        'SearchTextBox
+        '
+        Me.SearchTextBox.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.SearchTextBox.ImeMode = System.Windows.Forms.ImeMode.Off
+        Me.SearchTextBox.Location = New System.Drawing.Point(678, 1)
+        Me.SearchTextBox.Name = "txtPassWord"
+        Me.SearchTextBox.Size = New System.Drawing.Size(91, 23)
+        Me.SearchTextBox.TabIndex = 17
+        Me.SearchTextBox.TabStop = False
+        Me.SearchTextBox.UseSystemPasswordChar = True
+        Me.SearchTextBox.Visible = False
+        '
+        'NoteTextBox
+        '
+        Me.NoteTextBox.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.NoteTextBox.ImeMode = System.Windows.Forms.ImeMode.Off
+        Me.NoteTextBox.Location = New System.Drawing.Point(588, 1)
+        Me.NoteTextBox.Name = "txtLoginID"
+        Me.NoteTextBox.Size = New System.Drawing.Size(91, 23)
+        Me.NoteTextBox.TabIndex = 1
+        Me.NoteTextBox.TabStop = False
+        Me.NoteTextBox.UseSystemPasswordChar = True
+        Me.NoteTextBox.Visible = False
+        '
+        'SubmitButton
+        '
+        Me.SubmitButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.SubmitButton.BackColor = System.Drawing.Color.DimGray
+        Me.SubmitButton.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.SubmitButton.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.SubmitButton.ForeColor = System.Drawing.Color.Coral
+        Me.SubmitButton.Location = New System.Drawing.Point(186, 287)
+        Me.SubmitButton.Name = "LogClear"
+        Me.SubmitButton.Size = New System.Drawing.Size(46, 20)
+        Me.SubmitButton.TabIndex = 50
+        Me.SubmitButton.TabStop = False
+        Me.SubmitButton.Text = "クリア"
+        Me.HintToolTip.SetToolTip(Me.SubmitButton, "ログを消去します。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "自動入札実行結果が表示されている場合は、" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "ボタンを押す" & _
+                "ことにより他のメッセージを受け入れます。")
+        Me.SubmitButton.UseVisualStyleBackColor = False
+        '
+        'MainMenu
+        '
+        Me.MainMenu.AutoSize = False
+        Me.MainMenu.BackColor = System.Drawing.Color.LightSteelBlue
+        Me.MainMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileMenuItem, Me.HelpMenuItem, Me.AboutMenuItem})
+        Me.MainMenu.Location = New System.Drawing.Point(0, 0)
+        Me.MainMenu.Name = "MenuStrip"
+        Me.MainMenu.Padding = New System.Windows.Forms.Padding(0, 2, 0, 0)
+        Me.MainMenu.Size = New System.Drawing.Size(1287, 21)
+        Me.MainMenu.TabIndex = 54
+        Me.MainMenu.Text = "MenuStrip1"
+        '
+        'FileMenuItem
+        '
+        Me.FileMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SettingsMenuItem, Me.ReloadMenuItem, Me.StealthModeMenuItem})
+        Me.FileMenuItem.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.FileMenuItem.Name = "ツールToolStripMenuItem"
+        Me.FileMenuItem.Size = New System.Drawing.Size(72, 19)
+        Me.FileMenuItem.Text = "ツール(&T)"
+        '
+        'SettingsMenuItem
+        '
+        Me.SettingsMenuItem.Name = "初期設定ToolStripMenuItem"
+        Me.SettingsMenuItem.Size = New System.Drawing.Size(171, 22)
+        Me.SettingsMenuItem.Text = "初期設定(&I)"
+        '
+        'ReloadMenuItem
+        '
+        Me.ReloadMenuItem.Name = "アプリ再起動ToolStripMenuItem"
+        Me.ReloadMenuItem.Size = New System.Drawing.Size(171, 22)
+        Me.ReloadMenuItem.Text = "アプリ再起動(&A)"
+        '
+        'StealthModeMenuItem
+        '
+        Me.StealthModeMenuItem.Name = "ステルスモードToolStripMenuItem"
+        Me.StealthModeMenuItem.Size = New System.Drawing.Size(171, 22)
+        Me.StealthModeMenuItem.Text = "ステルスモード(&S)"
+        '
+        'HelpMenuItem
+        '
+        Me.HelpMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ExitMenuItem, Me.MenuSeparator, Me.OpenMenuItem, Me.ClearMenuItem, Me.LogMenuItem})
+        Me.HelpMenuItem.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.HelpMenuItem.ForeColor = System.Drawing.Color.Black
+        Me.HelpMenuItem.Name = "バージョン情報ToolStripMenuItem"
+        Me.HelpMenuItem.Size = New System.Drawing.Size(73, 19)
+        Me.HelpMenuItem.Text = "ヘルプ(&H)"
+        '
+        'ExitMenuItem
+        '
+        Me.ExitMenuItem.Name = "バージョン情報ToolStripMenuItem1"
+        Me.ExitMenuItem.Size = New System.Drawing.Size(173, 22)
+        Me.ExitMenuItem.Text = "バージョン情報(&A)"
+        '
+        'MenuSeparator
+        '
+        Me.MenuSeparator.Name = "ToolStripSeparator1"
+        Me.MenuSeparator.Size = New System.Drawing.Size(170, 6)
+        '
+        'OpenMenuItem
+        '
+        Me.OpenMenuItem.Name = "ホームページToolStripMenuItem"
+        Me.OpenMenuItem.Size = New System.Drawing.Size(173, 22)
+        Me.OpenMenuItem.Text = "ホームページ(&M)"
+        '
+        'ClearMenuItem
+        '
+        Me.ClearMenuItem.Name = "ソフト更新確認ToolStripMenuItem"
+        Me.ClearMenuItem.Size = New System.Drawing.Size(173, 22)
+        Me.ClearMenuItem.Text = "ソフト更新確認(&U)"
+        '
+        'LogMenuItem
+        '
+        Me.LogMenuItem.Name = "ヘルプHToolStripMenuItem"
+        Me.LogMenuItem.ShowShortcutKeys = False
+        Me.LogMenuItem.Size = New System.Drawing.Size(173, 22)
+        Me.LogMenuItem.Text = "ヘルプ(&H)"
+        '
+        'AboutMenuItem
+        '
+        Me.AboutMenuItem.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.AboutMenuItem.Name = "終了EToolStripMenuItem"
+        Me.AboutMenuItem.Size = New System.Drawing.Size(61, 19)
+        Me.AboutMenuItem.Text = "終了(&E)"
+        '
+        'RunButton
+        '
+        Me.RunButton.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.RunButton.BackColor = System.Drawing.Color.Transparent
+        Me.RunButton.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.RunButton.ForeColor = System.Drawing.Color.MediumBlue
+        Me.RunButton.Location = New System.Drawing.Point(609, -1)
+        Me.RunButton.Name = "btnClose"
+        Me.RunButton.Size = New System.Drawing.Size(77, 22)
+        Me.RunButton.TabIndex = 67
+        Me.RunButton.TabStop = False
+        Me.RunButton.Text = "◇"
+        Me.HintToolTip.SetToolTip(Me.RunButton, "全画面表示にします")
+        Me.RunButton.UseVisualStyleBackColor = False
+        '
+        'ConfirmButton
+        '
+        Me.ConfirmButton.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.ConfirmButton.BackColor = System.Drawing.Color.Orange
+        Me.ConfirmButton.Font = New System.Drawing.Font("MS UI Gothic", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.ConfirmButton.ForeColor = System.Drawing.SystemColors.ControlLight
+        Me.ConfirmButton.Image = CType(resources.GetObject("BtnLeft2.Image"), System.Drawing.Image)
+        Me.ConfirmButton.Location = New System.Drawing.Point(429, -1)
+        Me.ConfirmButton.Name = "BtnLeft2"
+        Me.ConfirmButton.Size = New System.Drawing.Size(48, 22)
+        Me.ConfirmButton.TabIndex = 67
+        Me.ConfirmButton.TabStop = False
+        Me.HintToolTip.SetToolTip(Me.ConfirmButton, "戻ります。")
+        Me.ConfirmButton.UseVisualStyleBackColor = False
+        Me.ConfirmButton.Visible = False
+        '
+        'CancelButton
+        '
+        Me.CancelButton.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.CancelButton.BackColor = System.Drawing.Color.Orange
+        Me.CancelButton.Font = New System.Drawing.Font("MS UI Gothic", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.CancelButton.ForeColor = System.Drawing.SystemColors.ControlLight
+        Me.CancelButton.Image = CType(resources.GetObject("BtnRight2.Image"), System.Drawing.Image)
+        Me.CancelButton.Location = New System.Drawing.Point(476, -1)
+        Me.CancelButton.Name = "BtnRight2"
+        Me.CancelButton.Size = New System.Drawing.Size(48, 22)
+        Me.CancelButton.TabIndex = 68
+        Me.CancelButton.TabStop = False
+        Me.HintToolTip.SetToolTip(Me.CancelButton, "進みます。")
+        Me.CancelButton.UseVisualStyleBackColor = False
+        Me.CancelButton.Visible = False
+        '
+        'NextButton
+        '
+        Me.NextButton.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.NextButton.BackColor = System.Drawing.Color.Transparent
+        Me.NextButton.Font = New System.Drawing.Font("ＭＳ Ｐ明朝", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.NextButton.ForeColor = System.Drawing.Color.Red
+        Me.NextButton.Image = CType(resources.GetObject("btnRefresh2.Image"), System.Drawing.Image)
+        Me.NextButton.Location = New System.Drawing.Point(527, -1)
+        Me.NextButton.Name = "btnRefresh2"
+        Me.NextButton.Size = New System.Drawing.Size(63, 22)
+        Me.NextButton.TabIndex = 67
+        Me.NextButton.TabStop = False
+        Me.HintToolTip.SetToolTip(Me.NextButton, "画面を更新します。")
+        Me.NextButton.UseVisualStyleBackColor = False
+        Me.NextButton.Visible = False
+        '
+        'LogComboBox
+        '
+        Me.LogComboBox.BackColor = System.Drawing.Color.Chocolate
+        Me.LogComboBox.Cursor = System.Windows.Forms.Cursors.Default
+        Me.LogComboBox.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.LogComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.LogComboBox.DropDownWidth = 600
+        Me.LogComboBox.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.LogComboBox.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.LogComboBox.ForeColor = System.Drawing.Color.Transparent
+        Me.LogComboBox.FormattingEnabled = True
+        Me.LogComboBox.IntegralHeight = False
+        Me.LogComboBox.ItemHeight = 16
+        Me.LogComboBox.Location = New System.Drawing.Point(0, 0)
+        Me.LogComboBox.MaxDropDownItems = 21
+        Me.LogComboBox.Name = "cmbLog"
+        Me.LogComboBox.Size = New System.Drawing.Size(250, 24)
+        Me.LogComboBox.TabIndex = 0
+        Me.LogComboBox.TabStop = False
+        Me.HintToolTip.SetToolTip(Me.LogComboBox, "過去に終了したオークション結果を選択出来ます。")
+        '
+        'GetTimeButton
+        '
+        Me.GetTimeButton.BackColor = System.Drawing.Color.SkyBlue
+        Me.GetTimeButton.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.GetTimeButton.Image = CType(resources.GetObject("btnGetTime.Image"), System.Drawing.Image)
+        Me.GetTimeButton.Location = New System.Drawing.Point(860, 93)
+        Me.GetTimeButton.Name = "btnGetTime"
+        Me.GetTimeButton.Size = New System.Drawing.Size(48, 33)
+        Me.GetTimeButton.TabIndex = 7
+        Me.GetTimeButton.TabStop = False
+        Me.HintToolTip.SetToolTip(Me.GetTimeButton, "残り時間を更新します。")
+        Me.GetTimeButton.UseVisualStyleBackColor = False
+        '
+        'CountDownTextBox
+        '
+        Me.CountDownTextBox.BackColor = System.Drawing.SystemColors.MenuBar
+        Me.CountDownTextBox.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.CountDownTextBox.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 21.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.CountDownTextBox.ForeColor = System.Drawing.Color.Blue
+        Me.CountDownTextBox.ImeMode = System.Windows.Forms.ImeMode.NoControl
+        Me.CountDownTextBox.Location = New System.Drawing.Point(407, 95)
+        Me.CountDownTextBox.Multiline = True
+        Me.CountDownTextBox.Name = "txtCountDown"
+        Me.CountDownTextBox.Size = New System.Drawing.Size(453, 30)
+        Me.CountDownTextBox.TabIndex = 1
+        Me.CountDownTextBox.TabStop = False
+        Me.CountDownTextBox.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.HintToolTip.SetToolTip(Me.CountDownTextBox, "表示しているオークションのカウントダウンです。誤差は±２秒程度です。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "心配な場合は、５秒以上で自" & _
+                "動入札をセットしてください。")
+        '
+        'PcOffCheckBox
+        '
+        Me.PcOffCheckBox.AutoSize = True
+        Me.PcOffCheckBox.BackColor = System.Drawing.Color.Peru
+        Me.PcOffCheckBox.Location = New System.Drawing.Point(514, 77)
+        Me.PcOffCheckBox.Name = "ChkPcOFF"
+        Me.PcOffCheckBox.Size = New System.Drawing.Size(15, 14)
+        Me.PcOffCheckBox.TabIndex = 51
+        Me.PcOffCheckBox.TabStop = False
+        Me.HintToolTip.SetToolTip(Me.PcOffCheckBox, "チェックを入れておくとオークション終了時にＰＣの電源を切ります")
+        Me.PcOffCheckBox.UseVisualStyleBackColor = False
+        '
+        'RefreshButton2
+        '
+        Me.RefreshButton2.BackColor = System.Drawing.Color.Transparent
+        Me.RefreshButton2.Font = New System.Drawing.Font("ＭＳ Ｐ明朝", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.RefreshButton2.ForeColor = System.Drawing.Color.Red
+        Me.RefreshButton2.Image = CType(resources.GetObject("btnRefresh.Image"), System.Drawing.Image)
+        Me.RefreshButton2.Location = New System.Drawing.Point(278, 94)
+        Me.RefreshButton2.Name = "btnRefresh"
+        Me.RefreshButton2.Size = New System.Drawing.Size(72, 32)
+        Me.RefreshButton2.TabIndex = 13
+        Me.RefreshButton2.TabStop = False
+        Me.HintToolTip.SetToolTip(Me.RefreshButton2, "画面を更新します。")
+        Me.RefreshButton2.UseVisualStyleBackColor = False
+        '
+        'LeftButton
+        '
+        Me.LeftButton.BackColor = System.Drawing.Color.Orange
+        Me.LeftButton.Font = New System.Drawing.Font("MS UI Gothic", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.LeftButton.ForeColor = System.Drawing.SystemColors.ControlLight
+        Me.LeftButton.Image = CType(resources.GetObject("BtnLeft.Image"), System.Drawing.Image)
+        Me.LeftButton.Location = New System.Drawing.Point(175, 94)
+        Me.LeftButton.Name = "BtnLeft"
+        Me.LeftButton.Size = New System.Drawing.Size(44, 32)
+        Me.LeftButton.TabIndex = 10
+        Me.LeftButton.TabStop = False
+        Me.HintToolTip.SetToolTip(Me.LeftButton, "戻ります。")
+        Me.LeftButton.UseVisualStyleBackColor = False
+        '
+        'LoginButton
+        '
+        Me.LoginButton.BackColor = System.Drawing.Color.RosyBrown
+        Me.LoginButton.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.LoginButton.ForeColor = System.Drawing.Color.DarkRed
+        Me.LoginButton.Image = CType(resources.GetObject("btnLogin.Image"), System.Drawing.Image)
+        Me.LoginButton.Location = New System.Drawing.Point(152, -2)
+        Me.LoginButton.Name = "btnLogin"
+        Me.LoginButton.Size = New System.Drawing.Size(73, 43)
+        Me.LoginButton.TabIndex = 5
+        Me.LoginButton.TabStop = False
+        Me.HintToolTip.SetToolTip(Me.LoginButton, "ログインします。")
+        Me.LoginButton.UseVisualStyleBackColor = False
+        '
+        'RightButton
+        '
+        Me.RightButton.BackColor = System.Drawing.Color.Orange
+        Me.RightButton.Font = New System.Drawing.Font("MS UI Gothic", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.RightButton.ForeColor = System.Drawing.SystemColors.ControlLight
+        Me.RightButton.Image = CType(resources.GetObject("BtnRight.Image"), System.Drawing.Image)
+        Me.RightButton.Location = New System.Drawing.Point(217, 94)
+        Me.RightButton.Name = "BtnRight"
+        Me.RightButton.Size = New System.Drawing.Size(44, 32)
+        Me.RightButton.TabIndex = 11
+        Me.RightButton.TabStop = False
+        Me.HintToolTip.SetToolTip(Me.RightButton, "進みます。")
+        Me.RightButton.UseVisualStyleBackColor = False
+        '
+        'FavoriteButton
+        '
+        Me.FavoriteButton.BackColor = System.Drawing.Color.Transparent
+        Me.FavoriteButton.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.FavoriteButton.ForeColor = System.Drawing.Color.DarkRed
+        Me.FavoriteButton.Location = New System.Drawing.Point(908, 59)
+        Me.FavoriteButton.Name = "btnお気に入り"
+        Me.FavoriteButton.Size = New System.Drawing.Size(113, 23)
+        Me.FavoriteButton.TabIndex = 56
+        Me.FavoriteButton.TabStop = False
+        Me.FavoriteButton.Text = "お気に入り追加"
+        Me.HintToolTip.SetToolTip(Me.FavoriteButton, "現在表示のページを「dallanor」のお気に入りに登録する")
+        Me.FavoriteButton.UseVisualStyleBackColor = False
+        '
+        'PageMoveButton
+        '
+        Me.PageMoveButton.BackColor = System.Drawing.Color.Transparent
+        Me.PageMoveButton.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.PageMoveButton.Location = New System.Drawing.Point(153, 0)
+        Me.PageMoveButton.Name = "BtnPageMove"
+        Me.PageMoveButton.Size = New System.Drawing.Size(71, 20)
+        Me.PageMoveButton.TabIndex = 4
+        Me.PageMoveButton.TabStop = False
+        Me.PageMoveButton.Text = "移動"
+        Me.HintToolTip.SetToolTip(Me.PageMoveButton, "URLへジャンプします。")
+        Me.PageMoveButton.UseVisualStyleBackColor = False
+        '
+        'IdSearchButton
+        '
+        Me.IdSearchButton.BackColor = System.Drawing.Color.Transparent
+        Me.IdSearchButton.Location = New System.Drawing.Point(153, 19)
+        Me.IdSearchButton.Name = "btnID検索"
+        Me.IdSearchButton.Size = New System.Drawing.Size(71, 22)
+        Me.IdSearchButton.TabIndex = 0
+        Me.IdSearchButton.TabStop = False
+        Me.IdSearchButton.Text = "検索"
+        Me.HintToolTip.SetToolTip(Me.IdSearchButton, "オークションIDを検索します。")
+        Me.IdSearchButton.UseVisualStyleBackColor = False
+        '
+        'MyPageButton
+        '
+        Me.MyPageButton.BackColor = System.Drawing.Color.Transparent
+        Me.MyPageButton.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.MyPageButton.ForeColor = System.Drawing.Color.SaddleBrown
+        Me.MyPageButton.Location = New System.Drawing.Point(908, 38)
+        Me.MyPageButton.Name = "btnMYページへ移動"
+        Me.MyPageButton.Size = New System.Drawing.Size(113, 23)
+        Me.MyPageButton.TabIndex = 57
+        Me.MyPageButton.TabStop = False
+        Me.MyPageButton.Text = "MYページへ移動"
+        Me.HintToolTip.SetToolTip(Me.MyPageButton, "前回お気に入り登録したページに移動します")
+        Me.MyPageButton.UseVisualStyleBackColor = False
+        '
+        'BackButton
+        '
+        Me.BackButton.BackColor = System.Drawing.Color.Transparent
+        Me.BackButton.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.BackButton.Location = New System.Drawing.Point(908, 102)
+        Me.BackButton.Name = "BtnReset"
+        Me.BackButton.Size = New System.Drawing.Size(113, 22)
+        Me.BackButton.TabIndex = 61
+        Me.BackButton.TabStop = False
+        Me.BackButton.Text = "リセット"
+        Me.HintToolTip.SetToolTip(Me.BackButton, "dallanorを初期化します")
+        Me.BackButton.UseVisualStyleBackColor = False
+        '
+        'ApplyButton
+        '
+        Me.ApplyButton.BackColor = System.Drawing.Color.Transparent
+        Me.ApplyButton.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.ApplyButton.Location = New System.Drawing.Point(908, 80)
+        Me.ApplyButton.Name = "BtnTimerStop"
+        Me.ApplyButton.Size = New System.Drawing.Size(113, 24)
+        Me.ApplyButton.TabIndex = 14
+        Me.ApplyButton.TabStop = False
+        Me.ApplyButton.Text = "ブラウザで見る"
+        Me.HintToolTip.SetToolTip(Me.ApplyButton, "現在表示しているページをブラウザで開きます")
+        Me.ApplyButton.UseVisualStyleBackColor = False
+        '
+        'SaveButton
+        '
+        Me.SaveButton.BackColor = System.Drawing.Color.Gold
+        Me.SaveButton.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.SaveButton.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.SaveButton.ForeColor = System.Drawing.Color.Black
+        Me.SaveButton.Location = New System.Drawing.Point(238, 0)
+        Me.SaveButton.Name = "btnAutoNyuusatu"
+        Me.SaveButton.Size = New System.Drawing.Size(105, 48)
+        Me.SaveButton.TabIndex = 2
+        Me.SaveButton.Text = "自動入札開始"
+        Me.HintToolTip.SetToolTip(Me.SaveButton, "MAX金額、秒、を入力し、このボタンを押してください。")
+        Me.SaveButton.UseVisualStyleBackColor = False
+        '
+        'ExecuteButton
+        '
+        Me.ExecuteButton.BackColor = System.Drawing.Color.Transparent
+        Me.ExecuteButton.Enabled = False
+        Me.ExecuteButton.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.ExecuteButton.ForeColor = System.Drawing.Color.Blue
+        Me.ExecuteButton.Location = New System.Drawing.Point(238, 47)
+        Me.ExecuteButton.Name = "btnNyuusatu"
+        Me.ExecuteButton.Size = New System.Drawing.Size(105, 32)
+        Me.ExecuteButton.TabIndex = 15
+        Me.ExecuteButton.TabStop = False
+        Me.ExecuteButton.Text = "今すぐ激札"
+        Me.HintToolTip.SetToolTip(Me.ExecuteButton, "自動入札時刻まで待たずに、今すぐ入札をします。この操作をした後も、" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "自動入札時刻が来れば、入札を開始します。")
+        Me.ExecuteButton.UseVisualStyleBackColor = False
+        '
+        'RememberCheckBox
+        '
+        Me.RememberCheckBox.AutoSize = True
+        Me.RememberCheckBox.Location = New System.Drawing.Point(200, 55)
+        Me.RememberCheckBox.Name = "chk焦らし入札"
+        Me.RememberCheckBox.Size = New System.Drawing.Size(15, 14)
+        Me.RememberCheckBox.TabIndex = 56
+        Me.RememberCheckBox.TabStop = False
+        Me.HintToolTip.SetToolTip(Me.RememberCheckBox, "MAX価格に達していない場合、自動入札時刻に「一度」入札します。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "これにより、「自動延長」が" & _
+                "ありの商品は、５分延長します。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "何度でも、MAX価格に達するまで、自動入札時刻に入札を繰り返します。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10))
+        Me.RememberCheckBox.UseVisualStyleBackColor = True
+        '
+        'RefreshButton
+        '
+        Me.RefreshButton.BackColor = System.Drawing.Color.BurlyWood
+        Me.RefreshButton.Font = New System.Drawing.Font("ＭＳ ゴシック", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.RefreshButton.Location = New System.Drawing.Point(0, 61)
+        Me.RefreshButton.Name = "Btn電卓"
+        Me.RefreshButton.Size = New System.Drawing.Size(28, 26)
+        Me.RefreshButton.TabIndex = 68
+        Me.RefreshButton.TabStop = False
+        Me.RefreshButton.Text = "‰"
+        Me.HintToolTip.SetToolTip(Me.RefreshButton, "電卓を起動します")
+        Me.RefreshButton.UseVisualStyleBackColor = False
+        '
+        'CloseButton
+        '
+        Me.CloseButton.BackColor = System.Drawing.Color.Transparent
+        Me.CloseButton.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.CloseButton.ForeColor = System.Drawing.Color.MidnightBlue
+        Me.CloseButton.Location = New System.Drawing.Point(908, 2)
+        Me.CloseButton.Name = "btn取引連絡補助"
+        Me.CloseButton.Size = New System.Drawing.Size(113, 38)
+        Me.CloseButton.TabIndex = 66
+        Me.CloseButton.TabStop = False
+        Me.CloseButton.Text = "取引連絡補助"
+        Me.HintToolTip.SetToolTip(Me.CloseButton, "取引連絡補助画面を開きます")
+        Me.CloseButton.UseVisualStyleBackColor = False
+        '
+        'ToolbarPanel
+        '
+        Me.ToolbarPanel.BackColor = System.Drawing.Color.IndianRed
+        Me.ToolbarPanel.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.ToolbarPanel.Controls.Add(Me.ErrorLabel)
+        Me.ToolbarPanel.Controls.Add(Me.GridPanel)
+        Me.ToolbarPanel.Controls.Add(Me.AutoBidCheckBox)
+        Me.ToolbarPanel.Controls.Add(Me.LogPanel)
+        Me.ToolbarPanel.Location = New System.Drawing.Point(408, 56)
+        Me.ToolbarPanel.Name = "Panel3"
+        Me.ToolbarPanel.Size = New System.Drawing.Size(129, 19)
+        Me.ToolbarPanel.TabIndex = 46
+        Me.HintToolTip.SetToolTip(Me.ToolbarPanel, "現在の価格が更新されれば、携帯へ連絡します")
+        '
+        'ErrorLabel
+        '
+        Me.ErrorLabel.AutoSize = True
+        Me.ErrorLabel.BackColor = System.Drawing.Color.IndianRed
+        Me.ErrorLabel.Font = New System.Drawing.Font("MS UI Gothic", 9.0!)
+        Me.ErrorLabel.ForeColor = System.Drawing.Color.Pink
+        Me.ErrorLabel.Location = New System.Drawing.Point(1, 1)
+        Me.ErrorLabel.Name = "Label8"
+        Me.ErrorLabel.Size = New System.Drawing.Size(99, 12)
+        Me.ErrorLabel.TabIndex = 59
+        Me.ErrorLabel.Text = "携帯で監視・・・・・>"
+        '
+        'GridPanel
+        '
+        Me.GridPanel.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.GridPanel.Controls.Add(Me.FilterPanel)
+        Me.GridPanel.Location = New System.Drawing.Point(133, -2)
+        Me.GridPanel.Name = "Panel10"
+        Me.GridPanel.Size = New System.Drawing.Size(362, 24)
+        Me.GridPanel.TabIndex = 45
+        '
+        'FilterPanel
+        '
+        Me.FilterPanel.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.FilterPanel.Controls.Add(Me.PriceTextBox)
+        Me.FilterPanel.Location = New System.Drawing.Point(129, -2)
+        Me.FilterPanel.Name = "Panel11"
+        Me.FilterPanel.Size = New System.Drawing.Size(128, 24)
+        Me.FilterPanel.TabIndex = 44
+        '
+        'PriceTextBox
+        '
+        Me.PriceTextBox.Enabled = False
+        Me.PriceTextBox.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.PriceTextBox.ImeMode = System.Windows.Forms.ImeMode.Off
+        Me.PriceTextBox.Location = New System.Drawing.Point(35, 3)
+        Me.PriceTextBox.Name = "TextBox3"
+        Me.PriceTextBox.Size = New System.Drawing.Size(91, 23)
+        Me.PriceTextBox.TabIndex = 55
+        Me.PriceTextBox.Text = "PLACEHOLDER"
+        Me.PriceTextBox.UseSystemPasswordChar = True
+        '
+        'AutoBidCheckBox
+        '
+        Me.AutoBidCheckBox.AutoSize = True
+        Me.AutoBidCheckBox.Enabled = False
+        Me.AutoBidCheckBox.Location = New System.Drawing.Point(104, 0)
+        Me.AutoBidCheckBox.Name = "ChkKEIKA"
+        Me.AutoBidCheckBox.Size = New System.Drawing.Size(15, 14)
+        Me.AutoBidCheckBox.TabIndex = 58
+        Me.AutoBidCheckBox.TabStop = False
+        Me.HintToolTip.SetToolTip(Me.AutoBidCheckBox, "現在のMAX価格が更新されれば、携帯へ連絡します")
+        Me.AutoBidCheckBox.UseVisualStyleBackColor = True
+        '
+        'LogPanel
+        '
+        Me.LogPanel.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.LogPanel.Location = New System.Drawing.Point(129, -2)
+        Me.LogPanel.Name = "Panel12"
+        Me.LogPanel.Size = New System.Drawing.Size(128, 24)
+        Me.LogPanel.TabIndex = 44
+        '
+        'DetailPanel
+        '
+        Me.DetailPanel.BackColor = System.Drawing.Color.DarkSalmon
+        Me.DetailPanel.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.DetailPanel.Controls.Add(Me.BuyButton)
+        Me.DetailPanel.Location = New System.Drawing.Point(408, 3)
+        Me.DetailPanel.Name = "Panel9"
+        Me.DetailPanel.Size = New System.Drawing.Size(129, 53)
+        Me.DetailPanel.TabIndex = 53
+        Me.HintToolTip.SetToolTip(Me.DetailPanel, "チェックを入れておくと、ログをメールを送信します。（ツールから初期設定必要）")
+        '
+        'BuyButton
+        '
+        Me.BuyButton.BackColor = System.Drawing.Color.Transparent
+        Me.BuyButton.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.BuyButton.Location = New System.Drawing.Point(86, -1)
+        Me.BuyButton.Name = "btn送信"
+        Me.BuyButton.Size = New System.Drawing.Size(39, 19)
+        Me.BuyButton.TabIndex = 0
+        Me.BuyButton.TabStop = False
+        Me.BuyButton.Text = "送信"
+        Me.HintToolTip.SetToolTip(Me.BuyButton, "ログを送信します")
+        Me.BuyButton.UseVisualStyleBackColor = False
+        '
+        'FooterPanel
+        '
+        Me.FooterPanel.BackColor = System.Drawing.Color.Peru
+        Me.FooterPanel.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.FooterPanel.Controls.Add(Me.BodyPanel)
+        Me.FooterPanel.Controls.Add(Me.ItemPanel)
+        Me.FooterPanel.Location = New System.Drawing.Point(408, 75)
+        Me.FooterPanel.Name = "Panel5"
+        Me.FooterPanel.Size = New System.Drawing.Size(129, 19)
+        Me.FooterPanel.TabIndex = 43
+        Me.HintToolTip.SetToolTip(Me.FooterPanel, "チェックを入れておくと、オークションが終了または、MAX価格に達した時にPCの電源を" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "落とします。")
+        '
+        'BodyPanel
+        '
+        Me.BodyPanel.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.BodyPanel.Controls.Add(Me.SidePanel)
+        Me.BodyPanel.Location = New System.Drawing.Point(133, -2)
+        Me.BodyPanel.Name = "Panel7"
+        Me.BodyPanel.Size = New System.Drawing.Size(362, 24)
+        Me.BodyPanel.TabIndex = 45
+        '
+        'SidePanel
+        '
+        Me.SidePanel.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.SidePanel.Controls.Add(Me.EmailTextBox)
+        Me.SidePanel.Location = New System.Drawing.Point(129, -2)
+        Me.SidePanel.Name = "Panel8"
+        Me.SidePanel.Size = New System.Drawing.Size(128, 24)
+        Me.SidePanel.TabIndex = 44
+        '
+        'EmailTextBox
+        '
+        Me.EmailTextBox.Enabled = False
+        Me.EmailTextBox.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.EmailTextBox.ImeMode = System.Windows.Forms.ImeMode.Off
+        Me.EmailTextBox.Location = New System.Drawing.Point(35, 3)
+        Me.EmailTextBox.Name = "TextBox2"
+        Me.EmailTextBox.Size = New System.Drawing.Size(91, 23)
+        Me.EmailTextBox.TabIndex = 55
+        Me.EmailTextBox.Text = "PLACEHOLDER"
+        Me.EmailTextBox.UseSystemPasswordChar = True
+        '
+        'ItemPanel
+        '
+        Me.ItemPanel.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.ItemPanel.Location = New System.Drawing.Point(129, -2)
+        Me.ItemPanel.Name = "Panel6"
+        Me.ItemPanel.Size = New System.Drawing.Size(128, 24)
+        Me.ItemPanel.TabIndex = 44
+        '
+        'EvaluateButton
+        '
+        Me.EvaluateButton.BackColor = System.Drawing.Color.Transparent
+        Me.EvaluateButton.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 11.25!, System.Drawing.FontStyle.Bold)
+        Me.EvaluateButton.ForeColor = System.Drawing.Color.Green
+        Me.EvaluateButton.Location = New System.Drawing.Point(1021, 25)
+        Me.EvaluateButton.Name = "btn_hyouka"
+        Me.EvaluateButton.Size = New System.Drawing.Size(113, 27)
+        Me.EvaluateButton.TabIndex = 81
+        Me.EvaluateButton.Text = "評価閲覧補助"
+        Me.HintToolTip.SetToolTip(Me.EvaluateButton, "ウォッチリストからデータを取得します。")
+        Me.EvaluateButton.UseVisualStyleBackColor = False
+        '
+        'SellButton
+        '
+        Me.SellButton.BackColor = System.Drawing.Color.Transparent
+        Me.SellButton.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.SellButton.ForeColor = System.Drawing.Color.DarkMagenta
+        Me.SellButton.Location = New System.Drawing.Point(1021, 2)
+        Me.SellButton.Name = "btn_urimon"
+        Me.SellButton.Size = New System.Drawing.Size(113, 25)
+        Me.SellButton.TabIndex = 80
+        Me.SellButton.TabStop = False
+        Me.SellButton.Text = "出品閲覧補助"
+        Me.HintToolTip.SetToolTip(Me.SellButton, "出品閲覧補助画面を開きます")
+        Me.SellButton.UseVisualStyleBackColor = False
+        '
+        'MyAuctionButton
+        '
+        Me.MyAuctionButton.BackColor = System.Drawing.Color.Transparent
+        Me.MyAuctionButton.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.MyAuctionButton.ForeColor = System.Drawing.Color.MediumBlue
+        Me.MyAuctionButton.Location = New System.Drawing.Point(1021, 80)
+        Me.MyAuctionButton.Name = "btn_MyAuction"
+        Me.MyAuctionButton.Size = New System.Drawing.Size(113, 24)
+        Me.MyAuctionButton.TabIndex = 81
+        Me.MyAuctionButton.TabStop = False
+        Me.MyAuctionButton.Text = "マイ・オークション"
+        Me.HintToolTip.SetToolTip(Me.MyAuctionButton, "マイ・オークションへ移動します")
+        Me.MyAuctionButton.UseVisualStyleBackColor = False
+        '
+        'BoostCheckBox
+        '
+        Me.BoostCheckBox.AutoSize = True
+        Me.BoostCheckBox.Location = New System.Drawing.Point(200, 72)
+        Me.BoostCheckBox.Name = "chkブースト"
+        Me.BoostCheckBox.Size = New System.Drawing.Size(15, 14)
+        Me.BoostCheckBox.TabIndex = 72
+        Me.BoostCheckBox.TabStop = False
+        Me.HintToolTip.SetToolTip(Me.BoostCheckBox, "現在の「自動MAX金額」を入札単位に基づき、一回入札分自動的に金額を上乗せします。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
+                "例）" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "現在価格（1200）で自動MAX金額が（1300）で入札を開始し、設定時刻に、" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "現在価格が（140" & _
+                "0）円に上がっていた場合、自動MAX金額を（1400）に上げて入札を開始します。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "※自動入札セットごとに、一回だけ実行されます。")
+        Me.BoostCheckBox.UseVisualStyleBackColor = True
+        '
+        'MainSplitter
+        '
+        Me.MainSplitter.BackColor = System.Drawing.Color.DarkOrange
+        Me.MainSplitter.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.MainSplitter.FixedPanel = System.Windows.Forms.FixedPanel.Panel1
+        Me.MainSplitter.Location = New System.Drawing.Point(0, 0)
+        Me.MainSplitter.Name = "SplitContainer1"
+        '
+        'MainSplitter.Panel1
+        '
+        Me.MainSplitter.Panel1.BackColor = System.Drawing.Color.DimGray
+        Me.MainSplitter.Panel1.Controls.Add(Me.SubmitButton)
+        Me.MainSplitter.Panel1.Controls.Add(Me.LogComboBox)
+        Me.MainSplitter.Panel1.Controls.Add(Me.ResultTextBox)
+        Me.MainSplitter.Panel1.Cursor = System.Windows.Forms.Cursors.NoMoveHoriz
+        '
+        'MainSplitter.Panel2
+        '
+        Me.MainSplitter.Panel2.Controls.Add(Me.RightSplitter)
+        Me.MainSplitter.Size = New System.Drawing.Size(1285, 308)
+        Me.MainSplitter.SplitterDistance = 250
+        Me.MainSplitter.TabIndex = 3
+        Me.MainSplitter.TabStop = False
+        '
+        'ResultTextBox
+        '
+        Me.ResultTextBox.AcceptsReturn = True
+        Me.ResultTextBox.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.ResultTextBox.BackColor = System.Drawing.Color.DimGray
+        Me.ResultTextBox.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.ResultTextBox.ForeColor = System.Drawing.Color.White
+        Me.ResultTextBox.ImeMode = System.Windows.Forms.ImeMode.[On]
+        Me.ResultTextBox.Location = New System.Drawing.Point(-1, 22)
+        Me.ResultTextBox.Multiline = True
+        Me.ResultTextBox.Name = "txtIventLog"
+        Me.ResultTextBox.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.ResultTextBox.ScrollBars = System.Windows.Forms.ScrollBars.Both
+        Me.ResultTextBox.Size = New System.Drawing.Size(252, 287)
+        Me.ResultTextBox.TabIndex = 35
+        Me.ResultTextBox.TabStop = False
+        '
+        'RightSplitter
+        '
+        Me.RightSplitter.BackColor = System.Drawing.Color.DarkOrange
+        Me.RightSplitter.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.RightSplitter.Location = New System.Drawing.Point(0, 0)
+        Me.RightSplitter.Name = "SplitContainer3"
+        '
+        'RightSplitter.Panel1
+        '
+        Me.RightSplitter.Panel1.Controls.Add(Me.ContentSplitter)
+        '
+        'RightSplitter.Panel2
+        '
+        Me.RightSplitter.Panel2.Controls.Add(Me.MainBrowser)
+        Me.RightSplitter.Size = New System.Drawing.Size(1031, 308)
+        Me.RightSplitter.SplitterDistance = 485
+        Me.RightSplitter.TabIndex = 4
+        '
+        'ContentSplitter
+        '
+        Me.ContentSplitter.BackColor = System.Drawing.Color.DarkOrange
+        Me.ContentSplitter.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ContentSplitter.Location = New System.Drawing.Point(0, 0)
+        Me.ContentSplitter.Name = "SplitContainer4"
+        Me.ContentSplitter.Orientation = System.Windows.Forms.Orientation.Horizontal
+        '
+        'ContentSplitter.Panel1
+        '
+        Me.ContentSplitter.Panel1.Controls.Add(Me.DetailBrowser)
+        '
+        'ContentSplitter.Panel2
+        '
+        Me.ContentSplitter.Panel2.Controls.Add(Me.OuterSplitter)
+        Me.ContentSplitter.Size = New System.Drawing.Size(485, 308)
+        Me.ContentSplitter.SplitterDistance = 96
+        Me.ContentSplitter.TabIndex = 5
+        '
+        'DetailBrowser
+        '
+        Me.DetailBrowser.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.DetailBrowser.Location = New System.Drawing.Point(0, 0)
+        Me.DetailBrowser.MinimumSize = New System.Drawing.Size(20, 20)
+        Me.DetailBrowser.Name = "WebBrowser3"
+        Me.DetailBrowser.Size = New System.Drawing.Size(485, 96)
+        Me.DetailBrowser.TabIndex = 4
+        Me.DetailBrowser.TabStop = False
+        Me.DetailBrowser.Url = New System.Uri("", System.UriKind.Relative)
+        '
+        'OuterSplitter
+        '
+        Me.OuterSplitter.BackColor = System.Drawing.Color.DarkOrange
+        Me.OuterSplitter.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.OuterSplitter.Location = New System.Drawing.Point(0, 0)
+        Me.OuterSplitter.Name = "SplitContainer5"
+        Me.OuterSplitter.Orientation = System.Windows.Forms.Orientation.Horizontal
+        '
+        'OuterSplitter.Panel1
+        '
+        Me.OuterSplitter.Panel1.Controls.Add(Me.ListBrowser)
+        '
+        'OuterSplitter.Panel2
+        '
+        Me.OuterSplitter.Panel2.Controls.Add(Me.SecondaryBrowser)
+        Me.OuterSplitter.Size = New System.Drawing.Size(485, 208)
+        Me.OuterSplitter.SplitterDistance = 93
+        Me.OuterSplitter.TabIndex = 8
+        '
+        'ListBrowser
+        '
+        Me.ListBrowser.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ListBrowser.Location = New System.Drawing.Point(0, 0)
+        Me.ListBrowser.MinimumSize = New System.Drawing.Size(20, 20)
+        Me.ListBrowser.Name = "WebBrowser4"
+        Me.ListBrowser.Size = New System.Drawing.Size(485, 93)
+        Me.ListBrowser.TabIndex = 7
+        Me.ListBrowser.TabStop = False
+        Me.ListBrowser.Url = New System.Uri("", System.UriKind.Relative)
+        '
+        'SecondaryBrowser
+        '
+        Me.SecondaryBrowser.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SecondaryBrowser.Location = New System.Drawing.Point(0, 0)
+        Me.SecondaryBrowser.MinimumSize = New System.Drawing.Size(20, 20)
+        Me.SecondaryBrowser.Name = "WebBrowser5"
+        Me.SecondaryBrowser.Size = New System.Drawing.Size(485, 111)
+        Me.SecondaryBrowser.TabIndex = 9
+        Me.SecondaryBrowser.TabStop = False
+        Me.SecondaryBrowser.Url = New System.Uri("", System.UriKind.Relative)
+        '
+        'MainBrowser
+        '
+        Me.MainBrowser.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.MainBrowser.Location = New System.Drawing.Point(0, 0)
+        Me.MainBrowser.MinimumSize = New System.Drawing.Size(20, 20)
+        Me.MainBrowser.Name = "WebBrowser1"
+        Me.MainBrowser.Size = New System.Drawing.Size(542, 308)
+        Me.MainBrowser.TabIndex = 5
+        Me.MainBrowser.TabStop = False
+        Me.MainBrowser.Url = New System.Uri("", System.UriKind.Relative)
+        '
+        'OptionOneRadio
+        '
+        Me.OptionOneRadio.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.OptionOneRadio.AutoSize = True
+        Me.OptionOneRadio.Font = New System.Drawing.Font("MS UI Gothic", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.OptionOneRadio.ForeColor = System.Drawing.Color.Indigo
+        Me.OptionOneRadio.Location = New System.Drawing.Point(353, 2)
+        Me.OptionOneRadio.Name = "Rad_3"
+        Me.OptionOneRadio.Size = New System.Drawing.Size(63, 17)
+        Me.OptionOneRadio.TabIndex = 76
+        Me.OptionOneRadio.TabStop = True
+        Me.OptionOneRadio.Text = "表示３"
+        Me.OptionOneRadio.UseVisualStyleBackColor = True
+        Me.OptionOneRadio.Visible = False
+        '
+        'OptionTwoRadio
+        '
+        Me.OptionTwoRadio.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.OptionTwoRadio.AutoSize = True
+        Me.OptionTwoRadio.Font = New System.Drawing.Font("MS UI Gothic", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.OptionTwoRadio.ForeColor = System.Drawing.Color.Indigo
+        Me.OptionTwoRadio.Location = New System.Drawing.Point(288, 2)
+        Me.OptionTwoRadio.Name = "Rad_2"
+        Me.OptionTwoRadio.Size = New System.Drawing.Size(63, 17)
+        Me.OptionTwoRadio.TabIndex = 75
+        Me.OptionTwoRadio.Text = "表示２"
+        Me.OptionTwoRadio.UseVisualStyleBackColor = True
+        Me.OptionTwoRadio.Visible = False
+        '
+        'OptionThreeRadio
+        '
+        Me.OptionThreeRadio.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.OptionThreeRadio.AutoSize = True
+        Me.OptionThreeRadio.Checked = True
+        Me.OptionThreeRadio.Font = New System.Drawing.Font("MS UI Gothic", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.OptionThreeRadio.ForeColor = System.Drawing.Color.Indigo
+        Me.OptionThreeRadio.Location = New System.Drawing.Point(225, 2)
+        Me.OptionThreeRadio.Name = "Rad_1"
+        Me.OptionThreeRadio.Size = New System.Drawing.Size(63, 17)
+        Me.OptionThreeRadio.TabIndex = 74
+        Me.OptionThreeRadio.TabStop = True
+        Me.OptionThreeRadio.Text = "表示１"
+        Me.OptionThreeRadio.UseVisualStyleBackColor = True
+        Me.OptionThreeRadio.Visible = False
+        '
+        'StopButton
+        '
+        Me.StopButton.Location = New System.Drawing.Point(0, 42)
+        Me.StopButton.Name = "Button1"
+        Me.StopButton.Size = New System.Drawing.Size(22, 29)
+        Me.StopButton.TabIndex = 65
+        Me.StopButton.Text = "5"
+        Me.StopButton.UseVisualStyleBackColor = True
+        Me.StopButton.Visible = False
+        '
+        'TrayIcon
+        '
+        Me.TrayIcon.BalloonTipText = "左クリックで元に戻します"
+        Me.TrayIcon.BalloonTipTitle = "左クリックで元に戻します"
+        Me.TrayIcon.ContextMenuStrip = Me.TrayContextMenu
+        Me.TrayIcon.Icon = CType(resources.GetObject("NotifyIcon1.Icon"), System.Drawing.Icon)
+        Me.TrayIcon.Text = "左ダブルクリックで元に戻します。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "右クリック「終了」で終了できます。"
+        '
+        'TrayContextMenu
+        '
+        Me.TrayContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TrayMenuItem})
+        Me.TrayContextMenu.Name = "ContextMenuStrip1"
+        Me.TrayContextMenu.Size = New System.Drawing.Size(101, 26)
+        '
+        'TrayMenuItem
+        '
+        Me.TrayMenuItem.Name = "MenuItem1"
+        Me.TrayMenuItem.Size = New System.Drawing.Size(100, 22)
+        Me.TrayMenuItem.Text = "終了"
+        '
+        'StatusLabel
+        '
+        Me.StatusLabel.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.StatusLabel.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.StatusLabel.ForeColor = System.Drawing.Color.Black
+        Me.StatusLabel.Location = New System.Drawing.Point(993, 1)
+        Me.StatusLabel.Name = "lblTitle"
+        Me.StatusLabel.Size = New System.Drawing.Size(294, 19)
+        Me.StatusLabel.TabIndex = 64
+        Me.StatusLabel.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'PollTimer
+        '
+        Me.PollTimer.Interval = 1000
+        '
+        'CountdownTimer
+        '
+        Me.CountdownTimer.Enabled = True
+        Me.CountdownTimer.Interval = 1000
+        '
+        'LeftSplitter
+        '
+        Me.LeftSplitter.BackColor = System.Drawing.Color.LightSteelBlue
+        Me.LeftSplitter.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.LeftSplitter.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.LeftSplitter.FixedPanel = System.Windows.Forms.FixedPanel.Panel1
+        Me.LeftSplitter.Location = New System.Drawing.Point(0, 21)
+        Me.LeftSplitter.Name = "SplitContainer2"
+        Me.LeftSplitter.Orientation = System.Windows.Forms.Orientation.Horizontal
+        '
+        'LeftSplitter.Panel1
+        '
+        Me.LeftSplitter.Panel1.Controls.Add(Me.HeaderPanel)
+        Me.LeftSplitter.Panel1.Controls.Add(Me.ResetButton)
+        Me.LeftSplitter.Panel1.Controls.Add(Me.StopButton)
+        '
+        'LeftSplitter.Panel2
+        '
+        Me.LeftSplitter.Panel2.Controls.Add(Me.MainSplitter)
+        Me.LeftSplitter.Size = New System.Drawing.Size(1287, 435)
+        Me.LeftSplitter.SplitterDistance = 123
+        Me.LeftSplitter.SplitterWidth = 2
+        Me.LeftSplitter.TabIndex = 66
+        '
+        'HeaderPanel
+        '
+        Me.HeaderPanel.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.HeaderPanel.Controls.Add(Me.ThirdButton)
+        Me.HeaderPanel.Controls.Add(Me.MyAuctionButton)
+        Me.HeaderPanel.Controls.Add(Me.EvaluateButton)
+        Me.HeaderPanel.Controls.Add(Me.SellButton)
+        Me.HeaderPanel.Controls.Add(Me.TimeLabel2)
+        Me.HeaderPanel.Controls.Add(Me.CommentTextBox)
+        Me.HeaderPanel.Controls.Add(Me.TitleLabel)
+        Me.HeaderPanel.Controls.Add(Me.SubtitleLabel)
+        Me.HeaderPanel.Controls.Add(Me.ItemLabel)
+        Me.HeaderPanel.Controls.Add(Me.ToolbarPanel)
+        Me.HeaderPanel.Controls.Add(Me.CountLabel)
+        Me.HeaderPanel.Controls.Add(Me.CloseButton)
+        Me.HeaderPanel.Controls.Add(Me.OptionFourRadio)
+        Me.HeaderPanel.Controls.Add(Me.StatusPanel)
+        Me.HeaderPanel.Controls.Add(Me.ApplyButton)
+        Me.HeaderPanel.Controls.Add(Me.BackButton)
+        Me.HeaderPanel.Controls.Add(Me.OptionFiveRadio)
+        Me.HeaderPanel.Controls.Add(Me.MyPageButton)
+        Me.HeaderPanel.Controls.Add(Me.TitleLabel2)
+        Me.HeaderPanel.Controls.Add(Me.BottomPanel)
+        Me.HeaderPanel.Controls.Add(Me.OffRadioButton)
+        Me.HeaderPanel.Controls.Add(Me.FavoriteButton)
+        Me.HeaderPanel.Controls.Add(Me.RightButton)
+        Me.HeaderPanel.Controls.Add(Me.FirstPanel)
+        Me.HeaderPanel.Controls.Add(Me.LeftButton)
+        Me.HeaderPanel.Controls.Add(Me.RefreshButton2)
+        Me.HeaderPanel.Controls.Add(Me.PcOffCheckBox)
+        Me.HeaderPanel.Controls.Add(Me.CountDownTextBox)
+        Me.HeaderPanel.Controls.Add(Me.GetTimeButton)
+        Me.HeaderPanel.Controls.Add(Me.FourteenthLabel)
+        Me.HeaderPanel.Controls.Add(Me.DetailPanel)
+        Me.HeaderPanel.Controls.Add(Me.FooterPanel)
+        Me.HeaderPanel.Location = New System.Drawing.Point(44, -3)
+        Me.HeaderPanel.Name = "Panel13"
+        Me.HeaderPanel.Size = New System.Drawing.Size(1197, 127)
+        Me.HeaderPanel.TabIndex = 78
+        '
+        'TimeLabel2
+        '
+        Me.TimeLabel2.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.TimeLabel2.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 12.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.TimeLabel2.ForeColor = System.Drawing.Color.Indigo
+        Me.TimeLabel2.Location = New System.Drawing.Point(47, 83)
+        Me.TimeLabel2.Name = "lbl_time"
+        Me.TimeLabel2.Size = New System.Drawing.Size(125, 39)
+        Me.TimeLabel2.TabIndex = 70
+        Me.TimeLabel2.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'CommentTextBox
+        '
+        Me.CommentTextBox.BackColor = System.Drawing.SystemColors.MenuBar
+        Me.CommentTextBox.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.CommentTextBox.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.CommentTextBox.ForeColor = System.Drawing.Color.DeepSkyBlue
+        Me.CommentTextBox.ImeMode = System.Windows.Forms.ImeMode.Off
+        Me.CommentTextBox.Location = New System.Drawing.Point(787, 109)
+        Me.CommentTextBox.Multiline = True
+        Me.CommentTextBox.Name = "TextBox1"
+        Me.CommentTextBox.ReadOnly = True
+        Me.CommentTextBox.Size = New System.Drawing.Size(72, 14)
+        Me.CommentTextBox.TabIndex = 40
+        Me.CommentTextBox.TabStop = False
+        Me.CommentTextBox.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'TitleLabel
+        '
+        Me.TitleLabel.AutoSize = True
+        Me.TitleLabel.BackColor = System.Drawing.Color.LightSteelBlue
+        Me.TitleLabel.Font = New System.Drawing.Font("MS UI Gothic", 12.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.TitleLabel.ForeColor = System.Drawing.Color.Black
+        Me.TitleLabel.Location = New System.Drawing.Point(1023, 11)
+        Me.TitleLabel.Name = "lbl_ShowVer"
+        Me.TitleLabel.Size = New System.Drawing.Size(14, 17)
+        Me.TitleLabel.TabIndex = 69
+        Me.TitleLabel.Text = " "
+        Me.TitleLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'SubtitleLabel
+        '
+        Me.SubtitleLabel.AutoSize = True
+        Me.SubtitleLabel.BackColor = System.Drawing.Color.LightSteelBlue
+        Me.SubtitleLabel.Font = New System.Drawing.Font("ＭＳ 明朝", 21.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.SubtitleLabel.ForeColor = System.Drawing.Color.Navy
+        Me.SubtitleLabel.Location = New System.Drawing.Point(3, 53)
+        Me.SubtitleLabel.Name = "lbl_geki"
+        Me.SubtitleLabel.Size = New System.Drawing.Size(168, 29)
+        Me.SubtitleLabel.TabIndex = 67
+        Me.SubtitleLabel.Text = "☆予約中☆"
+        Me.SubtitleLabel.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.SubtitleLabel.Visible = False
+        '
+        'ItemLabel
+        '
+        Me.ItemLabel.AutoSize = True
+        Me.ItemLabel.BackColor = System.Drawing.Color.LightSteelBlue
+        Me.ItemLabel.Font = New System.Drawing.Font("ＭＳ 明朝", 21.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.ItemLabel.ForeColor = System.Drawing.Color.Navy
+        Me.ItemLabel.Location = New System.Drawing.Point(1024, 52)
+        Me.ItemLabel.Name = "lbl_satu"
+        Me.ItemLabel.Size = New System.Drawing.Size(168, 29)
+        Me.ItemLabel.TabIndex = 68
+        Me.ItemLabel.Text = "☆予約中☆"
+        Me.ItemLabel.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.ItemLabel.Visible = False
+        '
+        'CountLabel
+        '
+        Me.CountLabel.AutoSize = True
+        Me.CountLabel.Location = New System.Drawing.Point(473, 69)
+        Me.CountLabel.Name = "Label10"
+        Me.CountLabel.Size = New System.Drawing.Size(0, 12)
+        Me.CountLabel.TabIndex = 35
+        '
+        'OptionFourRadio
+        '
+        Me.OptionFourRadio.AutoSize = True
+        Me.OptionFourRadio.BackColor = System.Drawing.Color.DarkSalmon
+        Me.OptionFourRadio.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.OptionFourRadio.Location = New System.Drawing.Point(411, 21)
+        Me.OptionFourRadio.Name = "Rbn1"
+        Me.OptionFourRadio.Size = New System.Drawing.Size(59, 16)
+        Me.OptionFourRadio.TabIndex = 47
+        Me.OptionFourRadio.Text = "Mail_1"
+        Me.OptionFourRadio.UseVisualStyleBackColor = False
+        '
+        'StatusPanel
+        '
+        Me.StatusPanel.BackColor = System.Drawing.Color.SandyBrown
+        Me.StatusPanel.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.StatusPanel.Controls.Add(Me.TwelfthLabel)
+        Me.StatusPanel.Controls.Add(Me.BoostCheckBox)
+        Me.StatusPanel.Controls.Add(Me.RefreshButton)
+        Me.StatusPanel.Controls.Add(Me.QuantityComboBox)
+        Me.StatusPanel.Controls.Add(Me.HelpLabel)
+        Me.StatusPanel.Controls.Add(Me.AmountTextBox)
+        Me.StatusPanel.Controls.Add(Me.RememberCheckBox)
+        Me.StatusPanel.Controls.Add(Me.ExecuteButton)
+        Me.StatusPanel.Controls.Add(Me.SaveButton)
+        Me.StatusPanel.Controls.Add(Me.NoticeLabel)
+        Me.StatusPanel.Controls.Add(Me.WarningLabel)
+        Me.StatusPanel.Controls.Add(Me.ExpiryLabel)
+        Me.StatusPanel.Controls.Add(Me.SellerLabel)
+        Me.StatusPanel.Location = New System.Drawing.Point(537, 3)
+        Me.StatusPanel.Name = "Panel2"
+        Me.StatusPanel.Size = New System.Drawing.Size(370, 91)
+        Me.StatusPanel.TabIndex = 43
+        '
+        'TwelfthLabel
+        '
+        Me.TwelfthLabel.AutoSize = True
+        Me.TwelfthLabel.BackColor = System.Drawing.Color.SandyBrown
+        Me.TwelfthLabel.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.TwelfthLabel.ForeColor = System.Drawing.Color.MediumVioletRed
+        Me.TwelfthLabel.Location = New System.Drawing.Point(70, 73)
+        Me.TwelfthLabel.Name = "Label12"
+        Me.TwelfthLabel.Size = New System.Drawing.Size(129, 12)
+        Me.TwelfthLabel.TabIndex = 73
+        Me.TwelfthLabel.Text = "Boost入札・・・・・・・・>"
+        '
+        'QuantityComboBox
+        '
+        Me.QuantityComboBox.BackColor = System.Drawing.Color.LavenderBlush
+        Me.QuantityComboBox.Cursor = System.Windows.Forms.Cursors.IBeam
+        Me.QuantityComboBox.Font = New System.Drawing.Font("MS UI Gothic", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.QuantityComboBox.ForeColor = System.Drawing.Color.Black
+        Me.QuantityComboBox.FormattingEnabled = True
+        Me.QuantityComboBox.ImeMode = System.Windows.Forms.ImeMode.Off
+        Me.QuantityComboBox.IntegralHeight = False
+        Me.QuantityComboBox.ItemHeight = 19
+        Me.QuantityComboBox.Items.AddRange(New Object() {"5", "10", "15", "20", "25", "30", "45", "60", "120", "180", "240", "295"})
+        Me.QuantityComboBox.Location = New System.Drawing.Point(123, 27)
+        Me.QuantityComboBox.Name = "txtNyuusatuTime"
+        Me.QuantityComboBox.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me.QuantityComboBox.Size = New System.Drawing.Size(90, 27)
+        Me.QuantityComboBox.TabIndex = 1
+        Me.QuantityComboBox.Text = "60"
+        '
+        'HelpLabel
+        '
+        Me.HelpLabel.AutoSize = True
+        Me.HelpLabel.BackColor = System.Drawing.Color.SandyBrown
+        Me.HelpLabel.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.HelpLabel.ForeColor = System.Drawing.Color.DarkMagenta
+        Me.HelpLabel.Location = New System.Drawing.Point(53, 56)
+        Me.HelpLabel.Name = "Label2"
+        Me.HelpLabel.Size = New System.Drawing.Size(146, 12)
+        Me.HelpLabel.TabIndex = 57
+        Me.HelpLabel.Text = "時間延長入札・・・・・・・・>"
+        '
+        'AmountTextBox
+        '
+        Me.AmountTextBox.BackColor = System.Drawing.SystemColors.Window
+        Me.AmountTextBox.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.AmountTextBox.Font = New System.Drawing.Font("MS UI Gothic", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.AmountTextBox.ForeColor = System.Drawing.Color.DarkBlue
+        Me.AmountTextBox.ImeMode = System.Windows.Forms.ImeMode.Off
+        Me.AmountTextBox.Location = New System.Drawing.Point(123, 1)
+        Me.AmountTextBox.Multiline = True
+        Me.AmountTextBox.Name = "txtAutoNyuusatuKingaku"
+        Me.AmountTextBox.Size = New System.Drawing.Size(91, 25)
+        Me.AmountTextBox.TabIndex = 0
+        Me.AmountTextBox.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.AmountTextBox.WordWrap = False
+        '
+        'NoticeLabel
+        '
+        Me.NoticeLabel.AutoSize = True
+        Me.NoticeLabel.BackColor = System.Drawing.Color.SandyBrown
+        Me.NoticeLabel.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.NoticeLabel.Location = New System.Drawing.Point(36, 8)
+        Me.NoticeLabel.Name = "Label5"
+        Me.NoticeLabel.Size = New System.Drawing.Size(84, 12)
+        Me.NoticeLabel.TabIndex = 25
+        Me.NoticeLabel.Text = "自動MAX金額"
+        '
+        'WarningLabel
+        '
+        Me.WarningLabel.AutoSize = True
+        Me.WarningLabel.BackColor = System.Drawing.Color.SandyBrown
+        Me.WarningLabel.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.WarningLabel.Location = New System.Drawing.Point(55, 34)
+        Me.WarningLabel.Name = "Label6"
+        Me.WarningLabel.Size = New System.Drawing.Size(65, 12)
+        Me.WarningLabel.TabIndex = 28
+        Me.WarningLabel.Text = "入札開始秒"
+        '
+        'ExpiryLabel
+        '
+        Me.ExpiryLabel.AutoSize = True
+        Me.ExpiryLabel.BackColor = System.Drawing.Color.SandyBrown
+        Me.ExpiryLabel.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.ExpiryLabel.ForeColor = System.Drawing.Color.Maroon
+        Me.ExpiryLabel.Location = New System.Drawing.Point(215, 9)
+        Me.ExpiryLabel.Name = "Label7"
+        Me.ExpiryLabel.Size = New System.Drawing.Size(18, 12)
+        Me.ExpiryLabel.TabIndex = 30
+        Me.ExpiryLabel.Text = "円"
+        '
+        'SellerLabel
+        '
+        Me.SellerLabel.AutoSize = True
+        Me.SellerLabel.BackColor = System.Drawing.Color.SandyBrown
+        Me.SellerLabel.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.SellerLabel.Location = New System.Drawing.Point(212, 34)
+        Me.SellerLabel.Name = "Label9"
+        Me.SellerLabel.Size = New System.Drawing.Size(24, 15)
+        Me.SellerLabel.TabIndex = 34
+        Me.SellerLabel.Text = "秒"
+        '
+        'OptionFiveRadio
+        '
+        Me.OptionFiveRadio.AutoSize = True
+        Me.OptionFiveRadio.BackColor = System.Drawing.Color.DarkSalmon
+        Me.OptionFiveRadio.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.OptionFiveRadio.Location = New System.Drawing.Point(411, 37)
+        Me.OptionFiveRadio.Name = "Rbn2"
+        Me.OptionFiveRadio.Size = New System.Drawing.Size(59, 16)
+        Me.OptionFiveRadio.TabIndex = 48
+        Me.OptionFiveRadio.Text = "Mail_2"
+        Me.OptionFiveRadio.UseVisualStyleBackColor = False
+        '
+        'TitleLabel2
+        '
+        Me.TitleLabel2.AutoSize = True
+        Me.TitleLabel2.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.TitleLabel2.Location = New System.Drawing.Point(353, 98)
+        Me.TitleLabel2.Name = "Label1"
+        Me.TitleLabel2.Size = New System.Drawing.Size(53, 12)
+        Me.TitleLabel2.TabIndex = 12
+        Me.TitleLabel2.Text = "残り時間"
+        '
+        'BottomPanel
+        '
+        Me.BottomPanel.BackColor = System.Drawing.Color.DarkKhaki
+        Me.BottomPanel.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.BottomPanel.Controls.Add(Me.EleventhLabel)
+        Me.BottomPanel.Controls.Add(Me.ThirteenthLabel)
+        Me.BottomPanel.Controls.Add(Me.AuctionIdTextBox)
+        Me.BottomPanel.Controls.Add(Me.IdSearchButton)
+        Me.BottomPanel.Controls.Add(Me.PageMoveButton)
+        Me.BottomPanel.Controls.Add(Me.UrlTextBox)
+        Me.BottomPanel.Location = New System.Drawing.Point(176, 3)
+        Me.BottomPanel.Name = "Panel4"
+        Me.BottomPanel.Size = New System.Drawing.Size(232, 45)
+        Me.BottomPanel.TabIndex = 45
+        '
+        'EleventhLabel
+        '
+        Me.EleventhLabel.AutoSize = True
+        Me.EleventhLabel.Location = New System.Drawing.Point(3, 25)
+        Me.EleventhLabel.Name = "Label11"
+        Me.EleventhLabel.Size = New System.Drawing.Size(55, 12)
+        Me.EleventhLabel.TabIndex = 48
+        Me.EleventhLabel.Text = "AuctionID"
+        '
+        'ThirteenthLabel
+        '
+        Me.ThirteenthLabel.AutoSize = True
+        Me.ThirteenthLabel.Location = New System.Drawing.Point(30, 5)
+        Me.ThirteenthLabel.Name = "Label13"
+        Me.ThirteenthLabel.Size = New System.Drawing.Size(27, 12)
+        Me.ThirteenthLabel.TabIndex = 47
+        Me.ThirteenthLabel.Text = "URL"
+        '
+        'AuctionIdTextBox
+        '
+        Me.AuctionIdTextBox.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.AuctionIdTextBox.ImeMode = System.Windows.Forms.ImeMode.Off
+        Me.AuctionIdTextBox.Location = New System.Drawing.Point(58, 21)
+        Me.AuctionIdTextBox.Multiline = True
+        Me.AuctionIdTextBox.Name = "txtAuctionID"
+        Me.AuctionIdTextBox.Size = New System.Drawing.Size(91, 19)
+        Me.AuctionIdTextBox.TabIndex = 6
+        Me.AuctionIdTextBox.TabStop = False
+        Me.AuctionIdTextBox.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'UrlTextBox
+        '
+        Me.UrlTextBox.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.UrlTextBox.ImeMode = System.Windows.Forms.ImeMode.Off
+        Me.UrlTextBox.Location = New System.Drawing.Point(58, 1)
+        Me.UrlTextBox.Multiline = True
+        Me.UrlTextBox.Name = "txtUrl"
+        Me.UrlTextBox.Size = New System.Drawing.Size(91, 19)
+        Me.UrlTextBox.TabIndex = 3
+        Me.UrlTextBox.TabStop = False
+        Me.UrlTextBox.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'OffRadioButton
+        '
+        Me.OffRadioButton.AutoSize = True
+        Me.OffRadioButton.BackColor = System.Drawing.Color.DarkSalmon
+        Me.OffRadioButton.Checked = True
+        Me.OffRadioButton.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.OffRadioButton.Location = New System.Drawing.Point(411, 5)
+        Me.OffRadioButton.Name = "RbnOff"
+        Me.OffRadioButton.Size = New System.Drawing.Size(41, 16)
+        Me.OffRadioButton.TabIndex = 49
+        Me.OffRadioButton.TabStop = True
+        Me.OffRadioButton.Text = "OFF"
+        Me.OffRadioButton.UseVisualStyleBackColor = False
+        '
+        'FirstPanel
+        '
+        Me.FirstPanel.BackColor = System.Drawing.Color.RosyBrown
+        Me.FirstPanel.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.FirstPanel.Controls.Add(Me.DummyPassTextBox)
+        Me.FirstPanel.Controls.Add(Me.DummyIdTextBox)
+        Me.FirstPanel.Controls.Add(Me.LoginButton)
+        Me.FirstPanel.Controls.Add(Me.ThirdLabel)
+        Me.FirstPanel.Controls.Add(Me.FourthLabel)
+        Me.FirstPanel.Location = New System.Drawing.Point(176, 49)
+        Me.FirstPanel.Name = "Panel1"
+        Me.FirstPanel.Size = New System.Drawing.Size(232, 45)
+        Me.FirstPanel.TabIndex = 42
+        '
+        'DummyPassTextBox
+        '
+        Me.DummyPassTextBox.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.DummyPassTextBox.ImeMode = System.Windows.Forms.ImeMode.Off
+        Me.DummyPassTextBox.Location = New System.Drawing.Point(58, 20)
+        Me.DummyPassTextBox.Multiline = True
+        Me.DummyPassTextBox.Name = "dummyPass"
+        Me.DummyPassTextBox.Size = New System.Drawing.Size(91, 19)
+        Me.DummyPassTextBox.TabIndex = 65
+        Me.DummyPassTextBox.TabStop = False
+        Me.DummyPassTextBox.UseSystemPasswordChar = True
+        '
+        'DummyIdTextBox
+        '
+        Me.DummyIdTextBox.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.DummyIdTextBox.ImeMode = System.Windows.Forms.ImeMode.Off
+        Me.DummyIdTextBox.Location = New System.Drawing.Point(58, 0)
+        Me.DummyIdTextBox.Multiline = True
+        Me.DummyIdTextBox.Name = "dummyID"
+        Me.DummyIdTextBox.Size = New System.Drawing.Size(91, 19)
+        Me.DummyIdTextBox.TabIndex = 65
+        Me.DummyIdTextBox.TabStop = False
+        Me.DummyIdTextBox.UseSystemPasswordChar = True
+        '
+        'ThirdLabel
+        '
+        Me.ThirdLabel.AutoSize = True
+        Me.ThirdLabel.Location = New System.Drawing.Point(18, 4)
+        Me.ThirdLabel.Name = "Label3"
+        Me.ThirdLabel.Size = New System.Drawing.Size(40, 12)
+        Me.ThirdLabel.TabIndex = 20
+        Me.ThirdLabel.Text = "UserID"
+        '
+        'FourthLabel
+        '
+        Me.FourthLabel.AutoSize = True
+        Me.FourthLabel.Location = New System.Drawing.Point(3, 23)
+        Me.FourthLabel.Name = "Label4"
+        Me.FourthLabel.Size = New System.Drawing.Size(55, 12)
+        Me.FourthLabel.TabIndex = 21
+        Me.FourthLabel.Text = "PassWord"
+        '
+        'FourteenthLabel
+        '
+        Me.FourteenthLabel.AutoSize = True
+        Me.FourteenthLabel.BackColor = System.Drawing.Color.Peru
+        Me.FourteenthLabel.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.FourteenthLabel.ForeColor = System.Drawing.Color.Indigo
+        Me.FourteenthLabel.Location = New System.Drawing.Point(411, 78)
+        Me.FourteenthLabel.Name = "Label14"
+        Me.FourteenthLabel.Size = New System.Drawing.Size(103, 12)
+        Me.FourteenthLabel.TabIndex = 52
+        Me.FourteenthLabel.Text = "終了電源ＯFF ・・> "
+        '
+        'ResetButton
+        '
+        Me.ResetButton.Location = New System.Drawing.Point(0, 5)
+        Me.ResetButton.Name = "Button2"
+        Me.ResetButton.Size = New System.Drawing.Size(22, 29)
+        Me.ResetButton.TabIndex = 66
+        Me.ResetButton.Text = "-1"
+        Me.ResetButton.UseVisualStyleBackColor = True
+        Me.ResetButton.Visible = False
+        '
+        'TimeLabel
+        '
+        Me.TimeLabel.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.TimeLabel.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 12.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.TimeLabel.ForeColor = System.Drawing.Color.Crimson
+        Me.TimeLabel.Location = New System.Drawing.Point(692, 1)
+        Me.TimeLabel.Name = "lbl_zyotai"
+        Me.TimeLabel.Size = New System.Drawing.Size(132, 17)
+        Me.TimeLabel.TabIndex = 69
+        Me.TimeLabel.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'PriceLabel
+        '
+        Me.PriceLabel.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.PriceLabel.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.PriceLabel.ForeColor = System.Drawing.Color.Crimson
+        Me.PriceLabel.Location = New System.Drawing.Point(823, 1)
+        Me.PriceLabel.Name = "lblTime"
+        Me.PriceLabel.Size = New System.Drawing.Size(260, 18)
+        Me.PriceLabel.TabIndex = 70
+        Me.PriceLabel.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.PriceLabel.Visible = False
+        '
+        'UserTextBox
+        '
+        Me.UserTextBox.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.UserTextBox.Location = New System.Drawing.Point(0, 456)
+        Me.UserTextBox.Multiline = True
+        Me.UserTextBox.Name = "txtShowUrl"
+        Me.UserTextBox.ReadOnly = True
+        Me.UserTextBox.Size = New System.Drawing.Size(1287, 19)
+        Me.UserTextBox.TabIndex = 77
+        Me.UserTextBox.TabStop = False
+        Me.UserTextBox.Text = "url:"
+        '
+        'Browser
+        '
+        Me.Browser.Location = New System.Drawing.Point(182, -2)
+        Me.Browser.MinimumSize = New System.Drawing.Size(20, 20)
+        Me.Browser.Name = "WebBrowser2"
+        Me.Browser.Size = New System.Drawing.Size(26, 25)
+        Me.Browser.TabIndex = 8
+        Me.Browser.Visible = False
+        '
+        'ThirdButton
+        '
+        Me.ThirdButton.BackColor = System.Drawing.Color.MediumAquamarine
+        Me.ThirdButton.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.ThirdButton.ForeColor = System.Drawing.Color.Red
+        Me.ThirdButton.Location = New System.Drawing.Point(1021, 101)
+        Me.ThirdButton.Name = "Button3"
+        Me.ThirdButton.Size = New System.Drawing.Size(113, 24)
+        Me.ThirdButton.TabIndex = 82
+        Me.ThirdButton.TabStop = False
+        Me.ThirdButton.Text = "アドバイス"
+        Me.HintToolTip.SetToolTip(Me.ThirdButton, "マイ・オークションへ移動します")
+        Me.ThirdButton.UseVisualStyleBackColor = False
+        '
+        'AuctionForm
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScroll = True
+        Me.BackColor = System.Drawing.Color.LightSteelBlue
+        Me.ClientSize = New System.Drawing.Size(1287, 475)
+        Me.Controls.Add(Me.RunButton)
+        Me.Controls.Add(Me.OptionOneRadio)
+        Me.Controls.Add(Me.PriceLabel)
+        Me.Controls.Add(Me.NextButton)
+        Me.Controls.Add(Me.TimeLabel)
+        Me.Controls.Add(Me.OptionTwoRadio)
+        Me.Controls.Add(Me.ConfirmButton)
+        Me.Controls.Add(Me.CancelButton)
+        Me.Controls.Add(Me.OptionThreeRadio)
+        Me.Controls.Add(Me.LeftSplitter)
+        Me.Controls.Add(Me.SearchTextBox)
+        Me.Controls.Add(Me.StatusLabel)
+        Me.Controls.Add(Me.Browser)
+        Me.Controls.Add(Me.MainMenu)
+        Me.Controls.Add(Me.NoteTextBox)
+        Me.Controls.Add(Me.UserTextBox)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.MainMenuStrip = Me.MainMenu
+        Me.Name = "Form1"
+        Me.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.SizeGripStyle = System.Windows.Forms.SizeGripStyle.Show
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
+        Me.Text = "dallanor"
+        Me.MainMenu.ResumeLayout(False)
+        Me.MainMenu.PerformLayout()
+        Me.ToolbarPanel.ResumeLayout(False)
+        Me.ToolbarPanel.PerformLayout()
+        Me.GridPanel.ResumeLayout(False)
+        Me.FilterPanel.ResumeLayout(False)
+        Me.FilterPanel.PerformLayout()
+        Me.DetailPanel.ResumeLayout(False)
+        Me.FooterPanel.ResumeLayout(False)
+        Me.BodyPanel.ResumeLayout(False)
+        Me.SidePanel.ResumeLayout(False)
+        Me.SidePanel.PerformLayout()
+        Me.MainSplitter.Panel1.ResumeLayout(False)
+        Me.MainSplitter.Panel1.PerformLayout()
+        Me.MainSplitter.Panel2.ResumeLayout(False)
+        Me.MainSplitter.ResumeLayout(False)
+        Me.RightSplitter.Panel1.ResumeLayout(False)
+        Me.RightSplitter.Panel2.ResumeLayout(False)
+        Me.RightSplitter.ResumeLayout(False)
+        Me.ContentSplitter.Panel1.ResumeLayout(False)
+        Me.ContentSplitter.Panel2.ResumeLayout(False)
+        Me.ContentSplitter.ResumeLayout(False)
+        Me.OuterSplitter.Panel1.ResumeLayout(False)
+        Me.OuterSplitter.Panel2.ResumeLayout(False)
+        Me.OuterSplitter.ResumeLayout(False)
+        Me.TrayContextMenu.ResumeLayout(False)
+        Me.LeftSplitter.Panel1.ResumeLayout(False)
+        Me.LeftSplitter.Panel2.ResumeLayout(False)
+        Me.LeftSplitter.ResumeLayout(False)
+        Me.HeaderPanel.ResumeLayout(False)
+        Me.HeaderPanel.PerformLayout()
+        Me.StatusPanel.ResumeLayout(False)
+        Me.StatusPanel.PerformLayout()
+        Me.BottomPanel.ResumeLayout(False)
+        Me.BottomPanel.PerformLayout()
+        Me.FirstPanel.ResumeLayout(False)
+        Me.FirstPanel.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+    Friend WithEvents UpdateTimer As System.Windows.Forms.Timer
+    Friend WithEvents SearchTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents NoteTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents SubmitButton As System.Windows.Forms.Button
+    Friend WithEvents MainMenu As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SettingsMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReloadMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StealthModeMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExitMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents OpenMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ClearMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LogMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HintToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents RunButton As System.Windows.Forms.Button
+    Friend WithEvents ConfirmButton As System.Windows.Forms.Button
+    Friend WithEvents CancelButton As System.Windows.Forms.Button
+    Friend WithEvents NextButton As System.Windows.Forms.Button
+    Friend WithEvents LogComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents GetTimeButton As System.Windows.Forms.Button
+    Friend WithEvents CountDownTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents PcOffCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents RefreshButton2 As System.Windows.Forms.Button
+    Friend WithEvents LeftButton As System.Windows.Forms.Button
+    Friend WithEvents LoginButton As System.Windows.Forms.Button
+    Friend WithEvents RightButton As System.Windows.Forms.Button
+    Friend WithEvents FavoriteButton As System.Windows.Forms.Button
+    Friend WithEvents PageMoveButton As System.Windows.Forms.Button
+    Friend WithEvents IdSearchButton As System.Windows.Forms.Button
+    Friend WithEvents MyPageButton As System.Windows.Forms.Button
+    Friend WithEvents BackButton As System.Windows.Forms.Button
+    Friend WithEvents ApplyButton As System.Windows.Forms.Button
+    Friend WithEvents SaveButton As System.Windows.Forms.Button
+    Friend WithEvents ExecuteButton As System.Windows.Forms.Button
+    Friend WithEvents RememberCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents RefreshButton As System.Windows.Forms.Button
+    Friend WithEvents CloseButton As System.Windows.Forms.Button
+    Friend WithEvents ToolbarPanel As System.Windows.Forms.Panel
+    Friend WithEvents ErrorLabel As System.Windows.Forms.Label
+    Friend WithEvents GridPanel As System.Windows.Forms.Panel
+    Friend WithEvents FilterPanel As System.Windows.Forms.Panel
+    Friend WithEvents PriceTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents AutoBidCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents LogPanel As System.Windows.Forms.Panel
+    Friend WithEvents DetailPanel As System.Windows.Forms.Panel
+    Friend WithEvents BuyButton As System.Windows.Forms.Button
+    Friend WithEvents FooterPanel As System.Windows.Forms.Panel
+    Friend WithEvents BodyPanel As System.Windows.Forms.Panel
+    Friend WithEvents SidePanel As System.Windows.Forms.Panel
+    Friend WithEvents EmailTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents ItemPanel As System.Windows.Forms.Panel
+    Friend WithEvents EvaluateButton As System.Windows.Forms.Button
+    Friend WithEvents SellButton As System.Windows.Forms.Button
+    Friend WithEvents MyAuctionButton As System.Windows.Forms.Button
+    Friend WithEvents BoostCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents ResultTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents RightSplitter As System.Windows.Forms.SplitContainer
+    Friend WithEvents ContentSplitter As System.Windows.Forms.SplitContainer
+    Friend WithEvents DetailBrowser As System.Windows.Forms.WebBrowser
+    Friend WithEvents OuterSplitter As System.Windows.Forms.SplitContainer
+    Friend WithEvents ListBrowser As System.Windows.Forms.WebBrowser
+    Friend WithEvents SecondaryBrowser As System.Windows.Forms.WebBrowser
+    Friend WithEvents MainBrowser As System.Windows.Forms.WebBrowser
+    Friend WithEvents OptionOneRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents OptionTwoRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents OptionThreeRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents StopButton As System.Windows.Forms.Button
+    Friend WithEvents TrayContextMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents TrayMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StatusLabel As System.Windows.Forms.Label
+    Friend WithEvents PollTimer As System.Windows.Forms.Timer
+    Friend WithEvents CountdownTimer As System.Windows.Forms.Timer
+    Friend WithEvents LeftSplitter As System.Windows.Forms.SplitContainer
+    Friend WithEvents HeaderPanel As System.Windows.Forms.Panel
+    Friend WithEvents TimeLabel2 As System.Windows.Forms.Label
+    Friend WithEvents CommentTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents TitleLabel As System.Windows.Forms.Label
+    Friend WithEvents SubtitleLabel As System.Windows.Forms.Label
+    Friend WithEvents ItemLabel As System.Windows.Forms.Label
+    Friend WithEvents CountLabel As System.Windows.Forms.Label
+    Friend WithEvents OptionFourRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents StatusPanel As System.Windows.Forms.Panel
+    Friend WithEvents TwelfthLabel As System.Windows.Forms.Label
+    Friend WithEvents QuantityComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents HelpLabel As System.Windows.Forms.Label
+    Friend WithEvents AmountTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents NoticeLabel As System.Windows.Forms.Label
+    Friend WithEvents WarningLabel As System.Windows.Forms.Label
+    Friend WithEvents ExpiryLabel As System.Windows.Forms.Label
+    Friend WithEvents SellerLabel As System.Windows.Forms.Label
+    Friend WithEvents OptionFiveRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents TitleLabel2 As System.Windows.Forms.Label
+    Friend WithEvents BottomPanel As System.Windows.Forms.Panel
+    Friend WithEvents EleventhLabel As System.Windows.Forms.Label
+    Friend WithEvents ThirteenthLabel As System.Windows.Forms.Label
+    Friend WithEvents AuctionIdTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents UrlTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents OffRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents FirstPanel As System.Windows.Forms.Panel
+    Friend WithEvents DummyPassTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents DummyIdTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents ThirdLabel As System.Windows.Forms.Label
+    Friend WithEvents FourthLabel As System.Windows.Forms.Label
+    Friend WithEvents FourteenthLabel As System.Windows.Forms.Label
+    Friend WithEvents ResetButton As System.Windows.Forms.Button
+    Friend WithEvents TimeLabel As System.Windows.Forms.Label
+    Friend WithEvents PriceLabel As System.Windows.Forms.Label
+    Friend WithEvents UserTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Browser As System.Windows.Forms.WebBrowser
+    Friend WithEvents ThirdButton As System.Windows.Forms.Button
+End Class

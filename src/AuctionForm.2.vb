@@ -1,0 +1,856 @@
+Imports System.Web
+Imports System.Runtime.InteropServices
+Imports mshtml
+Imports System.Threading
+Partial Public Class AuctionForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents AuctionTimer As System.Windows.Forms.Timer
+    Friend WithEvents WebBrowser4 As System.Windows.Forms.WebBrowser
+
+#Region " 入札処理の前段階 "
+
+
+    Private Sub OnAutoBidClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.Click
+
+
+        ''ダイアログボックス
+        Dim dlgRet As Long
+        Dim Dl As Object
+        Dl = New BidDialog
+        ' This check and the empty-field check run before the arm/disarm branch, so disarming is
+        ' refused too while the URL field is not an auction page or a field is empty.
+        If UserTextBox.Text.IndexOf("yahoo.co.jp/jp/auction/") = -1 Then
+            Me.ExecuteButton.Enabled = False
+            Me.ResultTextBox.Text = Me.ResultTextBox.Text & "ここでは操作できません"
+            Exit Sub
+        End If
+        ''テキストボックス未入力チェック
+        If NoteTextBox.Text = "" Or SearchTextBox.Text = "" Or AmountTextBox.Text = "" Then
+            Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & "【セット出来ません必須項目】"
+            Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & "・ログインＩＤ"
+            Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & "・パスワード"
+            Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & "・自動ＭＡＸ金額"
+            Exit Sub
+        End If
+        '現在金額の取得対象チェック
+        Dim false_Start_Auction As Boolean
+        Dim Price As Integer = 0
+        false_Start_Auction = False
+        Dim Price_four As Object = ""
+        If Not AuctionUtil.IsResultShown Then
+            Do Until false_Start_Auction
+                Try
+                    ' SearchPage is one attempt counter shared by every retry loop in this file,
+                    ' so each loop resets it to 0 when it ends or the next loop would start
+                    ' part-used.
+                    AuctionUtil.SearchPage += 1
+                    ''現在の金額を変数化する
+                    AuctionUtil.LastError = ""
+                    ' If the minimum-bid phrase is missing, IndexOf gives -1, Substring gets a
+                    ' negative start and throws, and control goes to the retry path. The same
+                    ' happens when no "円" follows the current price.
+                    AuctionUtil.LastError = MainBrowser.Document.All(0).InnerText.ToString
+                    If AuctionUtil.LastError.IndexOf("残り時間： 終了") <> -1 Then
+                        ResultTextBox.Text = ResultTextBox.Text & vbCrLf & vbCrLf & "このオークションは終了しています"
+                        Exit Sub
+                    End If
+                    ''入札可能額の文字列より前の数値を取得
+                    Price = AuctionUtil.LastError.Substring(AuctionUtil.LastError.IndexOf(" 円以上の金額で入札できます") - 7, 7).Trim.Replace(",", "")
+                    ''現在の金額を変数化
+                    Price_four = AuctionUtil.LastError.Substring((AuctionUtil.LastError.IndexOf("現在の価格") + 8), 16).Trim
+                    Price_four = Price_four.Substring(0, Price_four.IndexOf("円"))
+
+                    ' Commas are stripped, so "12,000" is stored as 12000.
+                    AuctionUtil.WindowHeight = Price_four.Replace(",", "")
+
+
+                    false_Start_Auction = True
+                    AuctionUtil.SearchPage = 0
+                Catch ex As Exception
+                    ' After more than 40 failed reads, about four seconds of 100 ms waits, the
+                    ' loop gives up silently. Price keeps whatever was parsed before the failure,
+                    ' 0 if nothing, and 0 passes the minimum-bid check below.
+                    If AuctionUtil.SearchPage > 40 Then
+                        false_Start_Auction = True
+                        AuctionUtil.SearchPage = 0
+                    End If
+                    ' Sleeping and then pumping messages lets the browser finish loading on this
+                    ' UI thread; until it does, reading the document throws.
+                    Thread.Sleep(100)
+                    Application.DoEvents()
+                End Try
+            Loop
+            ''初回入札額チェック
+            If Price > Val(AmountTextBox.Text) Then
+                ' Val turns non-numeric text into 0, so a maximum that is not a number is rejected
+                ' here unless Price is also 0.
+                Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & "初回入札金額 " & Price & " 円を下回っています！"
+                Exit Sub
+            End If
+            ''確認ダイアログボックス表示
+            If AuctionUtil.ItemTag <> "" And AuctionUtil.IsAutoLogin = False And AuctionUtil.IsRegistered = False Then
+                ' The dialog's result is not read; only IsAutoLogin, checked after it closes, lets
+                ' setup continue.
+                Dl.ShowDialog()
+                If AuctionUtil.IsAutoLogin = False Then
+                    Exit Sub
+                End If
+            End If
+            ''オークション終了チェック
+            If CountDownTextBox.Text = "終了" Then
+                ResultTextBox.Text = ResultTextBox.Text & vbCrLf & "オークションは終了しています"
+                Exit Sub
+            End If
+            ''個数が複数なら１個で止めさせる
+            If AuctionUtil.LoginAttempts <> -1 And AuctionUtil.LoginAttempts > 1 Then
+                ' Only a warning; setup continues with a single-item bid.
+                MsgBox("自動入札は個数１個で固定の入札となります")
+            End If
+            ''高額入札チェック
+            If Val(AmountTextBox.Text) >= 10000 Then
+                ' Amounts of 10,000 or more need a Yes; No leaves before any state has changed.
+                dlgRet = 0
+
+                dlgRet = MsgBox("1万円以上の高額入札を開始します" & vbCrLf _
+                                       & "セットして宜しいですか？", MsgBoxStyle.YesNo, "確認")
+
+                Select Case dlgRet
+                    Case MsgBoxResult.Yes
+                    Case MsgBoxResult.No
+                        '何もしない
+                        Exit Sub
+                End Select
+            End If
+            '取得OK
+            AuctionUtil.IsResultShown = True
+            ' From here IsResultShown is True, so the next click of this button takes the disarm
+            ' branch.
+            AuctionUtil.IsExpired = False
+            Me.SaveButton.ForeColor = Color.Red
+            Me.SaveButton.Font = New System.Drawing.Font("ＭＳ ゴシック", 13, FontStyle.Bold)
+            Me.SaveButton.Text = "待機中..."
+            AuctionUtil.SearchQuery = UserTextBox.Text
+            ResultTextBox.Text = ""
+            SetControlsEnabled(False)
+
+            Dim FaStart_Auction As Boolean
+            FaStart_Auction = False
+            ' This loop has no attempt limit; it repeats until the item title element can be read.
+            Do Until FaStart_Auction
+                Try
+                    Me.ResultTextBox.Text = Me.ResultTextBox.Text & _
+                    "開始日時： " & Format(Date.Now, "MM/dd") & vbCrLf & _
+                    "予約価格： " & AmountTextBox.Text & "円" & vbCrLf & _
+                    "予約秒数： " & QuantityComboBox.Text & "秒前" & vbCrLf & vbCrLf & _
+                    "商品 : " & MainBrowser.Document.All(1).OuterText.ToString.Replace("- Yahoo!オークション", "") & vbCrLf
+                    FaStart_Auction = True
+                Catch ex As Exception
+                    Thread.Sleep(100)
+                    Application.DoEvents()
+                End Try
+            Loop
+            If AuctionUtil.IsFocused = True Then
+                MsgBox("即決価格が設定されています" & vbCrLf & "ご注意下さい")
+            End If
+
+
+            Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & GetTimestamp() & "【入札_セット完了！】" & vbCrLf
+
+
+            AuctionUtil.IsUpdating = False
+            Me.UpdateTimer.Enabled = True
+            Me.ExecuteButton.Enabled = True
+
+            Me.QuantityComboBox.Enabled = False
+            Me.AmountTextBox.Enabled = False
+            AuctionUtil.IsResultSaved = True
+
+            ' Arming clears IsUpgradeNotified, so SendNotification can mail again after it stopped
+            ' while disarmed.
+            AuctionUtil.IsUpgradeNotified = False
+            AuctionUtil.MinBids = 0
+
+            Me.PollTimer.Enabled = True
+
+            AuctionUtil.IsShareware = False
+            AuctionUtil.IsAutoRefresh = True
+            AuctionUtil.ErrorCode = 0
+
+            ' RetryCount is saved and restored around checking OptionThreeRadio so that whatever
+            ' runs when that radio changes cannot leave it altered.
+            Dim stk As Integer = AuctionUtil.RetryCount
+            Me.OptionThreeRadio.Checked = True
+            AuctionUtil.RetryCount = stk
+            If Me.AutoBidCheckBox.Checked = True Then
+                CheckStartingBid()
+            End If
+            If AuctionUtil.IsVisible = False Then
+                ' Disposed browsers cannot be used again, and disarming does not recreate them.
+                DetailBrowser.Dispose()
+                ListBrowser.Dispose()
+                SecondaryBrowser.Dispose()
+            End If
+            SubtitleLabel.Visible = True
+            ItemLabel.Visible = True
+            LogComboBox.Enabled = False
+
+
+            Me.MainBrowser.Document.Window.ScrollTo(0, 0)
+        Else
+
+            dlgRet = 0
+
+            dlgRet = MsgBox("自動入札を解除します" & vbCrLf _
+                                   & "宜しいですか？", MsgBoxStyle.YesNo, "確認")
+
+            Select Case dlgRet
+                Case MsgBoxResult.Yes
+                    AuctionUtil.IsResultShown = False
+                    AuctionUtil.IsExpired = False
+                    Me.SaveButton.ForeColor = Color.Black
+                    Me.SaveButton.Font = New System.Drawing.Font("ＭＳ ゴシック", 9, FontStyle.Bold)
+                    Me.SaveButton.Text = "自動入札開始"
+                    ResultTextBox.Text = ResultTextBox.Text & vbCrLf & GetTimestamp() & "【入札_解除 完了！】"
+
+                    Me.ExecuteButton.Enabled = False
+                    Me.QuantityComboBox.Enabled = True
+                    Me.AmountTextBox.Enabled = True
+
+                    AuctionUtil.IsShareware = False
+                    Me.PollTimer.Enabled = False
+                    AuctionUtil.HasSavedLogin = False
+                    AuctionUtil.IsResultSaved = False
+
+                    Me.OptionThreeRadio.Enabled = True
+                    Me.OptionTwoRadio.Enabled = True
+                    Me.OptionOneRadio.Enabled = True
+                    SubtitleLabel.Visible = False
+                    ItemLabel.Visible = False
+                    LogComboBox.Enabled = True
+                    SetControlsEnabled(True)
+
+                    ' The log is saved only outside debug mode; the log file list is refreshed
+                    ' either way.
+                    If AuctionUtil.IsDebugMode = False Then
+                        SaveAuctionLog()
+                    End If
+
+                    LoadLogFileList()
+
+                Case MsgBoxResult.No
+                    '何もしない
+                    Exit Sub
+            End Select
+        End If
+
+
+    End Sub
+
+
+#End Region
+
+
+#Region " 商品ページに移動し入札処理 "
+
+
+    Private Sub PlaceBid()
+
+        ' Both timers stay off during the bid because every DoEvents below pumps the message loop,
+        ' and a timer tick could otherwise start this routine again mid-bid. The exits that end
+        ' here turn them back on, except the one that hands over to HandleAutoBid.
+        Me.UpdateTimer.Enabled = False
+        Me.PollTimer.Enabled = False
+
+
+        Dim false_Start_Auction As Boolean
+        Dim targetPage As String = ""
+
+
+        ' IsExpired stays True while a bid is in progress and is set back to False before
+        ' returning.
+        AuctionUtil.IsExpired = True
+        Browser.Navigate(AuctionUtil.SearchQuery)
+
+        While Browser.ReadyState <> WebBrowserReadyState.Complete
+
+
+            Application.DoEvents()
+        End While
+
+
+        false_Start_Auction = False
+        Do Until false_Start_Auction
+            Try
+                targetPage = ""
+
+                targetPage = Browser.Document.All(0).InnerHtml.ToString
+                false_Start_Auction = True
+            Catch ex As Exception
+                Thread.Sleep(100)
+                Application.DoEvents()
+            End Try
+        Loop
+        ' The user's login ID followed by " / 評価：" is taken to mean the user is already the top
+        ' bidder; a page without it starts a bid round.
+        If targetPage.IndexOf(NoteTextBox.Text & " / 評価：") = -1 Then
+            ' IsSearchDone records that a bid round has started; the top-bidder message below is
+            ' shown only when it is set, and is cleared there.
+            AuctionUtil.IsSearchDone = True
+
+            '自動入札の場合、入札価格に達したかどうか確認する
+            If AuctionUtil.ResultCount = 0 Then
+
+                ' ResultCount is 0 for the first bid of a round; after a rebid it is above 0 and
+                ' the Else branch only keeps checking the result.
+                Dim False_Auc_Start As Boolean
+
+                Dim Price As Integer = 0
+                False_Auc_Start = False
+                Do Until False_Auc_Start
+                    Try
+                        AuctionUtil.SearchPage += 1
+                        AuctionUtil.LastError = ""
+                        ' Ten characters before the phrase are read here, enough for "9,999,999";
+                        ' the setup check reads only seven, enough for "999,999".
+                        AuctionUtil.LastError = Browser.Document.All(0).InnerText.ToString
+
+                        ''入札可能額の文字列より前の数値を取得
+                        Price = AuctionUtil.LastError.Substring(AuctionUtil.LastError.IndexOf(" 円以上の金額で入札できます") - 10, 10).Trim.Replace(",", "")
+
+                        False_Auc_Start = True
+                        AuctionUtil.SearchPage = 0
+                    Catch ex As Exception
+                        If AuctionUtil.SearchPage > 40 Then
+
+                            Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & GetTimestamp() & "エラー情報：0001"
+                            False_Auc_Start = True
+                            AuctionUtil.SearchPage = 0
+                        End If
+                        Thread.Sleep(100)
+                        Application.DoEvents()
+                    End Try
+                Loop
+
+
+                AuctionUtil.SearchQuery = UserTextBox.Text
+
+
+                ' The text is converted to a number for this comparison. With IsFreeVersion False
+                ' the higher price goes to HandleAutoBid; otherwise the page is only reloaded and
+                ' polling resumes.
+                If (Price > AmountTextBox.Text) Then
+                    If AuctionUtil.IsFreeVersion = False Then
+                        Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & GetTimestamp() & "入札可能額が【" & Price & "円】、" & vbCrLf & "予約価格の【" & AmountTextBox.Text & "円】を超えています"
+                        AuctionUtil.IsSilent = False
+                        HandleAutoBid(Price)
+                        Exit Sub
+                    Else
+                        ''価格の再取得を行う
+                        MainBrowser.Navigate(AuctionUtil.SearchQuery)
+                        Me.UpdateTimer.Enabled = True
+                        Me.PollTimer.Enabled = True
+                        AuctionUtil.IsExpired = False
+                        AuctionUtil.IsSilent = False
+
+                        Exit Sub
+                    End If
+                End If
+
+
+                ' 0 means the amount could not be read; 1 is written to the bid field instead and
+                ' the error is logged.
+                If Price = 0 Then
+                    Price = 1
+                    Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & "入札金額取得エラーです"
+                End If
+
+                '入札価格に達していない場合、入札処理を行う
+                If AuctionUtil.IsHidden = True Then
+                    ' With IsHidden set, the full maximum is bid instead of the minimum that was
+                    ' read.
+                    Price = AmountTextBox.Text
+                End If
+
+
+                ' The minimum was read from Browser, but the bid is entered and submitted on
+                ' MainBrowser's page.
+                Dim aucelement As HtmlElementCollection = MainBrowser.Document.All.GetElementsByName("Bid")
+                aucelement(0).SetAttribute("Value", Price)
+                ' The bid form is the second form when IsProductValid is False and the third when
+                ' it is True.
+                If Not AuctionUtil.IsProductValid Then
+                    MainBrowser.Document.Forms(1).InvokeMember("submit")
+                Else
+                    MainBrowser.Document.Forms(2).InvokeMember("submit")
+                End If
+
+                If Me.RememberCheckBox.Checked = False Then
+                    Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & vbCrLf & GetTimestamp() & "自動入札開始！" & vbCrLf
+                Else
+                    Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & vbCrLf & GetTimestamp() & "焦らし入札開始"
+                End If
+
+                ''入札されたかチェック
+                Dim nokori1 As String
+                Dim false_gakuri As Boolean
+                nokori1 = ""
+
+
+                false_gakuri = False
+                Do Until false_gakuri
+                    Try
+                        AuctionUtil.SearchPage += 1
+                        nokori1 = MainBrowser.Document.All(1).InnerHtml.ToString
+
+
+                        ' The bid is confirmed by submitting the first form once the
+                        ' guideline-consent text appears; until then the thrown exception reuses
+                        ' the retry path.
+                        If nokori1.IndexOf("ガイドラインに同意して、入札する") <> -1 Then
+                            MainBrowser.Document.Forms(0).InvokeMember("submit")
+                            false_gakuri = True
+                            AuctionUtil.SearchPage = 0
+                            If Me.RememberCheckBox.Checked = True Then
+                                Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & GetTimestamp() & Price & "円で入札しました"
+                                Continue Do
+                            End If
+                        Else
+                            Throw New Exception
+                        End If
+                    Catch ex As Exception
+                        ' After 40 failures error 0002 is logged and the result check still runs.
+                        If AuctionUtil.SearchPage > 40 Then
+
+                            Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & GetTimestamp() & "エラー情報：0002"
+                            false_gakuri = True
+                            AuctionUtil.SearchPage = 0
+                        End If
+                        Thread.Sleep(100)
+                        Application.DoEvents()
+                    End Try
+                Loop
+
+                ''買えたかどうかをチェック
+                Call CheckBidResult()
+
+            Else
+
+                ' IsPremium is set after each rebid and cleared when the user is top bidder or the
+                ' wait for a new amount times out, which ends this loop.
+                Do While AuctionUtil.IsPremium = True
+                    Call CheckBidResult()
+                Loop
+
+            End If
+
+            ' MaxRetries holds the last bid amount seen by WaitForBidChange; clearing it keeps a
+            ' new round from matching an old amount.
+            AuctionUtil.MaxRetries = 0
+        Else
+
+            If AuctionUtil.IsSearchDone = True Then
+                Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & vbCrLf & GetTimestamp() & "あなたが、最高入札者です。"
+                AuctionUtil.IsSilent = True
+                MainBrowser.Navigate(AuctionUtil.SearchQuery)
+                AuctionUtil.IsSearchDone = False
+                AuctionUtil.IsPremium = False
+                AuctionUtil.ResultCount = 0
+
+            End If
+
+            AuctionUtil.IsSilent = True
+        End If
+
+
+        Me.UpdateTimer.Enabled = True
+        Me.PollTimer.Enabled = True
+        AuctionUtil.IsExpired = False
+    End Sub
+
+
+#End Region
+
+
+#Region " 再入札処理 "
+
+
+    Private Sub ReadCurrentBid()
+        ''入札エレメント取得
+        AuctionUtil.TimeoutSeconds = 0
+        Dim aucelement As HtmlElementCollection = MainBrowser.Document.All.GetElementsByName("Bid")
+        AuctionUtil.TimeoutSeconds = aucelement(0).GetAttribute("Value").ToString
+
+    End Sub
+
+    ''' <summary>
+    ''' Polls the Bid field until its value differs from MaxRetries, the last amount bid.
+    ''' ElapsedSeconds counts polls, not seconds: 50 polls of 100 ms, about five seconds, end the
+    ''' wait and leave retrying to the timers.
+    ''' </summary>
+    Private Sub WaitForBidChange()
+        Dim false_one_start As Boolean
+        false_one_start = False
+
+        Do Until false_one_start
+            Try
+                AuctionUtil.TimeoutSeconds = 0
+                Dim aucelement As HtmlElementCollection = MainBrowser.Document.All.GetElementsByName("Bid")
+                ''クラス変数の入札額に連動するVALUEを変数化
+                If aucelement.Count Then
+                    AuctionUtil.TimeoutSeconds = aucelement(0).GetAttribute("Value").ToString
+                Else
+                    AuctionUtil.TimeoutSeconds = 0
+                End If
+
+                ''今の金額と最後の金額が同じなら一定時間待つ
+                If AuctionUtil.MaxRetries = AuctionUtil.TimeoutSeconds Then
+
+                    ' Indexing the first Bid element throws if it is gone; the outer Catch retries
+                    ' without resetting ElapsedSeconds, so the count carries on.
+                    Do Until AuctionUtil.MaxRetries <> AuctionUtil.TimeoutSeconds Or AuctionUtil.ElapsedSeconds >= 50
+                        Application.DoEvents()
+                        AuctionUtil.TimeoutSeconds = 0
+                        aucelement = MainBrowser.Document.All.GetElementsByName("Bid")
+                        ''クラス変数の入札額に連動するVALUEを変数化
+                        AuctionUtil.TimeoutSeconds = aucelement(0).GetAttribute("Value").ToString
+                        AuctionUtil.ElapsedSeconds += 1
+
+                        Thread.Sleep(100)
+
+                    Loop
+
+                End If
+
+                ''ある一定の時間が過ぎたら再レースループを抜ける
+                If AuctionUtil.ElapsedSeconds = 50 Then
+                    AuctionUtil.IsPremium = False
+                    Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & "再入札に失敗しました、設定時刻に再試行します。"
+                    MainBrowser.Navigate(AuctionUtil.SearchQuery)
+                    AuctionUtil.IsSilent = False
+
+                    Exit Sub
+                End If
+
+                ' Reset only after a change was seen, so the next wait starts its 50 polls from
+                ' zero.
+                AuctionUtil.ElapsedSeconds = 0
+
+
+                false_one_start = True
+
+            Catch ex As Exception
+                Thread.Sleep(100)
+                Application.DoEvents()
+            End Try
+        Loop
+        ''再入札
+        AuctionUtil.MaxRetries = AuctionUtil.TimeoutSeconds
+
+        false_one_start = False
+        Do Until false_one_start
+            Try
+                AuctionUtil.SearchPage += 1
+                AuctionUtil.SearchResult = ""
+                AuctionUtil.SearchResult = MainBrowser.Document.All(1).InnerText.ToString
+                false_one_start = True
+                AuctionUtil.SearchPage = 0
+            Catch ex As Exception
+                If AuctionUtil.SearchPage > 40 Then
+
+                    Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & GetTimestamp() & "エラー情報：0004"
+                    false_one_start = True
+                    AuctionUtil.SearchPage = 0
+                End If
+                Thread.Sleep(100)
+                Application.DoEvents()
+            End Try
+        Loop
+        ' If the page already names the user as top bidder, no rebid is made.
+        If AuctionUtil.SearchResult.IndexOf("最高額入札者") <> -1 Then
+            MainBrowser.Navigate(AuctionUtil.SearchQuery)
+            While MainBrowser.ReadyState <> WebBrowserReadyState.Complete
+
+                My.Application.DoEvents()
+            End While
+            AuctionUtil.IsSilent = True
+            Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & vbCrLf & GetTimestamp() & "あなたが現在の最高入札者です！"
+            AuctionUtil.ResultCount = 0
+            AuctionUtil.IsPremium = False
+            Me.ExecuteButton.Enabled = True
+            Exit Sub
+        End If
+        ' 0 means no Bid field was found, and nothing is submitted.
+        If Not AuctionUtil.TimeoutSeconds = 0 Then
+
+
+            ' The next required amount is above the maximum, so it is handed to HandleAutoBid
+            ' instead of being submitted.
+            If Not Val(AuctionUtil.TimeoutSeconds) = 0 And Val(AuctionUtil.TimeoutSeconds) > Val(AmountTextBox.Text) Then
+                AuctionUtil.IsSilent = False
+
+
+                HandleAutoBid(AuctionUtil.TimeoutSeconds)
+
+
+                Exit Sub
+            End If
+
+
+            ' With RememberCheckBox checked there is no immediate rebid: after a two-second pause,
+            ' which blocks the UI thread, the page is reloaded and bidding is left to the timers,
+            ' or to HandleAutoBid(-1) once the current price reaches the maximum.
+            If Me.RememberCheckBox.Checked = True Then
+                AuctionUtil.IsPremium = False
+
+                AuctionUtil.ResultCount = 0
+                System.Threading.Thread.Sleep(2000)
+                MainBrowser.Navigate(AuctionUtil.SearchQuery)
+
+
+                While MainBrowser.ReadyState <> WebBrowserReadyState.Complete
+
+                    My.Application.DoEvents()
+                End While
+
+                ReadRemainingTime()
+
+                If ReadCurrentPrice() >= Val(AmountTextBox.Text) Then
+                    HandleAutoBid(-1)
+                    Me.UpdateTimer.Enabled = True
+                    Me.PollTimer.Enabled = True
+                    Exit Sub
+                End If
+
+                AuctionUtil.IsExpired = False
+
+                Me.UpdateTimer.Enabled = True
+                Me.PollTimer.Enabled = True
+                Exit Sub
+            End If
+
+            false_one_start = False
+            Do Until false_one_start
+                Try
+                    AuctionUtil.SearchPage += 1
+                    ' Submitting the first form bids the amount the site already put in the Bid
+                    ' field, which is the amount logged below.
+                    MainBrowser.Document.Forms(0).InvokeMember("submit")
+                    AuctionUtil.IsExpired = False
+                    AuctionUtil.IsPremium = True
+                    false_one_start = True
+                    AuctionUtil.SearchPage = 0
+
+
+                    Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & GetTimestamp() & AuctionUtil.TimeoutSeconds & "円で入札しました"
+                Catch ex As Exception
+                    If AuctionUtil.SearchPage > 40 Then
+
+                        Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & GetTimestamp() & "エラー情報：0005"
+                        false_one_start = True
+                        AuctionUtil.SearchPage = 0
+                    End If
+                    Thread.Sleep(100)
+                    Application.DoEvents()
+                End Try
+            Loop
+
+            ' A nonzero ResultCount makes PlaceBid only check results on its next run, and
+            ' IsPremium keeps its check loop going.
+            AuctionUtil.ResultCount += 1
+            AuctionUtil.TimeoutSeconds = 0
+            AuctionUtil.IsPremium = True
+
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Reads the page after a bid. The script line "sbutton.form.appendChild (sbtn);" in the HTML
+    ''' is taken to mean the bid form is still offered, so the user was outbid and WaitForBidChange
+    ''' rebids.
+    ''' </summary>
+    Private Sub CheckBidResult()
+        Dim false_one_start As Boolean
+        false_one_start = False
+        Dim False_Nyuusatuchecker As Integer = 0
+        Do Until false_one_start
+            Try
+                AuctionUtil.SearchPage += 1
+                Do Until MainBrowser.ReadyState = WebBrowserReadyState.Complete
+                    Application.DoEvents()
+                Loop
+
+
+                AuctionUtil.SearchResult = ""
+                AuctionUtil.SearchResult = MainBrowser.Document.All(1).InnerHtml.ToString
+                false_one_start = True
+                AuctionUtil.SearchPage = 0
+            Catch ex As Exception
+                If AuctionUtil.SearchPage > 40 Then
+                    false_one_start = True
+                    AuctionUtil.SearchPage = 0
+                    Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & GetTimestamp() & "エラー情報：0008"
+                End If
+                Thread.Sleep(100)
+                Application.DoEvents()
+            End Try
+        Loop
+
+
+        ''取れない場合、ラストの金額に戻り再度入札
+
+        If AuctionUtil.SearchResult.IndexOf("sbutton.form.appendChild (sbtn);") <> -1 Then
+            Call WaitForBidChange()
+
+        Else
+
+
+            false_one_start = False
+            Do Until false_one_start
+                Try
+                    AuctionUtil.SearchPage += 1
+
+                    AuctionUtil.SearchResult = ""
+                    AuctionUtil.SearchResult = MainBrowser.Document.All(1).InnerText.ToString
+                    false_one_start = True
+                    AuctionUtil.SearchPage = 0
+                Catch ex As Exception
+                    If AuctionUtil.SearchPage > 40 Then
+                        false_one_start = True
+                        AuctionUtil.SearchPage = 0
+                        Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & GetTimestamp() & "エラー情報：0009"
+
+
+                    End If
+
+                    Thread.Sleep(100)
+                    Application.DoEvents()
+                End Try
+            Loop
+
+
+            If AuctionUtil.SearchResult.IndexOf("最高額入札者") <> -1 Then
+                MainBrowser.Navigate(AuctionUtil.SearchQuery)
+
+                While MainBrowser.ReadyState <> WebBrowserReadyState.Complete
+
+                    My.Application.DoEvents()
+                End While
+                AuctionUtil.IsSilent = True
+                Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & vbCrLf & GetTimestamp() + "あなたが現在の最高入札者です！"
+                AuctionUtil.ResultCount = 0
+                AuctionUtil.IsPremium = False
+                Me.ExecuteButton.Enabled = True
+                Me.UpdateTimer.Enabled = True
+                Me.PollTimer.Enabled = True
+                AuctionUtil.IsExpired = False
+                Exit Sub
+
+            End If
+
+
+            ' Not top bidder and no bid form: reload the item page and let the timers take over
+            ' with IsSilent False.
+            MainBrowser.Navigate(AuctionUtil.SearchQuery)
+
+            While MainBrowser.ReadyState <> WebBrowserReadyState.Complete
+
+                My.Application.DoEvents()
+            End While
+
+            Me.UpdateTimer.Enabled = True
+            Me.PollTimer.Enabled = True
+            AuctionUtil.IsExpired = False
+            AuctionUtil.IsSilent = False
+            Exit Sub
+
+        End If
+
+    End Sub
+
+#End Region
+
+
+#Region " メール送信 "
+
+
+    ''' <summary>
+    ''' The body is the whole result log as it stood on entry. OptionFiveRadio and OptionFourRadio
+    ''' pick different stored address sets, and the third recipient of the chosen set must not be
+    ''' empty.
+    ''' </summary>
+    Private Sub SendNotification()
+        Dim SendAddress01 As String = AuctionUtil.ItemDescription '送信元メールアドレス
+        Dim TextBox01 As String = Me.ResultTextBox.Text '本文
+
+        Dim SendAddress02 As String = ""
+        Dim ToAddress01 As String = ""
+        Dim ToAddress02 As String = ""
+        Dim ToAddress03 As String = ""
+        Dim PassWord As String = AuctionUtil.ItemStatus
+
+        If Me.OptionFiveRadio.Checked = True Then
+            SendAddress02 = AuctionUtil.ItemCondition
+            ToAddress01 = AuctionUtil.ItemShipping
+            ToAddress02 = AuctionUtil.ItemLocation
+            ToAddress03 = AuctionUtil.ItemImageUrl
+        End If
+
+        If Me.OptionFourRadio.Checked = True Then
+            SendAddress02 = AuctionUtil.ItemEndTime
+            ToAddress01 = AuctionUtil.ItemBidCount
+            ToAddress02 = AuctionUtil.ItemStartPrice
+            ToAddress03 = AuctionUtil.ItemBuyNowPrice
+        End If
+
+        If Me.OffRadioButton.Checked = True Then
+            Exit Sub
+        End If
+
+        If Me.OptionFourRadio.Checked = True Then
+            If AuctionUtil.ItemBuyNowPrice = "" Then
+                Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & vbCrLf & GetTimestamp() & "メール送信失敗、アドレス設定確認"
+                Exit Sub
+            End If
+        End If
+
+        If Me.OptionFiveRadio.Checked = True Then
+            If AuctionUtil.ItemImageUrl = "" Then
+                Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & vbCrLf & GetTimestamp() & "メール送信失敗、アドレス設定確認"
+                Exit Sub
+            End If
+        End If
+
+        ' While disarmed, mail is rationed: with MaxBids starting at 0, four mails go out before
+        ' IsUpgradeNotified blocks the rest. Arming clears the flag but not MaxBids, so after a
+        ' later disarm only one more goes out.
+        If Not AuctionUtil.IsResultShown Then
+            If AuctionUtil.IsUpgradeNotified = True Then
+                Exit Sub
+            Else
+                If AuctionUtil.MaxBids > 2 Then
+                    AuctionUtil.IsUpgradeNotified = True
+                Else
+                    AuctionUtil.MaxBids += 1
+                End If
+            End If
+        End If
+
+        ' "0" and "1" both send through SendMailViaSmtp, "2" through SendMailViaTkmp.
+        If AuctionUtil.BidAmountText = "1" Then
+            Me.SendMailViaSmtp(SendAddress01, TextBox01, SendAddress02, ToAddress01, ToAddress02, ToAddress03, PassWord)
+        ElseIf AuctionUtil.BidAmountText = "2" Then
+            Me.SendMailViaTkmp(SendAddress01, TextBox01, SendAddress02, ToAddress01, ToAddress02, ToAddress03, PassWord)
+        ElseIf AuctionUtil.BidAmountText = "0" Then
+            Me.SendMailViaSmtp(SendAddress01, TextBox01, SendAddress02, ToAddress01, ToAddress02, ToAddress03, PassWord)
+        End If
+
+        Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & vbCrLf & GetTimestamp() & "携帯へメールを送信しました"
+    End Sub
+
+
+#End Region
+
+
+End Class

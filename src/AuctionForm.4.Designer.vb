@@ -1,0 +1,4 @@
+Partial Class AuctionForm
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,792 @@
+Option Explicit On
+
+Imports System.IO
+
+Partial Public Class AuctionForm
+    Inherits System.Windows.Forms.Form
+
+
+    Private Sub OpenSokinLink(ByVal sender As System.Object, _
+                     ByVal e As System.EventArgs) Handles RemittanceLinkButton.Click
+
+
+        Dim Url As String = ""
+
+        Try
+            Dim Sta As Integer
+            Dim Ste As Integer
+
+
+            Dim UrlWeb As String = "http://support.example/gekisatu.html"
+            Dim WebC As New System.Net.WebClient
+            WebC.Encoding = System.Text.Encoding.GetEncoding(932)
+            Dim ReadWeb As String = WebC.DownloadString(UrlWeb)
+
+            WebC.Dispose()
+
+            Sta = 0
+
+            Sta = ReadWeb.IndexOf("Sokin_Url:") + 10
+
+            Ste = 0
+
+            Ste = ReadWeb.IndexOf("Sokin_Url_end", Sta)
+
+            If Sta <> -1 And Ste <> -1 Then
+                Url = ReadWeb.Substring(Sta, Ste - Sta).Trim
+                If Not (Url.StartsWith("http://", StringComparison.OrdinalIgnoreCase) OrElse Url.StartsWith("https://", StringComparison.OrdinalIgnoreCase)) Then
+                    Url = ""
+                End If
+            End If
+
+
+        Catch ex As Exception
+            Url = "http://shop.vector.co.jp/service/servlet/NCart.Add?ITEM_NO=SR309760&site=v"
+        End Try
+
+        Try
+            System.Diagnostics.Process.Start(Url)
+        Catch ex As Exception
+            MsgBox("インターネットへ接続してください")
+        End Try
+    End Sub
+    Private Sub LoadSettingsOnLoad(ByVal sender As System.Object, _
+                      ByVal e As System.EventArgs) Handles Me.Shown
+
+        Dim NowActive As Boolean = False
+
+        Try
+
+            If AuctionUtil.CookieText <> "" Then
+                Select Case AuctionUtil.ResponseText
+                    Case "-1"
+                        Me.WindowState = FormWindowState.Maximized
+                    Case "-2"
+                        Me.WindowState = FormWindowState.Maximized
+                    Case "-3"
+                        Me.Size = New Size(CInt(AuctionUtil.CookieText), CInt(AuctionUtil.ReferrerUrl))
+                End Select
+            End If
+
+
+            If AuctionUtil.ItemUrls(0) = "1" Then
+                OffRadioButton.Checked = True
+            ElseIf AuctionUtil.ItemUrls(0) = "2" Then
+                OptionFourRadio.Checked = True
+            ElseIf AuctionUtil.ItemUrls(0) = "3" Then
+                OptionFiveRadio.Checked = True
+            End If
+
+            If AuctionUtil.ItemUrls(1) = "True" Then
+                AutoBidCheckBox.Checked = True
+            Else
+                AutoBidCheckBox.Checked = False
+            End If
+
+            If AuctionUtil.ItemUrls(2) = "True" Then
+                PcOffCheckBox.Checked = True
+            Else
+                PcOffCheckBox.Checked = False
+            End If
+
+            If AuctionUtil.ItemUrls(3) = "True" Then
+                RememberCheckBox.Checked = True
+            Else
+                RememberCheckBox.Checked = False
+            End If
+
+            QuantityComboBox.Text = AuctionUtil.ItemUrls(4)
+            UrlTextBox.Text = AuctionUtil.ItemUrls(5)
+            AuctionIdTextBox.Text = AuctionUtil.ItemUrls(6)
+
+            If AuctionUtil.IsCancelled = True Then
+                If AuctionUtil.ItemUrls(7) <> "" Then
+                    MainBrowser.Navigate(AuctionUtil.ItemUrls(7))
+                End If
+            End If
+
+            Dim path As String = Directory.GetCurrentDirectory
+            Dim fname As String = path & "\LOG_FILE"
+            Dim w As Integer = 0
+
+            If (System.IO.Directory.Exists(fname)) Then
+                Dim ALL_FILE As Object = GetFilesSortedByWriteTime(fname)
+                w = UBound(ALL_FILE)
+                Dim MYSTR(w) As String
+                For i As Integer = 0 To ALL_FILE.Length - 1
+                    MYSTR(w) = ALL_FILE(i).name
+                    w = w - 1
+                Next i
+                LogComboBox.DataSource = MYSTR
+            End If
+
+
+            If AuctionUtil.IsCancelled = True Then
+                If AuctionUtil.ItemUrls(7) <> "" Then
+                    If AuctionUtil.ItemUrls(7).IndexOf("auctions.yahoo.co.jp/jp/auction/") = -1 Then
+                        NowActive = True
+                    End If
+                End If
+            End If
+
+
+            If AuctionUtil.IsVisible = True And NowActive = False Then
+
+                Select Case AuctionUtil.ItemNames(5)
+                    Case 0
+                        OptionThreeRadio.Checked = True
+                        MainSplitter.Panel1Collapsed = False
+                        RightSplitter.Panel1Collapsed = True
+                        ContentSplitter.Panel1Collapsed = True
+                        MainSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(0))
+                        RightSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(2))
+                        ContentSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(3))
+                        OuterSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(4))
+                    Case 1
+                        OptionTwoRadio.Checked = True
+                        MainSplitter.Panel1Collapsed = False
+                        RightSplitter.Panel1Collapsed = False
+                        ContentSplitter.Panel1Collapsed = False
+                        AuctionUtil.TopOffset = 1
+                        AuctionUtil.RetryCount = 1
+                        MainSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(0))
+                        RightSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(2))
+                        ContentSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(3))
+                        OuterSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(4))
+                    Case 2
+                        OptionOneRadio.Checked = True
+                        MainSplitter.Panel1Collapsed = True
+                        RightSplitter.Panel1Collapsed = False
+                        ContentSplitter.Panel1Collapsed = False
+                        AuctionUtil.TopOffset = 2
+                        AuctionUtil.RetryCount = 2
+                        MainSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(0))
+                        RightSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(2))
+                        ContentSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(3))
+                        OuterSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(4))
+                End Select
+
+            Else
+
+                MainSplitter.Panel1Collapsed = False
+                RightSplitter.Panel1Collapsed = True
+                ContentSplitter.Panel1Collapsed = True
+
+                MainSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(0))
+                RightSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(2))
+                ContentSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(3))
+                OuterSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(4))
+
+            End If
+
+
+            TitleLabel.Text += "-【FREE版】- "
+            MainBrowser.ImeMode = ImeMode.Hiragana
+
+        Catch ex As Exception
+            Beep()
+            Me.WindowState = FormWindowState.Maximized
+        End Try
+
+        Try
+            If Val(AuctionUtil.DefaultBidText) <> 0 Then
+                If AuctionUtil.DefaultFontSize > Val(AuctionUtil.DefaultBidText) Then
+                    Dim newChild As SettingsForm = New SettingsForm
+                    newChild.Opacity = 0
+                    newChild.Show()
+                    newChild.SaveSettings()
+                    MsgBox("バージョンアップが正常に完了しました")
+                    Dim c As Object = New AboutBox()
+                    c.ShowDialog()
+                End If
+            End If
+        Catch ex As Exception
+
+        End Try
+
+    End Sub
+    Private Sub LoadLogFileList()
+
+        Try
+
+            Dim path As String = Directory.GetCurrentDirectory
+            Dim fname As String = path & "\LOG_FILE"
+            Dim w As Integer = 0
+
+            If (System.IO.Directory.Exists(fname)) Then
+                Dim ALL_FILE As Object = GetFilesSortedByWriteTime(fname)
+                w = UBound(ALL_FILE)
+                Dim MYSTR(w) As String
+                For i As Integer = 0 To ALL_FILE.Length - 1
+                    MYSTR(w) = ALL_FILE(i).name
+                    w = w - 1
+                Next i
+                LogComboBox.DataSource = MYSTR
+            End If
+
+
+        Catch ex As Exception
+
+        End Try
+
+    End Sub
+    Private Sub ShowLogFileContent(ByVal sender As System.Object, _
+                      ByVal e As System.EventArgs) Handles LogComboBox.SelectedIndexChanged
+
+        Dim g As String = System.IO.Directory.GetCurrentDirectory
+        Dim MyDirectory As String = g & "\LOG_FILE"
+        Dim MyList As String = g & "\LOG_FILE\"
+        Dim sr As IO.StreamReader = Nothing
+
+        Try
+
+            If IO.File.Exists(MyList & LogComboBox.Text) Then
+
+                sr = New IO.StreamReader(MyList & LogComboBox.Text, System.Text.Encoding.Default)
+                ResultTextBox.Text = sr.ReadToEnd()
+                sr.Close()
+            End If
+
+        Catch ex As Exception
+            Beep()
+            If sr IsNot Nothing Then
+                sr.Close()
+            End If
+        End Try
+
+    End Sub
+    Private Sub DefaultDelayIfBlank(ByVal sender As System.Object, _
+                    ByVal e As System.EventArgs) Handles QuantityComboBox.Leave
+
+        If QuantityComboBox.Text.Trim = "" Then
+            QuantityComboBox.Text = CStr(60)
+        End If
+
+    End Sub
+    Private Sub ResetPanelLayout(ByVal sender As System.Object,
+                      ByVal e As System.EventArgs) Handles OptionThreeRadio.CheckedChanged
+        Try
+
+            If AuctionUtil.IsVisible = True Then
+
+                AuctionUtil.TopOffset = 0
+                AuctionUtil.RetryCount = 0
+
+                If LeftSplitter.Panel1Collapsed = True Then
+                    MainSplitter.Panel1Collapsed = True
+                    RightSplitter.Panel1Collapsed = True
+                    ContentSplitter.Panel1Collapsed = True
+                Else
+                    MainSplitter.Panel1Collapsed = False
+                    RightSplitter.Panel1Collapsed = True
+                    ContentSplitter.Panel1Collapsed = True
+                End If
+            End If
+        Catch ex As Exception
+
+        End Try
+
+    End Sub
+    Private Sub SwitchToLayoutOne(ByVal sender As System.Object, _
+                                      ByVal e As System.EventArgs) Handles OptionTwoRadio.Click
+        Try
+            If AuctionUtil.IsVisible = True Then
+
+                If AuctionUtil.IsLocked = True Then
+                    If AuctionUtil.IsChecked = False Then
+                        AuctionUtil.Footer = FindLinkByKind("HYOUKA")
+                        AuctionUtil.Header = FindLinkByKind("SONOTA_AUC")
+                        AuctionUtil.Title = FindLinkByKind("SHITUMON")
+                        AuctionUtil.IsChecked = True
+                    End If
+
+                    MainSplitter.Panel1Collapsed = False
+                    RightSplitter.Panel1Collapsed = False
+                    ContentSplitter.Panel1Collapsed = False
+                    AuctionUtil.TopOffset = 1
+                    AuctionUtil.RetryCount = 1
+
+                    Try
+                        MainSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(0))
+                        RightSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(2))
+                        ContentSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(3))
+                    Catch ex As Exception
+                    End Try
+
+                    If AuctionUtil.Footer <> "" Then
+                        DetailBrowser.Navigate(AuctionUtil.Footer)
+                        Do While (DetailBrowser.ReadyState <> WebBrowserReadyState.Complete)
+                            My.Application.DoEvents()
+                        Loop
+                        Web_2_ReadHizuke(DetailBrowser, "")
+                    End If
+
+                    If AuctionUtil.Header <> "" Then
+                        ListBrowser.Navigate(AuctionUtil.Header)
+                        Do While (ListBrowser.ReadyState <> WebBrowserReadyState.Complete)
+                            My.Application.DoEvents()
+                        Loop
+                        ListBrowser.Document.Window.ScrollTo(0, 310)
+                    End If
+
+                    Try
+                        Dim Pag_text1 As String = ""
+                        Pag_text1 = MainBrowser.Document.All.Item(0).InnerText.ToString
+
+                        If Pag_text1.IndexOf("出品者への質問 （") <> -1 Then
+
+                            If AuctionUtil.Title <> "" Then
+                                SecondaryBrowser.Navigate(AuctionUtil.Title)
+                                Do While (SecondaryBrowser.ReadyState <> WebBrowserReadyState.Complete)
+                                    My.Application.DoEvents()
+                                Loop
+                                Web_2_ReadHizuke(SecondaryBrowser, "")
+                            End If
+                            OuterSplitter.Panel2Collapsed = False
+                        Else
+
+                            OuterSplitter.Panel2Collapsed = True
+
+                        End If
+                    Catch ex As Exception
+
+                    End Try
+
+                Else
+                    MsgBox("開催中のオークション画面で選択できます")
+                    OptionThreeRadio.Checked = True
+
+                End If
+
+            End If
+
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub SwitchToLayoutTwo(ByVal sender As System.Object, _
+                                  ByVal e As System.EventArgs) Handles OptionOneRadio.Click
+        Try
+            If AuctionUtil.IsVisible = True Then
+                If AuctionUtil.IsLocked = True Then
+
+                    If AuctionUtil.IsChecked = False Then
+                        AuctionUtil.Footer = FindLinkByKind("HYOUKA")
+                        AuctionUtil.Header = FindLinkByKind("SONOTA_AUC")
+                        AuctionUtil.Title = FindLinkByKind("SHITUMON")
+                        AuctionUtil.IsChecked = True
+                    End If
+
+                    MainSplitter.Panel1Collapsed = True
+                    RightSplitter.Panel1Collapsed = False
+                    ContentSplitter.Panel1Collapsed = False
+                    AuctionUtil.TopOffset = 2
+                    AuctionUtil.RetryCount = 2
+
+                    Try
+                        MainSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(0))
+                        RightSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(2))
+                        ContentSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(3))
+                    Catch ex As Exception
+                    End Try
+
+                    If AuctionUtil.Footer <> "" Then
+                        DetailBrowser.Navigate(AuctionUtil.Footer)
+                        Do While (DetailBrowser.ReadyState <> WebBrowserReadyState.Complete)
+                            My.Application.DoEvents()
+                        Loop
+                        Web_2_ReadHizuke(DetailBrowser, "")
+                    End If
+
+                    If AuctionUtil.Header <> "" Then
+                        ListBrowser.Navigate(AuctionUtil.Header)
+                        Do While (ListBrowser.ReadyState <> WebBrowserReadyState.Complete)
+                            My.Application.DoEvents()
+                        Loop
+                        ListBrowser.Document.Window.ScrollTo(0, 310)
+                    End If
+
+                    Try
+                        Dim Pag_text1 As String = ""
+                        Pag_text1 = MainBrowser.Document.All.Item(0).InnerText.ToString
+
+                        If Pag_text1.IndexOf("出品者への質問 （") <> -1 Then
+
+                            If AuctionUtil.Title <> "" Then
+                                SecondaryBrowser.Navigate(AuctionUtil.Title)
+                                Do While (SecondaryBrowser.ReadyState <> WebBrowserReadyState.Complete)
+                                    My.Application.DoEvents()
+                                Loop
+                                Web_2_ReadHizuke(SecondaryBrowser, "")
+                            End If
+                            OuterSplitter.Panel2Collapsed = False
+                        Else
+                            OuterSplitter.Panel2Collapsed = True
+                        End If
+                    Catch ex As Exception
+
+                    End Try
+
+                Else
+                    MsgBox("開催中のオークション画面で選択できます")
+                    OptionThreeRadio.Checked = True
+
+
+                End If
+            End If
+
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub HandleMainBrowserNavigating(ByVal sender As System.Object, _
+                                    ByVal e As System.Windows.Forms.WebBrowserNavigatingEventArgs) Handles DetailBrowser.Navigating
+        If AuctionUtil.IsVisible = True Then
+            If DetailBrowser.StatusText <> "" And DetailBrowser.StatusText <> "ページが表示されました" And DetailBrowser.StatusText <> "完了" Then
+                If AuctionUtil.IsTrialReminderShown = True Then
+                    MainBrowser.Navigate(e.Url)
+                End If
+                e.Cancel = True
+            End If
+        End If
+    End Sub
+    Private Sub HandleSubBrowserNavigating(ByVal sender As System.Object, _
+                            ByVal e As System.Windows.Forms.WebBrowserNavigatingEventArgs) Handles ListBrowser.Navigating
+
+        If AuctionUtil.IsVisible = True Then
+
+            If ListBrowser.StatusText <> "" And ListBrowser.StatusText <> "ページが表示されました" And ListBrowser.StatusText <> "完了" Then
+
+                If AuctionUtil.IsMinimized = False Then
+
+                    If AuctionUtil.IsSyncing = True Then
+                        MainBrowser.Navigate(e.Url)
+
+                        Try
+                            Do While (MainBrowser.ReadyState <> WebBrowserReadyState.Complete)
+                                My.Application.DoEvents()
+                            Loop
+
+                            AuctionUtil.Title = FindLinkByKind("SHITUMON")
+
+                            Dim Now_Text1 As String = ""
+                            Now_Text1 = MainBrowser.Document.All.Item(0).InnerText.ToString
+                            If Now_Text1.IndexOf("出品者への質問 （") <> -1 Then
+
+                                If AuctionUtil.Title <> "" Then
+                                    SecondaryBrowser.Navigate(AuctionUtil.Title)
+                                    Do While (SecondaryBrowser.ReadyState <> WebBrowserReadyState.Complete)
+                                        My.Application.DoEvents()
+                                    Loop
+                                    SecondaryBrowser.Document.Window.ScrollTo(0, 810)
+                                End If
+                                OuterSplitter.Panel2Collapsed = False
+                            Else
+                                OuterSplitter.Panel2Collapsed = True
+                            End If
+
+                        Catch ex As Exception
+
+                        End Try
+                    End If
+                    e.Cancel = True
+                End If
+            End If
+            AuctionUtil.IsMinimized = False
+        End If
+    End Sub
+
+    Private Sub HandleThirdBrowserNavigating(ByVal sender As System.Object,
+                   ByVal e As System.Windows.Forms.WebBrowserNavigatingEventArgs) Handles SecondaryBrowser.Navigating
+
+        If AuctionUtil.IsVisible = True Then
+
+            If SecondaryBrowser.StatusText <> "" And SecondaryBrowser.StatusText <> "ページが表示されました" And SecondaryBrowser.StatusText <> "完了" Then
+
+                If AuctionUtil.IsSaved = True Then
+                    MainBrowser.Navigate(e.Url)
+                End If
+                e.Cancel = True
+            End If
+
+        End If
+    End Sub
+    Private Sub HandlePreviewKeyDown(ByVal sender As System.Object,
+                             ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles MainBrowser.PreviewKeyDown
+    End Sub
+
+    Private Sub ConfirmAndRestart(ByVal sender As System.Object,
+                       ByVal e As System.EventArgs) Handles RestartMenuItem.Click
+        Dim MyResult As DialogResult
+        Dim Update_L As String
+        Dim Start_Cnf As ProcessStartInfo
+        Dim Cc_F As Long = 0
+
+
+        If AuctionUtil.IsResultShown = True Then
+            MyResult = MessageBox.Show("自動入札セット中です" & vbCrLf & "終了しますか？", "終了確認", MessageBoxButtons.YesNo)
+            If MyResult = Windows.Forms.DialogResult.No Then
+                Exit Sub
+            End If
+
+            If AuctionUtil.IsDebugMode = False Then
+                SaveAuctionLog()
+            End If
+
+            SaveStartInfo()
+
+        End If
+
+        SaveStartInfo()
+
+        Update_L = CurDir() & "\GekiUpdate.exe"
+        Start_Cnf = New ProcessStartInfo
+
+        If System.IO.File.Exists(Update_L) = True Then
+            Start_Cnf.FileName = Update_L
+            Start_Cnf.Arguments = "Re_start"
+            Process.Start(Start_Cnf)
+            End
+        Else
+            MsgBox("「dallanor」を再起動できません")
+        End If
+
+
+    End Sub
+
+    Private Sub ShowWonAuctionsWindow(ByVal sender As System.Object,
+                                      ByVal e As System.EventArgs) Handles WinnerInfoMenuItem.Click
+        Dim pg As String = ""
+
+        If AuctionUtil.IsDefaultEnabled = True Then
+            AuctionUtil.ShowStartupForm()
+            Exit Sub
+        End If
+
+        Dim newChild As Object = New TradeContactForm
+        Dim HWN As String
+
+        HWN = "http://closeduser.auctions.yahoo.co.jp/jp/show/mystatus?select=won"
+
+
+        Try
+            Dim inim As Integer = UserTextBox.Text.IndexOf("leavefeedback")
+            Dim inil As Integer = UserTextBox.Text.IndexOf("#message")
+
+
+            If AuctionUtil.IsLoggedIn = True Then
+                If AuctionUtil.IsTrialMode = False Then
+
+                    pg = InputBox("パスワードを入力して下さい", "認証フォーム", "", 200, 100)
+
+                    If pg = AuctionUtil.ItemOwner Then
+                        AuctionUtil.IsTrialMode = True
+
+                        If AuctionUtil.IsConfirmed = False Then
+                            newChild.Show()
+                            AuctionUtil.IsConfirmed = True
+                            If inim = inil Then
+                                MainBrowser.Navigate(HWN)
+                            End If
+                        End If
+                        Exit Sub
+                    End If
+                Else
+                    If AuctionUtil.IsConfirmed = False Then
+                        newChild.Show()
+                        AuctionUtil.IsConfirmed = True
+                        If inim = inil Then
+                            MainBrowser.Navigate(HWN)
+                        End If
+                    End If
+                    Exit Sub
+                End If
+                Exit Sub
+            End If
+
+            If AuctionUtil.IsConfirmed = False Then
+                newChild.Show()
+                AuctionUtil.IsConfirmed = True
+                If inim = inil Then
+                    MainBrowser.Navigate(HWN)
+                End If
+            End If
+
+        Catch ex As Exception
+
+        End Try
+
+
+    End Sub
+
+    Private Sub TrackNavigationTarget(ByVal sender As System.Object, _
+                        ByVal e As System.Windows.Forms.WebBrowserNavigatingEventArgs) Handles MainBrowser.Navigating
+
+        AuctionUtil.IsMinimized = True
+
+        If AuctionUtil.WindowWidth <> -1 Then
+            If AuctionUtil.Summary <> AuctionUtil.SearchQuery And AuctionUtil.SearchQuery <> "" Then
+                AuctionUtil.Summary = AuctionUtil.SearchQuery
+            End If
+        End If
+
+    End Sub
+
+    Private Sub EnterStealthMode(ByVal sender As System.Object, _
+                  ByVal e As System.EventArgs) Handles StealthBidMenuItem.Click
+
+        If AuctionUtil.IsDefaultEnabled = True Then
+            AuctionUtil.ShowStartupForm()
+            Exit Sub
+        End If
+
+        Dim Cnf As DialogResult = MessageBox.Show("このモードは現在入札予約中の「dallanor」をバックグラウンドで実行します。" & vbCrLf & vbCrLf & _
+                                           "入札予約をしていることを""内緒""にしたい場合などに使用します。" & vbCrLf & vbCrLf & _
+                                           "ただし、一度セットすると、オークションが終了するまで、" & vbCrLf & _
+                                           "入札予約を取り消すことも、内容を修正することも出来ません。" & vbCrLf & vbCrLf & _
+                                           "どうしても、予約を取り消したい時は、" & vbCrLf & vbCrLf & _
+                                           "「windowsのタスクマネージャー」を開き「dallanor.exe」" & vbCrLf & _
+                                           "プロセスを強制終了することが可能です。" & vbCrLf & vbCrLf & _
+                                           "ステルスモードへ移行しますか？", "確認", MessageBoxButtons.YesNo)
+
+        If Cnf = DialogResult.No Then
+            Exit Sub
+        Else
+
+
+            If AuctionUtil.IsResultSaved = True Then
+                AuctionUtil.IsPaused = True
+                Me.WindowState = FormWindowState.Minimized
+                Me.Visible = False
+            Else
+                MsgBox("自動入札予約が開始されていません", , "情報")
+            End If
+
+        End If
+
+
+    End Sub
+
+    Private Sub ResetAesOnStealthRequest(ByVal sender As System.Object, _
+                 ByVal e As System.EventArgs) Handles RememberOptionMenuItem.Click
+
+        If AuctionUtil.IsDefaultEnabled = True Then
+            AuctionUtil.ShowStartupForm()
+            RememberCheckBox.Checked = False
+            Exit Sub
+        Else
+
+
+        End If
+
+
+    End Sub
+
+    Private Sub ToggleNoticeOption(ByVal sender As System.Object,
+                     ByVal e As System.EventArgs) Handles AutoBidToggleMenuItem.Click
+
+        If OffRadioButton.Checked = False Then
+            If AutoBidCheckBox.Checked = False Then
+                AutoBidCheckBox.Checked = True
+            Else
+                AutoBidCheckBox.Checked = False
+            End If
+        Else
+
+        End If
+
+
+    End Sub
+
+    Private Sub ResetAfvOnStealthRequest(ByVal sender As System.Object, _
+                 ByVal e As System.EventArgs) Handles PcOffOptionMenuItem.Click
+
+        If AuctionUtil.IsDefaultEnabled = True Then
+            AuctionUtil.ShowStartupForm()
+            PcOffCheckBox.Checked = False
+            Exit Sub
+        Else
+
+        End If
+
+    End Sub
+
+    Private Sub ResetAesOnStealthRequestAlt(ByVal sender As System.Object, _
+                 ByVal e As System.EventArgs) Handles RememberCheckBox.Click
+
+        If AuctionUtil.IsDefaultEnabled = True Then
+            AuctionUtil.ShowStartupForm()
+            RememberCheckBox.Checked = False
+            Exit Sub
+        Else
+
+        End If
+
+    End Sub
+
+    Private Sub ResetAfvOnStealthRequestAlt(ByVal sender As System.Object,
+                    ByVal e As System.EventArgs) Handles PcOffCheckBox.Click
+
+        If AuctionUtil.IsDefaultEnabled = True Then
+            AuctionUtil.ShowStartupForm()
+            PcOffCheckBox.Checked = False
+            Exit Sub
+        Else
+
+        End If
+
+    End Sub
+    Private Sub ClearStealthRequestA(ByVal sender As System.Object,
+                  ByVal e As System.EventArgs) Handles VersionUpMenuItem.Click
+
+        If AuctionUtil.IsDefaultEnabled = True Then
+            AuctionUtil.ShowStartupForm()
+            Exit Sub
+        Else
+
+        End If
+    End Sub
+
+    Private Sub ClearStealthRequestB(ByVal sender As System.Object,
+                 ByVal e As System.EventArgs) Handles ContractMenuItem.Click
+
+        If AuctionUtil.IsDefaultEnabled = True Then
+            AuctionUtil.ShowStartupForm()
+            Exit Sub
+        Else
+
+        End If
+
+    End Sub
+    Private Sub NavigateToMyStatus(ByVal sender As System.Object,
+                  ByVal e As System.EventArgs) Handles MyStatusMenuItem.Click
+
+        MainBrowser.Navigate("http://user.auctions.yahoo.co.jp/jp/show/mystatus")
+
+    End Sub
+
+    Private Sub ResetAghOnStealthRequest(ByVal sender As System.Object,
+                 ByVal e As System.EventArgs) Handles BoostCheckBox.Click
+
+        If AuctionUtil.IsDefaultEnabled = True Then
+            AuctionUtil.ShowStartupForm()
+            BoostCheckBox.Checked = False
+            Exit Sub
+        Else
+
+        End If
+
+    End Sub
+
+    Private Sub StartStealthAuctionMode(ByVal sender As System.Object, _
+                      ByVal e As System.EventArgs) Handles AutoTimeMenuItem.Click
+        If AuctionUtil.IsDefaultEnabled = True Then
+            AuctionUtil.ShowReminderForm()
+            Exit Sub
+        End If
+
+
+    End Sub
+
+
+End Class

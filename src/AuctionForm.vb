@@ -1,0 +1,865 @@
+Imports System.Threading
+Imports System.Web
+Imports Microsoft.Win32
+Imports System.Diagnostics
+Imports System.Media
+Imports SHDocVw
+Imports System.Drawing.Imaging
+
+Partial Public Class AuctionForm
+    Inherits System.Windows.Forms.Form
+
+    Private Sub UpdateAuctionStatus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpdateTimer.Tick
+        Try
+            If AuctionUtil.SelectedIndex <> -1 Then
+                AuctionUtil.ErrorCode = AuctionUtil.ErrorCode + 1 '表示カウンターが加算されます。
+                If AuctionUtil.ErrorCode >= 600 And AuctionUtil.IsExpired = False And AuctionUtil.IsResultSaved Then
+                    MainBrowser.Refresh()
+                    If AuctionUtil.SelectedIndex > 30 Then
+                        AuctionUtil.ErrorCode = 0
+                        '***************************************************************
+                        'unitテキストの金額以上で範囲内の場合は最後の乱数秒数で入札する
+                        If AuctionUtil.SelectedIndex >= Val(QuantityComboBox.Text) And AuctionUtil.SelectedIndex <= Val(QuantityComboBox.Text) + 300 Then
+                            If AuctionUtil.IsAutoBidEnabled = True Then
+                                AuctionUtil.CheckGuestLogin()
+                            End If
+                        End If
+
+                        If AuctionUtil.SelectedIndex >= Val(QuantityComboBox.Text) And AuctionUtil.SelectedIndex <= Val(QuantityComboBox.Text) + 300 Then
+                            If AuctionUtil.IsAutoBidEnabled = False And AuctionUtil.IsUpdating = False Then
+                                AuctionUtil.IsUpdating = True
+                                AuctionUtil.CheckGuestLogin()
+                            End If
+                        End If
+
+                        CheckAutoBid()
+
+                        If AuctionUtil.IsUpgraded And AutoBidCheckBox.Checked And AuctionUtil.IsResultShown = True And AuctionUtil.SelectedIndex > 30 Then
+                            Auction_Finally_Time()
+                        End If
+                    End If
+                End If
+            End If
+
+            If AuctionUtil.SelectedIndex = 0 And AuctionUtil.IsExpired = False Then
+
+                CountDownTextBox.Text = "終了確認中"
+                Application.DoEvents()
+
+                WaitForPageLoad()
+                SleepWithButtonsLocked(6000)
+
+                ReadRemainingTime()
+
+                If AuctionUtil.SelectedIndex = -1 Then
+                    AuctionUtil.IsResultShown = False
+                End If
+
+                MainBrowser.Refresh()
+                AuctionUtil.IsSilent = False
+
+                If AuctionUtil.SelectedIndex = 0 Or AuctionUtil.SelectedIndex = -1 Then
+                    AuctionUtil.Note = "終了"
+                    CountDownTextBox.Text = AuctionUtil.Note
+                    CommentTextBox.Text = ""
+                    AuctionUtil.SelectedIndex = -1
+
+                    If AuctionUtil.IsResultSaved And (AuctionUtil.SelectedIndex = 0 Or AuctionUtil.SelectedIndex = -1) Then
+
+                        MainBrowser.AllowNavigation = True
+                        SleepWithButtonsLocked(5000)
+
+                        If AuctionUtil.SearchQuery <> "" Then
+                            MainBrowser.Navigate(AuctionUtil.SearchQuery)
+                        Else
+                            MainBrowser.Navigate(UserTextBox.Text)
+                        End If
+
+                        '*******************************************************************************************
+                        'ページが読み込み完了するまで待つ
+                        Dim html As String = ""
+                        Dim retry_flag As Boolean = False
+                        While retry_flag = False
+                            Try
+                                html = ""
+                                html = MainBrowser.Document.All(0).InnerHtml.ToString
+                                retry_flag = True
+                            Catch ex As Exception
+                                Thread.Sleep(100)
+                                Application.DoEvents()
+                            End Try
+                        End While
+                        '*******************************************************************************************
+
+                        If html.IndexOf(NoteTextBox.Text + " / 評価：") <> -1 Then
+                            ResultTextBox.Text = ResultTextBox.Text & vbNewLine & vbNewLine & GetTimestamp() & "【あなたが落札しました！】"
+                        Else
+                            ResultTextBox.Text = ResultTextBox.Text & vbNewLine & vbNewLine & GetTimestamp() & "【落札できませんでした】"
+                        End If
+                        ResultTextBox.Text = ResultTextBox.Text & vbNewLine & vbNewLine & GetTimestamp() & "★終値は" & ReadCurrentPrice() & "円です★"
+
+                        If PcOffCheckBox.Checked And AuctionUtil.SearchQuery <> "" Then
+                            ResultTextBox.Text = ResultTextBox.Text & vbNewLine & vbNewLine & GetTimestamp() & "ＰＣをシャットダウン実行"
+                        End If
+
+                        SendNotification()
+
+                        ResetAutoBidState(1)
+
+                        SaveStartInfo()
+
+                        If AuctionUtil.IsDebugMode = False Then SaveAuctionLog()
+
+                        LoadLogFileList()
+
+                        'DoEvents
+                        Application.DoEvents()
+
+                        If AuctionUtil.IsAutoBidEnabled = True Then LogOutOfYahoo()
+
+                        If PcOffCheckBox.Checked = False AndAlso AuctionUtil.IsPaused Then
+                            End
+                        End If
+
+                        ShutdownComputer()
+
+                    End If
+                End If
+
+
+            End If
+
+            If AuctionUtil.SelectedIndex <> 0 Then UpdateCurrentUrl()
+
+            AuctionUtil.WindowWidth = AuctionUtil.LoginUserName.IndexOf("auctions.yahoo.co.jp/jp/auction/")
+            If AuctionUtil.WindowWidth <> -1 And AuctionUtil.Summary <> AuctionUtil.LoginUserName And AuctionUtil.LoginUserName <> "" Then
+                CountDownTextBox.Text = ""
+                AuctionUtil.IsRestartPending = False
+                AuctionUtil.Summary = AuctionUtil.LoginUserName
+            End If
+
+            If CountDownTextBox.Text = "" AndAlso AuctionUtil.WindowWidth <> -1 Then
+
+                '自動入札情報が入ってるならリターン
+                If AuctionUtil.LoginUserName.IndexOf(_ignoredUrlPart) <> -1 Then Exit Sub
+
+                If AuctionUtil.IsRestartPending = False Then
+
+                    AuctionUtil.IsLocked = True
+                    AuctionUtil.IsChecked = False
+                    Dim timeinfo As String = ""
+                    Dim retry_flag As Boolean = False
+                    While retry_flag = False
+
+                        Try
+
+                            AuctionUtil.SearchPage = AuctionUtil.SearchPage + 1
+
+                            timeinfo = MainBrowser.Document.All(0).InnerText.ToString
+
+                            Me.Text = "dallanor  /  商品 : " & MainBrowser.Document.All(1).OuterText.ToString.Replace("- Yahoo!オークション", "")
+                            StatusLabel.Text = " 終了日時：" & timeinfo.Substring(timeinfo.IndexOf("終了日時") + 5, 16).Trim
+
+                            If timeinfo.IndexOf("残り時間： 終了") <> -1 Then
+                                GetTimeButton.Enabled = False
+                                SaveButton.Enabled = False
+                                AuctionUtil.IsRestartPending = True
+                                Exit Sub
+                            Else
+                                GetTimeButton.Enabled = True
+                                SaveButton.Enabled = True
+                                retry_flag = True
+                                AuctionUtil.SearchPage = 0
+                                Continue While
+                            End If
+
+                        Catch ex As Exception
+                            If AuctionUtil.SearchPage > 20 Then
+                                ResultTextBox.Text = ResultTextBox.Text & vbNewLine & vbNewLine & GetTimestamp() & "エラー情報：0100"
+                                AuctionUtil.IsRestartPending = True
+                                retry_flag = True
+                                AuctionUtil.SearchPage = 0
+                            End If
+                            Thread.Sleep(100)
+                            Application.DoEvents()
+                            Continue While
+                        Finally
+
+                        End Try
+
+                    End While
+
+                    'ページが読み込み完了するまで待つ
+                    Dim allinfo As String = ""
+                    Dim retry_flag2 As Boolean = False
+                    While retry_flag2 = False
+                        Try
+                            allinfo = MainBrowser.Document.All(0).InnerText.ToString
+                            retry_flag2 = True
+                        Catch ex As Exception
+                            Thread.Sleep(100)
+                            Application.DoEvents()
+                        End Try
+                    End While
+                    '*******************************************************************************************
+                    '支払い方法と場所
+                    If AuctionUtil.IsResultSaved = False Then
+                        ResultTextBox.Text = "【支払い方法】" & vbNewLine & vbNewLine
+                        If allinfo.IndexOf("ゆうちょ") <> -1 Then ResultTextBox.Text = ResultTextBox.Text & "◎ゆうちょ銀行" & vbNewLine
+                        If allinfo.IndexOf("郵貯") <> -1 Then ResultTextBox.Text = ResultTextBox.Text & "◎ゆうちょ銀行" & vbNewLine
+                        If allinfo.IndexOf("Yahoo!かんたん決済") <> -1 Then ResultTextBox.Text = ResultTextBox.Text & "◎Yahoo!かんたん決済" & vbNewLine
+                        If allinfo.IndexOf("クレジットカード決済") <> -1 Then ResultTextBox.Text = ResultTextBox.Text & "・クレジットカード決済" & vbNewLine
+                        If allinfo.IndexOf("銀行ネット決済") <> -1 Then ResultTextBox.Text = ResultTextBox.Text & "・銀行ネット決済" & vbNewLine
+                        If allinfo.IndexOf("銀行振込") <> -1 Then ResultTextBox.Text = ResultTextBox.Text & "・銀行振込" & vbNewLine
+                        If allinfo.IndexOf("イーバンク") <> -1 Then ResultTextBox.Text = ResultTextBox.Text & "・イーバンク銀行" & vbNewLine
+                        ResultTextBox.Text = ResultTextBox.Text & vbNewLine
+                        ResultTextBox.Text = ResultTextBox.Text & "【発送元】" & vbNewLine
+                        If allinfo.IndexOf("商品発送元地域") <> -1 Then ResultTextBox.Text = ResultTextBox.Text & "・" & allinfo.Substring(allinfo.IndexOf("商品発送元地域") + 8, 10).Trim & vbNewLine
+                        ResultTextBox.Text = ResultTextBox.Text & vbNewLine
+                        ResultTextBox.Text = ResultTextBox.Text & "【発送方法】" & vbNewLine
+                        If allinfo.IndexOf("配送方法－") <> -1 Then
+                            ResultTextBox.Text = ResultTextBox.Text & "・不明" & vbNewLine
+                        Else
+                            ResultTextBox.Text = ResultTextBox.Text & "◎" & allinfo.Substring(allinfo.IndexOf("配送方法") + 4, 11).Trim & vbNewLine
+                        End If
+
+                        ResultTextBox.Text = ResultTextBox.Text & vbNewLine
+                        ResultTextBox.Text = ResultTextBox.Text & "【送料負担】" & vbNewLine
+                        If allinfo.IndexOf("送料負担落札者") <> -1 Then
+                            ResultTextBox.Text = ResultTextBox.Text & "・落札者" & vbNewLine
+                        Else
+                            ResultTextBox.Text = ResultTextBox.Text & "◎出品者" & vbNewLine
+                        End If
+                        ResultTextBox.Text = ResultTextBox.Text & vbNewLine
+                        ResultTextBox.Text = ResultTextBox.Text & "【自動延長】" & vbNewLine
+                        If allinfo.IndexOf("自動延長： あり") <> -1 Then
+                            ResultTextBox.Text = ResultTextBox.Text & "・あり" & vbNewLine
+                            AuctionUtil.IsHidden = False
+                        Else
+                            AuctionUtil.IsHidden = True
+                            RememberCheckBox.Checked = False
+                            ResultTextBox.Text = ResultTextBox.Text & "◎なし" & vbNewLine
+                        End If
+                        ResultTextBox.Text = ResultTextBox.Text & vbNewLine
+                        ResultTextBox.Text = ResultTextBox.Text & "【即決】" & vbNewLine
+                        If Mid(allinfo, allinfo.IndexOf("即決価格" & vbNewLine) + 8, 20).IndexOf("円") <> -1 Then
+                            ResultTextBox.Text = ResultTextBox.Text & "◎あり" & vbNewLine
+                            AuctionUtil.IsFocused = True
+                        Else
+                            ResultTextBox.Text = ResultTextBox.Text & "・なし" & vbNewLine
+                            AuctionUtil.IsFocused = False
+                        End If
+
+                        If ReadMinimumBid() > -1 Then
+                            AmountTextBox.Text = ReadMinimumBid()
+                        End If
+
+
+                        If MainBrowser.Document.Body.InnerText.IndexOf("オークションストア") = -1 Then
+                            AuctionUtil.IsProductValid = False
+                        Else
+                            AuctionUtil.IsProductValid = True
+                        End If
+
+                        Try
+                            If allinfo.IndexOf("個数") <> -1 Then AuctionUtil.LoginAttempts = allinfo.Substring(allinfo.IndexOf("個数") + 5, 4).Trim & vbNewLine
+                        Catch ex As Exception
+                            AuctionUtil.LoginAttempts = -1
+                        End Try
+
+                        '**********************************************************************************************
+                        '質問欄の記述
+                        '質問一覧
+                        If AuctionUtil.IsVisible = True Then
+                            If OptionTwoRadio.Checked Or OptionOneRadio.Checked Then
+                                AuctionUtil.Footer = FindLinkByKind("HYOUKA")
+                                AuctionUtil.Header = FindLinkByKind("SONOTA_AUC")
+                                AuctionUtil.Title = FindLinkByKind("SHITUMON")
+                            End If
+                        End If
+                        '**********************************************************************************************
+
+                    End If
+
+                    AuctionUtil.IsRestartPending = True
+
+                    If allinfo.IndexOf("ゲスト さん") = -1 Then
+                        AuctionUtil.RefreshInterval = 0
+
+                        AuctionUtil.Caption = GetItemId()
+                        ReadRemainingTime()
+
+                        UpdateTimer.Enabled = True
+
+
+                        '**********************************************************************************************
+                        '質問欄の記述
+                        If AuctionUtil.IsVisible = True Then
+                            If AuctionUtil.TopOffset <> 0 Then
+                                '質問一覧
+                                If AuctionUtil.Footer <> "" Then
+                                    DetailBrowser.Navigate(AuctionUtil.Footer)
+                                    While DetailBrowser.ReadyState <> WebBrowserReadyState.Complete
+                                        My.Application.DoEvents()
+                                    End While
+                                    Web_Login_Form(DetailBrowser, "")
+                                End If
+                                If AuctionUtil.Header <> "" Then
+                                    ListBrowser.Navigate(AuctionUtil.Header)
+                                    While ListBrowser.ReadyState <> WebBrowserReadyState.Complete
+                                        My.Application.DoEvents()
+                                    End While
+                                    ListBrowser.Document.Window.ScrollTo(0, 310)
+                                End If
+
+                                Dim myhtmlq As String = ""
+                                myhtmlq = MainBrowser.Document.All(0).InnerText.ToString
+
+                                '出品者への質問があった場合実行
+                                If myhtmlq.IndexOf("出品者への質問 （") <> -1 Then
+                                    If AuctionUtil.Title <> "" Then
+                                        SecondaryBrowser.Navigate(AuctionUtil.Title)
+                                        While SecondaryBrowser.ReadyState <> WebBrowserReadyState.Complete
+                                            My.Application.DoEvents()
+                                        End While
+
+                                        Web_Login_Form(SecondaryBrowser, "")
+                                    End If
+
+                                    OuterSplitter.Panel2Collapsed = False
+                                Else
+                                    OuterSplitter.Panel2Collapsed = True
+
+                                End If
+
+                            End If
+
+                        End If
+                        '**********************************************************************************************
+
+                    Else
+                        AuctionUtil.RefreshInterval = 1
+                    End If
+
+                End If
+            End If
+
+
+
+            If AuctionUtil.SelectedIndex > 0 And AuctionUtil.IsFirstRun = True Then
+                AuctionUtil.Note = AuctionUtil.UserPassword & "時間_" & AuctionUtil.SessionCookie & "分_" & AuctionUtil.SessionToken & "秒"
+                If AuctionUtil.UserId > 0 Then
+                    AuctionUtil.Note = AuctionUtil.UserId & "日+ " & AuctionUtil.Note
+                    CountDownTextBox.Text = AuctionUtil.Note
+                    CommentTextBox.Text = AuctionUtil.SelectedIndex & "秒"
+                    PriceLabel.Text = "残り：" & AuctionUtil.Note
+                Else
+                    CountDownTextBox.Text = AuctionUtil.Note
+                    CommentTextBox.Text = AuctionUtil.SelectedIndex & "秒"
+                    PriceLabel.Text = "残り：" & AuctionUtil.Note
+                End If
+            End If
+
+            If AuctionUtil.WindowWidth = -1 Then
+                AuctionUtil.SelectedIndex = -1
+                AuctionUtil.ErrorCode = 0
+                GetTimeButton.Enabled = False
+                SaveButton.Enabled = False
+
+                CountDownTextBox.Text = ""
+                CommentTextBox.Text = ""
+                StatusLabel.Text = ""
+                PriceLabel.Text = ""
+
+                Me.Text = "dallanor"
+
+                AuctionUtil.Caption = ""
+
+                If AuctionUtil.IsRestartPending = True And AuctionUtil.IsResultShown = False Then
+                    ResultTextBox.Text = ""
+                    AuctionUtil.IsResultSaved = False
+                    AmountTextBox.Text = ""
+                    AuctionUtil.HasSavedLogin = False
+                    TimeLabel.Text = ""
+                End If
+
+                AuctionUtil.IsRestartPending = False
+
+                If ResultTextBox.Text.Trim = "" Then ResultTextBox.Text = vbNewLine & "開催中のオークションページへ移動すると自動入札予約が可能になります"
+
+                AuctionUtil.IsLocked = False
+
+            Else
+
+                If AuctionUtil.RefreshInterval = 0 Then
+                    SaveButton.Enabled = True
+
+                ElseIf AuctionUtil.RefreshInterval = 1 Then
+                    SaveButton.Enabled = False
+                    AuctionUtil.RefreshInterval = AuctionUtil.RefreshInterval + 1 '2
+                    Dim result_login As Long = 0
+                    result_login = MsgBox("ログインされていません" & vbCrLf & "今すぐログインしますか？", MsgBoxStyle.YesNo, "確認")
+                    Select Case result_login
+                        Case MsgBoxResult.Yes
+                            LoginButton.PerformClick()
+                        Case MsgBoxResult.No
+                            'なにもしない
+                    End Select
+                End If
+
+            End If
+
+
+            If AuctionUtil.SelectedIndex < 600 Then
+                CountDownTextBox.ForeColor = Color.Red
+                PriceLabel.ForeColor = Color.Red
+            Else
+                CountDownTextBox.ForeColor = Color.Blue
+                PriceLabel.ForeColor = Color.Blue
+            End If
+
+            Try
+                TimeLabel2.Text = System.DateTime.Today.ToString("MM月dd日(ddd)") & vbNewLine & DateTime.Now.ToString("HH:mm:ss")
+            Catch ex As Exception
+
+            End Try
+
+            If AuctionUtil.IsShareware = True And AuctionUtil.IsResultShown = True And AuctionUtil.IsExpired = False Then
+                ExecuteButton.Enabled = False
+                MainBrowser.AllowNavigation = True
+                PlaceBid()
+
+                AuctionUtil.IsShareware = False
+
+                'ページが読み込み完了するまで待つ
+                While MainBrowser.ReadyState <> WebBrowserReadyState.Complete
+                    My.Application.DoEvents()
+                End While
+
+                If AuctionUtil.IsNotifyEnabled = False Then MainBrowser.AllowNavigation = False
+
+                ExecuteButton.Enabled = True
+            End If
+
+
+            If AuctionUtil.IsResultShown = True And AuctionUtil.IsHidden = False And Val(QuantityComboBox.Text) + 10 = AuctionUtil.SelectedIndex And AuctionUtil.IsResultShown = True And AuctionUtil.IsExpired = False Then
+                '10秒前に再取得
+                MainBrowser.AllowNavigation = True
+                ReadRemainingTime()
+                MainBrowser.Navigate(AuctionUtil.SearchQuery)
+            End If
+
+
+            If AuctionUtil.SelectedIndex > 0 And AuctionUtil.IsExpired = False And AuctionUtil.IsResultShown = True Then
+                If CDbl(QuantityComboBox.Text) + 1 = AuctionUtil.SelectedIndex Then
+                    '前に再取得
+                    MainBrowser.AllowNavigation = True
+                    PlaceBid()
+                    'ページが読み込み完了するまで待つ
+                    While MainBrowser.ReadyState <> WebBrowserReadyState.Complete
+                        My.Application.DoEvents()
+                    End While
+                    If AuctionUtil.IsNotifyEnabled = False Then MainBrowser.AllowNavigation = False
+                End If
+            End If
+
+            '前に再取得
+            If AuctionUtil.SelectedIndex > 0 And AuctionUtil.IsExpired = False And AuctionUtil.IsResultShown = True Then
+                If AuctionUtil.IsPremium = True And AuctionUtil.ResultCount <> 0 Then
+                    MainBrowser.AllowNavigation = True
+                    PlaceBid()
+                    'ページが読み込み完了するまで待つ
+                    While MainBrowser.ReadyState <> WebBrowserReadyState.Complete
+                        My.Application.DoEvents()
+                    End While
+                    If AuctionUtil.IsNotifyEnabled = False Then MainBrowser.AllowNavigation = False
+                End If
+            End If
+
+        Catch ex As Exception
+            AuctionUtil.SearchCount = AuctionUtil.SearchCount + 1
+            If AuctionUtil.SearchCount > 5 Then
+                AuctionUtil.IsAutoRefresh = False
+            Else
+                AuctionUtil.IsAutoRefresh = True
+                AuctionUtil.IsSilent = False
+            End If
+
+            AuctionUtil.IsExpired = False
+
+            UpdateTimer.Enabled = True
+            '再接続の場合
+            PollTimer.Enabled = True
+            CountdownTimer.Enabled = True
+            MainBrowser.Navigate(AuctionUtil.SearchQuery)
+            ReadRemainingTime()
+            ResultTextBox.Text = ResultTextBox.Text & vbNewLine & GetTimestamp() & "エラー情報：9999" & vbNewLine & "[" & AuctionUtil.SelectedIndex & "]"
+        End Try
+    End Sub
+
+    Private Sub OnFirstBrowserNavigated(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserNavigatedEventArgs) Handles DetailBrowser.Navigated
+        AuctionUtil.IsTrialReminderShown = False
+    End Sub
+
+    Private Sub OnFirstBrowserDocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles DetailBrowser.DocumentCompleted
+        AuctionUtil.IsTrialReminderShown = True
+    End Sub
+
+    Private Sub OnSecondBrowserNavigated(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserNavigatedEventArgs) Handles ListBrowser.Navigated
+        AuctionUtil.IsSyncing = False
+    End Sub
+
+    Private Sub OnSecondBrowserDocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles ListBrowser.DocumentCompleted
+        AuctionUtil.IsSyncing = True
+    End Sub
+
+    Private Sub OnThirdBrowserNavigated(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserNavigatedEventArgs) Handles SecondaryBrowser.Navigated
+        AuctionUtil.IsSaved = False
+    End Sub
+
+    Private Sub OnThirdBrowserDocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles SecondaryBrowser.DocumentCompleted
+        AuctionUtil.IsSaved = True
+    End Sub
+
+    Private Sub OnFourthBrowserNavigated(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserNavigatedEventArgs) Handles MainBrowser.Navigated
+        AuctionUtil.IsLoaded = False
+    End Sub
+
+    Private Sub OnFourthBrowserDocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles MainBrowser.DocumentCompleted
+        AuctionUtil.IsLoaded = True
+    End Sub
+
+    Public Sub SleepWithButtonsLocked(ByVal milliseconds As Integer)
+        If AuctionUtil.IsWarned = True Then Exit Sub
+        AuctionUtil.IsWarned = True
+
+        CountdownTimer.Enabled = False
+        PollTimer.Enabled = False
+
+        Thread.Sleep(milliseconds)
+
+        CountdownTimer.Enabled = True
+        If AuctionUtil.IsResultShown = True Then
+            PollTimer.Enabled = True
+        Else
+            PollTimer.Enabled = False
+        End If
+
+        AuctionUtil.IsWarned = False
+    End Sub
+
+    Private Sub WaitForPageLoad()
+        If AuctionUtil.CachedFlagA = True Then Exit Sub
+        AuctionUtil.CachedFlagA = True
+
+        Dim wait_count As Integer = 0
+        CountdownTimer.Enabled = False
+        PollTimer.Enabled = False
+
+        'ページが読み込み完了するまで待つ
+        While AuctionUtil.IsLoaded = False And wait_count < 50
+            wait_count = wait_count + 1
+            Application.DoEvents()
+            Thread.Sleep(10)
+        End While
+
+        CountdownTimer.Enabled = True
+        If AuctionUtil.IsResultShown = True Then
+            PollTimer.Enabled = True
+        Else
+            PollTimer.Enabled = False
+        End If
+
+        AuctionUtil.CachedFlagA = False
+    End Sub
+
+    Private Sub WaitForPageLoadSilently()
+        If AuctionUtil.CachedFlagB = True Then Exit Sub
+        AuctionUtil.CachedFlagB = True
+
+        Dim wait_count As Integer = 0
+
+        'ページが読み込み完了するまで待つ
+        While AuctionUtil.IsLoaded = False And wait_count < 500
+            wait_count = wait_count + 1
+            Application.DoEvents()
+            Thread.Sleep(10)
+        End While
+
+        AuctionUtil.CachedFlagB = False
+    End Sub
+
+    '********************************************************************************************************
+    '商品検索
+    Private Sub SubmitAuctionSearch(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchSubmitButton.Click
+
+        MainBrowser.Navigate("http://auctions.yahoo.co.jp/jp/show/searchoptions?catid=0")
+
+        'ページが読み込み完了するまで待つ
+        While MainBrowser.ReadyState <> WebBrowserReadyState.Complete
+            My.Application.DoEvents()
+        End While
+
+        Dim item As HtmlElementCollection = MainBrowser.Document.All.GetElementsByName("searchAuction")
+        item(0).SetAttribute("VALUE", AuctionIdTextBox.Text)
+
+        MainBrowser.Document.Forms(1).InvokeMember("submit")
+
+    End Sub
+
+    '商品検索ジャンプ
+    Private Sub NavigateToEnteredUrl(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JumpButton.Click
+        MainBrowser.Navigate(UrlTextBox.Text)
+    End Sub
+
+    Private Sub OnDocumentCompletedNoOp(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs)
+
+    End Sub
+
+    '********************************************************************************************************
+
+    'ログアウト
+    Private Sub LogOutOfYahoo()
+        Dim old_url As String = ""
+        Try
+            old_url = AuctionUtil.LoginUserName
+
+            Browser.Navigate("http://login.yahoo.co.jp/config/login?.lg=jp&.intl=jp&logout=1&.src=auc&.done=http://auctions.yahoo.co.jp/jp")
+            'ページが読み込み完了するまで待つ
+            While Browser.ReadyState <> WebBrowserReadyState.Complete
+                My.Application.DoEvents()
+            End While
+
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    'ログイン
+    Private Sub LogInToYahoo(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoginButton.Click
+        Dim old_url As String = ""
+        Dim input_url As String = ""
+        Try
+
+            '*************************************************
+            '入力されたパスワードとIDが一致すれば処理続行
+            Dim AuctionLoginOld As Object = New BidDialog
+            If AuctionUtil.ItemTag <> "" And AuctionUtil.IsAutoLogin = False And AuctionUtil.IsRegistered = False Then
+                AuctionLoginOld.ShowDialog()
+                If AuctionUtil.IsAutoLogin = False Then Exit Sub
+            End If
+            '*************************************************
+
+            input_url = UrlTextBox.Text
+            old_url = AuctionUtil.LoginUserName
+
+            Browser.Navigate("http://login.yahoo.co.jp/config/login?.lg=jp&.intl=jp&logout=1&.src=auc&.done=http://auctions.yahoo.co.jp/jp")
+
+            'Yahooオークションのページが読み込み完了するまで待つ
+            While Browser.ReadyState <> WebBrowserReadyState.Complete
+                My.Application.DoEvents()
+            End While
+            Browser.Navigate("https://login.yahoo.co.jp/config/login?.lg=jp&.intl=jp&.src=auc&.done=http://auctions.yahoo.co.jp/jp")
+
+            'ログインページが読み込み完了するまで待つ
+            While Browser.ReadyState <> WebBrowserReadyState.Complete
+                My.Application.DoEvents()
+            End While
+
+            Dim item As HtmlElementCollection = Browser.Document.All.GetElementsByName("login")
+            item(0).SetAttribute("VALUE", NoteTextBox.Text)
+            item = Browser.Document.All.GetElementsByName("passwd")
+            item(0).SetAttribute("VALUE", SearchTextBox.Text)
+            item = Browser.Document.All.GetElementsByName(".persistent")
+            item(0).SetAttribute("checked", "true")
+            Browser.Document.Forms(0).InvokeMember("submit")
+
+            SleepWithButtonsLocked(1500)
+
+            'クッキーをセットするため一旦更新する
+            MainBrowser.Refresh()
+
+            'マイオークション最後に移動
+            MainBrowser.Navigate("http://user.auctions.yahoo.co.jp/jp/show/mystatus")
+
+            'ページが読み込み完了するまで待つ
+            While MainBrowser.ReadyState <> WebBrowserReadyState.Complete
+                My.Application.DoEvents()
+            End While
+
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub ReadRemainingTime()
+        Dim url As Object = MainBrowser.Url
+        Dim url_addr As String = url.ToString
+        Dim browser As Integer
+        Dim search_result As Integer = 0
+
+        browser = 0
+        search_result = 0
+        Dim result As String = ""
+        Dim result_flag As Boolean = False
+
+        Try
+
+            Dim html_search As String = url_addr.IndexOf(".")
+            If html_search = 13 Then
+                browser = 38
+            ElseIf html_search = 12 Then
+                browser = 37
+            ElseIf html_search = 11 Then
+                browser = 36
+            End If
+
+            result = ""
+            result = DownloadPage(url_addr.Substring(0, browser) & "show/countdown?aID=" & AuctionUtil.Caption)
+
+            search_result = result.IndexOf("var timeLeft =", 0)
+            result = result.Substring(search_result, 22)
+            result = result.Substring(15, 7)
+            AuctionUtil.SelectedIndex = result.Substring(0, result.IndexOf(";"))
+
+        Catch ex As Exception
+            Beep()
+            AuctionUtil.SelectedIndex = -1
+        End Try
+
+    End Sub
+
+    Private Function GetItemId() As Object
+
+        Dim item As HtmlElementCollection
+        Dim ItemID As Object = Nothing
+        Dim result_flag As Boolean
+        Dim retry_count As Integer
+        result_flag = False
+        retry_count = 0
+
+        UpdateTimer.Enabled = True
+        '***************************************************************
+        'Yahoo側で参照するIDを取得しておく
+        Try
+            While result_flag = False
+                Try
+                    item = MainBrowser.Document.All.GetElementsByName("ItemID")
+                    ItemID = item(0).GetAttribute("VALUE")
+                    result_flag = True
+
+                Catch ex As Exception
+                    Thread.Sleep(100)
+                    retry_count = retry_count + 1
+                    If retry_count >= 10 Then result_flag = True
+                End Try
+            End While
+
+        Catch ex As Exception
+            Beep()
+        End Try
+        '***************************************************************
+
+        Return ItemID
+
+    End Function
+
+    '********************************************************************************************************
+    '残り時間の再取得
+    Private Sub OnRefreshTimeLeftClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GetTimeButton.Click
+        ReadRemainingTime()
+
+    End Sub
+
+    '********************************************************************************************************
+
+    Private Sub UpdateCurrentUrl()
+
+        Try
+            If AuctionUtil.IsPaging = True Then Exit Sub
+            AuctionUtil.IsPaging = True
+
+            WaitForPageLoadSilently()
+
+            '現在のURLを出力
+            Dim html As Object = MainBrowser.Url
+
+            If html.ToString <> "about:blank" Then
+                AuctionUtil.LoginUserName = html.ToString
+                UserTextBox.Text = AuctionUtil.LoginUserName
+            End If
+
+            AuctionUtil.IsPaging = False
+
+        Catch ex As Exception
+
+        End Try
+
+    End Sub
+
+    'メニュー操作メソッド
+    Private Sub OnBackClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackButton.Click
+        MainBrowser.GoBack()
+    End Sub
+    Private Sub OnForwardClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ForwardButton.Click
+        MainBrowser.GoForward()
+    End Sub
+
+    Private Sub OnBackToolbarClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolBackButton.Click
+        MainBrowser.GoBack()
+    End Sub
+    Private Sub OnForwardToolbarClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolForwardButton.Click
+        MainBrowser.GoForward()
+    End Sub
+    Private Sub OnRefreshClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReloadButton.Click
+        MainBrowser.Refresh()
+    End Sub
+
+    Private Sub OnRefreshToolbarClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolReloadButton.Click
+        MainBrowser.Refresh()
+    End Sub
+
+    Private Sub OnOpenInBrowserClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenBrowserButton.Click
+        Dim target As Uri = Nothing
+        If Uri.TryCreate(UserTextBox.Text, UriKind.Absolute, target) AndAlso (target.Scheme = Uri.UriSchemeHttp OrElse target.Scheme = Uri.UriSchemeHttps) Then
+            Process.Start(UserTextBox.Text)
+        End If
+    End Sub
+
+    Private Sub ArmPendingBid()
+
+        AuctionUtil.IsShareware = True
+
+    End Sub
+
+    '手動入札開始
+    Private Sub OnBidButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExecuteButton.Click
+        Dim result_end As Long = 0
+
+        If RememberCheckBox.Checked = False Then
+            '焦らし無し
+            result_end = MsgBox("今すぐ自動MAX金額、範囲内で「通常入札」を開始します" & vbCrLf & "宜しいですか？", MsgBoxStyle.YesNo, "確認")
+            Select Case result_end
+                Case MsgBoxResult.Yes
+                    '入札処理
+                    ArmPendingBid()
+                Case MsgBoxResult.No
+                    'なにもしない
+                    Exit Sub
+            End Select
+        Else '焦らしあり
+            result_end = MsgBox("今すぐ自動MAX金額、範囲内で「焦らし入札」を開始します" & vbCrLf & "宜しいですか？", MsgBoxStyle.YesNo, "確認")
+            Select Case result_end
+                Case MsgBoxResult.Yes
+                    '入札処理
+                    ArmPendingBid()
+                Case MsgBoxResult.No
+                    'なにもしない
+                    Exit Sub
+            End Select
+        End If
+
+    End Sub
+
+
+End Class

@@ -1,0 +1,396 @@
+Imports System.Text
+Imports System.Security.Cryptography
+Imports System.IO
+
+Module AuctionUtil
+    Public CryptKeyBytes() As Byte
+    Public CryptIvBytes() As Byte
+
+    Public ItemUrls() As String
+    Public ItemNames() As String
+
+    Public TrialEndDate As Date
+    Public UserId As String
+    Public UserPassword As String
+    Public SessionCookie As String
+    Public SessionToken As String
+
+
+    Public SearchKeyword As String = ""
+    Public ItemPrice As String = ""
+    Public ItemDescription As String = ""
+    Public ItemSeller As String = ""
+    Public ItemEndTime As String = ""
+    Public ItemBidCount As String = ""
+    Public ItemStartPrice As String = ""
+    Public ItemBuyNowPrice As String = ""
+    Public ItemCategory As String = ""
+    Public ItemCondition As String = ""
+    Public ItemShipping As String = ""
+    Public ItemLocation As String = ""
+    Public ItemImageUrl As String = ""
+    Public ItemStatus As String = ""
+    Public ItemNote As String = ""
+    Public ItemTag As String = ""
+    Public ItemOwner As String = ""
+
+    Public IsLoggedIn As Boolean = False
+
+    Public IsAutoBidEnabled As Boolean = False
+
+
+    Public ShowWarnings As Boolean = False
+
+    Public IsAutoLogin As Boolean = False
+    Public IsTrialMode As Boolean = False
+    Public IsRegistered As Boolean = False
+
+    Public ItemIndex As Integer = 0
+    Public PageHtml As String = ""
+    Public PageIndex As Integer = 0
+    Public PageUrl As String = ""
+
+    Public ReferrerUrl As String = ""
+    Public CookieText As String = ""
+    Public ResponseText As String = ""
+    Public RedirectUrl As String = ""
+
+    Public RetryCount As Integer = 1
+    Public LinkSeparator As String = "/l;"
+
+    Public ProductKey As String = ""
+    Public RegisteredName As String = ""
+    Public ActivationCode As String = ""
+
+    Public IsUpgraded As Boolean = False
+    Public IsBusy As Boolean = False
+    Public IsCancelled As Boolean = False
+    Public IsPaused As Boolean = False
+    Public IsCompleted As Boolean = False
+    Public HasError As Boolean = False
+
+    Public CryptPassword As String = ""
+    Public IsDebugMode As Boolean = False
+    Public BidAmountText As String = "0"
+
+    'パスワードが間違っている
+    Public PasswordErrorMessage As String = "パスワードが間違っています"
+
+    Public FailCount As Integer = 0
+
+    Public KeySuffix As String = "kiS"
+
+    Public ConfirmText As String = ""
+    Public IsConfirmed As Boolean = False
+    Public ValuePrefix As String = "Ge"
+    Public FieldSeparator As String = ":p"
+    Public ListSeparator As String = ",."
+
+    Public PurchaseThanksMessage As String = "ご購入ありがとうございます。今後「dallanor」のアップデート情報は作者HPからご確認ください" & vbNewLine & "パスワードは、大切に保管してください。"
+
+    Public MarkerPrefix As String = "@["
+    Public IsUpdating As Boolean = False
+    Public LoginUserName As String = ""
+    Public HasSavedLogin As Boolean = False
+    Public LoginAttempts As Integer = 0
+    Public RandomTag As String = "RAN"
+    Public ItemCount As Integer = 0
+    Public SettingsTable(0, 3) As String
+    Public RowIndex As Integer = 0
+    Public InstallPath As String = "atu\20"
+
+    Public IsFreeVersion As Boolean = False
+    Public IsUpgradeNotified As Boolean = False
+
+
+    Public UpgradeMessage As String = "dallanorを現在の【フリー版】→【シェアウェア版】へ" + vbNewLine & _
+                          "自動的にアップデートし再起動します" + vbNewLine & vbNewLine + _
+                          "再起動後全ての機能が使用可能になります"
+
+    Public UpgradeStep As Integer = 0
+
+    Public IsRestartPending As Boolean = False
+
+    Public IsShareware As Boolean = False
+    Public Note As String = ""
+    Public ToFlag As String = "/TO"
+    Public SelectedIndex As Integer = -1
+    Public ErrorCode As Integer = 0
+    Public WarningCount As Integer = 0
+    Public IsEnabled As Boolean = True
+    Public Status As String = ""
+    Public DatePrefix As String = "12/"
+    Public IsVisible As Boolean = True
+    Public IsLocked As Boolean = False
+    Public IsChecked As Boolean = False
+    Public IsFirstRun As Boolean = False
+    Public ProductCode As String = "EKO_2"
+    Public IsProductValid As Boolean = False
+    Public HasPendingUpdate As Boolean = False
+
+    Public Caption As String = ""
+    Public Footer As String = ""
+    Public Header As String = ""
+    Public Title As String = ""
+    Public IsStartupFormShown As Boolean = False
+
+    Public StartupDelay As Integer = 0
+    Public IsMinimized As Boolean = False
+    Public Summary As String = ""
+    Public BidCount As Integer = 0
+    Public MaxBids As Integer = 0
+
+    Public MinBids As Integer = 0
+
+
+    Public IsAutoRefresh As Boolean = True
+
+    Public RefreshInterval As Integer = 0
+
+    Public IsSilent As Boolean = False
+    Public TimeoutSeconds As Integer = 0
+    Public MaxRetries As Integer = 0
+    Public ElapsedSeconds As Integer = 0
+    Public LastError As String = ""
+    Public IsPremium As Boolean = False
+    Public IsExpired As Boolean = False
+    Public IsTrialReminderShown As Boolean = False
+    Public IsSyncing As Boolean = False
+    Public IsSaved As Boolean = False
+    Public IsLoaded As Boolean = False
+    Public CachedFlagA = False
+    Public CachedFlagB = False
+    Public IsWarned As Boolean = False
+    Public IsReloading As Boolean = False
+
+    Public IsPaging As Boolean = False
+    Public IsSearchEnabled As Boolean = True
+
+    Public SearchPage As Integer = 0
+
+    Public SearchCount As Integer = 0
+    Public SearchQuery As String = ""
+
+    Public IsSearchDone As Boolean = False
+
+    Public SearchResult As String = ""
+
+
+    Public ResultCount As Integer = 0
+
+    Public IsResultShown As Boolean = False
+
+    Public IsResultSaved As Boolean = False
+
+    Public IsNotifyEnabled As Boolean = True
+
+    Public IsFocused As Boolean = False
+    Public IsHidden As Boolean = False
+    Public IsMuted As Boolean = False
+    Public LeftOffset As Integer = 0
+    Public TopOffset As Integer = 0
+
+    Public WindowWidth As Integer = 0
+    Public WindowHeight As Integer = 0
+    Public DefaultFontSize As Integer = 55
+    Public IsDefaultEnabled As Boolean = True
+
+    Public DefaultBidText As String = "0"
+    Public DefaultNote As String = ""
+
+    Public Function CryptText(ByVal text As String, ByVal mode As Integer)
+        Dim result
+        If mode = 0 Then
+            result = AuctionUtil.EncryptText(text, AuctionUtil.CryptPassword)
+        Else
+            result = AuctionUtil.DecryptText(text, AuctionUtil.CryptPassword)
+        End If
+        Return result
+    End Function
+
+    'バイド数を取得する
+    Public Function GetShiftJisByteCount(ByVal text As String) As Integer
+        Dim enc As Encoding = Encoding.GetEncoding("Shift_JIS")
+        Return enc.GetByteCount(text)
+    End Function
+
+    Public Sub ShowHiddenForm()
+        Dim frm As New SettingsForm()
+        frm.Opacity = 0
+        frm.Show()
+        frm.SaveSettings()
+    End Sub
+
+    Public Sub ShowTrialExpiredDialog()
+        Dim answer As Long = 0
+        answer = MsgBox("試用期間が過ぎました、続きは製品版をご利用ください。" & vbNewLine & "制限解除画面を表示しますか？", MsgBoxStyle.YesNo, "確認")
+        Select Case answer
+            Case MsgBoxResult.Yes
+                My.Forms.LicenseForm.ShowDialog()
+        End Select
+
+    End Sub
+
+    Public Sub ShowStartupForm()
+        Try
+            If AuctionUtil.IsStartupFormShown = False Then
+                Dim frm As New GuideForm()
+                AuctionUtil.IsStartupFormShown = True
+                frm.Show()
+            End If
+        Catch e As Exception
+
+        End Try
+    End Sub
+    Public Sub ShowReminderForm()
+        Try
+            If AuctionUtil.IsStartupFormShown = False Then
+                Dim frm As New TrialPromptForm()
+                AuctionUtil.IsStartupFormShown = True
+                frm.Show()
+            End If
+        Catch e As Exception
+
+        End Try
+    End Sub
+
+    Public Function EncryptText(ByVal plainText As String, ByVal password As String) As String
+        Dim dataBytes() As Byte = Encoding.UTF8.GetBytes(plainText)
+        Dim keyBytes As Byte()
+        Dim cryptStream As CryptoStream
+
+        Dim des As New DESCryptoServiceProvider()
+        Dim transform As ICryptoTransform
+
+        keyBytes = Encoding.UTF8.GetBytes(password)
+        des.Key = ResizeBytes(keyBytes, des.Key.Length)
+        des.IV = ResizeBytes(keyBytes, des.IV.Length)
+
+        Dim memStream As New MemoryStream()
+        transform = des.CreateEncryptor()
+        cryptStream = New CryptoStream(memStream, transform, CryptoStreamMode.Write)
+
+        cryptStream.Write(dataBytes, 0, dataBytes.Length)
+        cryptStream.FlushFinalBlock()
+        keyBytes = memStream.ToArray()
+
+        cryptStream.Close()
+        memStream.Close()
+        Return Convert.ToBase64String(keyBytes)
+    End Function
+
+    Public Function DecryptText(ByVal cipherText As String, ByVal password As String) As String
+        Dim dataBytes As Byte()
+        Dim keyBytes As Byte()
+        Dim cryptStream As CryptoStream
+
+        Dim des As New DESCryptoServiceProvider()
+        Dim transform As ICryptoTransform
+
+        keyBytes = Encoding.UTF8.GetBytes(password)
+        des.Key = ResizeBytes(keyBytes, des.Key.Length)
+        des.IV = ResizeBytes(keyBytes, des.IV.Length)
+
+        dataBytes = Convert.FromBase64String(cipherText)
+
+        Dim memStream As New MemoryStream(dataBytes)
+        transform = des.CreateDecryptor()
+        cryptStream = New CryptoStream(memStream, transform, CryptoStreamMode.Read)
+        Dim reader As New StreamReader(cryptStream, Encoding.UTF8)
+        Dim plainText As String = reader.ReadToEnd()
+        reader.Close()
+
+        cryptStream.Close()
+        memStream.Close()
+
+        Return plainText
+
+
+    End Function
+    Private Function ResizeBytes(ByVal source As Byte(), ByVal size As Integer) As Byte()
+        Dim result(size - 1) As Byte
+        Dim i As Integer
+        Dim j As Integer
+        Dim k As Integer
+        If source.Length <= size Then
+            For i = 0 To source.Length - 1
+                result(i) = source(i)
+            Next
+        Else
+            k = 0
+            For j = 0 To source.Length - 1
+                result(k) = CByte(result(k) Xor source(j))
+                k += 1
+                If k >= result.Length Then
+                    k = 0
+                End If
+            Next
+        End If
+
+        Return result
+
+    End Function
+    Public Sub CheckGuestLogin()
+        Dim pageText As String = ""
+        Dim gotText As Boolean = False
+
+        Try
+
+            While Not gotText
+                Try
+                    pageText = My.Forms.MainForm.AuctionBrowser.Document.All(0).InnerText.ToString()
+
+                    gotText = True
+
+                Catch ex As Exception
+                    System.Threading.Thread.Sleep(100)
+                    System.Windows.Forms.Application.DoEvents()
+                End Try
+            End While
+
+            If pageText.IndexOf("ゲスト" + " さん") <> -1 Then
+                AutoLogin()
+                My.Forms.MainForm.WaitMilliseconds(1500)
+                My.Forms.MainForm.AuctionBrowser.Refresh()
+            End If
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Public Sub AutoLogin()
+        Dim userName As String = ""
+
+        Try
+
+            userName = AuctionUtil.LoginUserName
+            My.Forms.MainForm.LoginBrowser.Navigate("http://login.yahoo.co.jp/config/login?.lg=jp&.intl=jp&logout=1&.src=auc&.done=http://auctions.yahoo.co.jp/jp")
+            While My.Forms.MainForm.LoginBrowser.ReadyState <> WebBrowserReadyState.Complete
+                My.Application.DoEvents()
+            End While
+
+            My.Forms.MainForm.LoginBrowser.Navigate("https://login.yahoo.co.jp/config/login?.lg=jp&.intl=jp&.src=auc&.done=http://auctions.yahoo.co.jp/jp")
+            While My.Forms.MainForm.LoginBrowser.ReadyState <> WebBrowserReadyState.Complete
+                My.Application.DoEvents()
+            End While
+
+
+            Dim eLoginID As HtmlElementCollection = My.Forms.MainForm.LoginBrowser.Document.All.GetElementsByName("login")
+
+            eLoginID(0).SetAttribute("VALUE", My.Forms.MainForm.LoginIdTextBox.Text) '←ここにログインID「hogehoge」 
+            eLoginID = My.Forms.MainForm.LoginBrowser.Document.All.GetElementsByName("passwd")
+
+            eLoginID(0).SetAttribute("VALUE", My.Forms.MainForm.PasswordTextBox.Text) '←ここにパスワード「foofoo」 
+            eLoginID = My.Forms.MainForm.LoginBrowser.Document.All.GetElementsByName(".persistent")
+
+
+            eLoginID(0).SetAttribute("checked", "true")
+
+            My.Forms.MainForm.LoginBrowser.Document.Forms(0).InvokeMember("submit")
+
+            My.Forms.MainForm.LogTextBox.Text = String.Concat(My.Forms.MainForm.LogTextBox.Text + vbNewLine, vbNewLine) & My.Forms.MainForm.GetTimeText() & "準備ログイン完了"
+        Catch e As Exception
+
+        End Try
+    End Sub
+
+End Module

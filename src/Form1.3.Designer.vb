@@ -1,0 +1,56 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel12 As Panel
+    Friend WithEvents Label10 As Label
+    Friend WithEvents btn取引連絡補助 As Button
+    Friend WithEvents Rbn1 As RadioButton
+    Friend WithEvents Panel2 As Panel
+    Friend WithEvents Btn電卓 As Button
+    Friend WithEvents txtNyuusatuTime As ComboBox
+    Friend WithEvents Label2 As Label
+    Friend WithEvents txtAutoNyuusatuKingaku As TextBox
+    Friend WithEvents chk焦らし入札 As CheckBox
+    Friend WithEvents btnNyuusatu As Button
+    Friend WithEvents btnAutoNyuusatu As Button
+    Friend WithEvents Label5 As Label
+    Friend WithEvents TextBox1 As TextBox
+    Friend WithEvents Label6 As Label
+    Friend WithEvents Label7 As Label
+    Friend WithEvents Label9 As Label
+    Friend WithEvents BtnTimerStop As Button
+    Friend WithEvents BtnReset As Button
+    Friend WithEvents Rbn2 As RadioButton
+    Friend WithEvents btnMYページへ移動 As Button
+    Friend WithEvents Label1 As Label
+    Friend WithEvents Panel4 As Panel
+    Friend WithEvents Label13 As Label
+    Friend WithEvents txtAuctionID As TextBox
+    Friend WithEvents btnID検索 As Button
+    Friend WithEvents BtnPageMove As Button
+    Friend WithEvents RbnOff As RadioButton
+    Friend WithEvents btnお気に入り As Button
+    Friend WithEvents BtnRight As Button
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents dummyPass As TextBox
+    Friend WithEvents dummyID As TextBox
+    Friend WithEvents btnLogin As Button
+    Friend WithEvents Label3 As Label
+    Friend WithEvents Label4 As Label
+    Friend WithEvents BtnLeft As Button
+    Friend WithEvents btnRefresh As Button
+    Friend WithEvents ChkPcOFF As CheckBox
+    Friend WithEvents txtCountDown As TextBox
+    Friend WithEvents btnGetTime As Button
+    Friend WithEvents Label14 As Label
+    Friend WithEvents cmbLog As ComboBox
+    Friend WithEvents ステルスモードToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents Label11 As Label
+    Friend WithEvents lbl_time As Label
+    Friend WithEvents btn_urimon As Button
+    Friend WithEvents btn_hyouka As Button
+    Friend WithEvents ブラウズモードToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents btn_CHK As Button
+    Friend WithEvents txtUrl As ComboBox
+    Friend WithEvents Button3 As Button
+End Class

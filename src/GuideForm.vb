@@ -1,0 +1,13 @@
+''' <summary>
+''' MouseMove fires only over the margin; the text box covers nearly all the form.
+''' </summary>
+Public Class GuideForm
+    'マウスが動いたらフォームを閉じます
+    Private Sub Form5_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+        '----------------------------------------
+        Me.Close()
+        AuctionUtil.IsStartupFormShown = False
+        Me.Dispose()
+        '----------------------------------------
+    End Sub
+End Class
