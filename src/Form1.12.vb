@@ -531,6 +531,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Auction_Timer_Tick(sender As Object, e As EventArgs) Handles Auction_Timer.Tick
+        Const hourofDay As Integer = 24, secofHour As Integer = 3600, secOfmin As Integer = 60
         EN = 5631
         int_time_keika = int_time_keika + 1
         int_time_keika_2 = int_time_keika_2 + 1

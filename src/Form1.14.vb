@@ -24,8 +24,6 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     'ホームPCのスリープ対応
-    Public Const WM_POWERBROADCAST As Integer = &H218
-    Public Const BROADCAST_QUERY_DENY As Integer = &H424D5144
 
     'Windows フォーム デザイナーで必要です。
 
@@ -558,7 +556,7 @@ Partial Public Class Form1
             Dim ntpData As Byte() = New Byte(47) {}
             'SNTP（16バイト）とNTP（48バイト）があります。48バイトの設定をしている場合SNTPサーバーには使えない点に注意が必要です。
             Dim sntpData As Byte() = New Byte(50) {}
-            Dim endPoint As New IPEndPoint(IPAddress.Parse("210.173.160.27"), 123) ' ntp-b.nict.go.jp
+            Dim endPoint As New IPEndPoint(IPAddress.Parse(If(Environment.GetEnvironmentVariable("DALLANOR_NTP_SERVER"), "210.173.160.27")), 123) ' ntp-b.nict.go.jp（設定 DALLANOR_NTP_SERVER で変更）
             '// ソケットを作成
             Dim skt As New Socket(AddressFamily.InterNetwork, SocketType.Dgram, ProtocolType.Udp)
             '// 接続
@@ -586,8 +584,8 @@ Partial Public Class Form1
             Dim decHour As Decimal
             Dim decMinute As Decimal
             Dim decSecond As Decimal
-            Dim dtDate As DateTime
-            Dim dtLocalDate As DateTime
+            Dim dtDate As System.DateTime
+            Dim dtLocalDate As System.DateTime
             Dim tsLocalTime As TimeSpan
 
             '1900年1月1日からの秒数を取得

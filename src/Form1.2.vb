@@ -34,7 +34,7 @@ Partial Public Class Form1
             Dim lcntWeit As Integer = 0
             ' The status field is cleared after Navigate. This works because NavigationCompleted
             ' is delivered through the message loop, which is not pumped until DoEvents below.
-            WebView_Sub1.CoreWebView2.Navigate(url:=URL)
+            WebView_Sub1.CoreWebView2.Navigate(uri:=URL)
             WebSub1_NCT = ""
             ' A failed navigation never sets WebSub1_NCT, so the loop only ends at the timeout.
             ' The limit counts iterations, not milliseconds. Sleep(1) is rounded up to the system
@@ -99,7 +99,7 @@ Partial Public Class Form1
             If NavifationExe_web2_flag Then Exit Sub
             NavifationExe_web2_flag = True
             Dim lcntWeit As Integer = 0
-            WebView2.CoreWebView2.Navigate(url:=URL)
+            WebView2.CoreWebView2.Navigate(uri:=URL)
             View2_NCT = ""
 
             While View2_NCT = ""

@@ -351,13 +351,13 @@ Partial Public Class Form1
                                 EN = 3130
                                 If run = 0 Then
                                     EN = 3132
-                                    Dim form As New Form_Kigen
+                                    Dim form As New NoticeForm
                                     EN = 3134
                                     ' The reminder is modeless, and its text is filled after Show,
                                     ' so startup continues. Mid takes the first 11 characters of
                                     ' the expiry date's culture-dependent string form.
                                     form.Show(Me)
-                                    form.txtAnnai.Text = "試用期限は " & Mid(crdate.AddDays(90), 1, 11) & "までです" & vbCrLf & vbCrLf _
+                                    form.AnnaiTextBox.Text = "試用期限は " & Mid(crdate.AddDays(90), 1, 11) & "までです" & vbCrLf & vbCrLf _
                                                         & "気に入って頂けたら" & vbCrLf _
                                                         & "試用制限を解除してご利用下さい。"
                                     form.Focus()
@@ -491,7 +491,7 @@ Partial Public Class Form1
     Private Sub バージョン情報ToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles バージョン情報ToolStripMenuItem1.Click
 
         EN = 3253
-        Dim frmR2 As New AboutBox1
+        Dim frmR2 As New AboutBox
 
         frmR2.ShowDialog()
         EN = 3256

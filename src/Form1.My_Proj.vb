@@ -716,7 +716,7 @@ Module Module1
     End Function
 
 
-    Public Sub SUB_ReStart()
+    Public Sub SUB_ReStart(Optional ByVal 引数 As String = "Re_start")
 
         Try
 
@@ -735,7 +735,7 @@ Module Module1
                 pss.FileName = MyPath
 
                 '上記（FileName）へ渡すコマンド
-                pss.Arguments = "Re_start"
+                pss.Arguments = 引数
 
                 System.Diagnostics.Process.Start(pss)
 

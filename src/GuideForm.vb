@@ -6,7 +6,7 @@ Public Class GuideForm
     Private Sub Form5_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         '----------------------------------------
         Me.Close()
-        AuctionUtil.IsStartupFormShown = False
+        show_mes = False
         Me.Dispose()
         '----------------------------------------
     End Sub

@@ -24,7 +24,7 @@ Public Class NoticeForm
     End Sub
 
     Private Sub UnlockKeyButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UnlockKeyButton.Click
-        Dim mform As New RemittanceAuthForm
+        Dim mform As New Form送金認証
         mform.Show()
         Me.Close()
     End Sub

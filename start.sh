@@ -1,0 +1,16 @@
+#!/usr/bin/env bash
+# Builds the program into run/ (its working folder) with the updater stand-in beside it, starts the
+# local mail servers and the auction stand-in, and starts the program under Mono.
+set -e
+cd "$(dirname "$0")"
+dotnet build src/dallanor.vbproj -nologo -v q -o run
+dotnet build stubs/GekiUpdate/GekiUpdate.vbproj -nologo -v q -o run
+dotnet build stubs/AuctionServer/AuctionServer.vbproj -nologo -v q -o run/AuctionServer
+[ "$(id -u)" = 0 ] && bash stubs/mail/setup.sh >/dev/null
+mono run/AuctionServer/AuctionServer.exe 0 stubs/AuctionServer/sample-auctions.txt > run/auctionserver.txt &
+trap 'kill $! 2>/dev/null' EXIT
+until [ -s run/auctionserver.txt ]; do sleep 0.2; done
+export DALLANOR_YAHOO_PROXY="http://$(head -1 run/auctionserver.txt | cut -d' ' -f2)"
+export http_proxy="$DALLANOR_YAHOO_PROXY" TKMP_MAIL_SERVER=127.0.0.1 DALLANOR_NTP_SERVER=127.0.0.1 MONO_IOMAP=all
+cd run
+if [ -n "${DISPLAY:-}" ]; then mono dallanor.exe "$@"; else xvfb-run -a mono dallanor.exe "$@"; fi

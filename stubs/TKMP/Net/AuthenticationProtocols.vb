@@ -1,0 +1,13 @@
+' Stands in for the TKMP mail library, which no registry serves; the work is handed on to MailKit/MimeKit.
+
+Namespace TKMP.Net
+
+    ''' <summary>How a client logs on. SSL means TLS from the first byte; ports 465, 993 and 995 always use it.</summary>
+    Public Enum AuthenticationProtocols
+        None = 0
+        Basic
+        Login
+        SSL
+    End Enum
+
+End Namespace
