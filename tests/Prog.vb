@@ -12,7 +12,7 @@ Public Module Prog
     Public ServerUrl As String
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly Answers As New Queue(Of DialogResult)
-    ''' <summary>メッセージボックス以外のモーダル画面が開いたときに呼ばれます。True を返すと処理済み。</summary>
+    ''' <summary>メッセージボックス以外のモーダル画面が開くと呼ばれます。False を返した画面は閉じます。</summary>
     Public DialogHandler As Func(Of Form, Boolean)
 
     Private 代役 As Process
@@ -110,8 +110,12 @@ Public Module Prog
                     Messages.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
                     f.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.No)
                 End SyncLock
-            ElseIf f.Modal AndAlso DialogHandler IsNot Nothing Then
-                DialogHandler(f)
+            ElseIf f.Modal AndAlso (DialogHandler Is Nothing OrElse Not DialogHandler(f)) Then
+                ' 試験が扱わないモーダル画面は名前を残して閉じます
+                SyncLock Messages
+                    Messages.Add(f.Name)
+                End SyncLock
+                f.Close()
             End If
         Next
     End Sub
