@@ -1319,7 +1319,7 @@ Public Class Form設定
 
 
             '文字コード
-            Dim iso2 As System.Text.Encoding = System.Text.Encoding.GetEncoding("shift_jis")
+            Dim iso2 As System.Text.Encoding = System.Text.Encoding.GetEncoding("ISO-2022-JP")
             ' メール作成
             '日本語件名と送信者をエンコード
             Dim sub_seso As String = MyBEncode(to__name, iso2)
@@ -1387,7 +1387,7 @@ Public Class Form設定
 
 
             '文字コード
-            Dim iso2 As System.Text.Encoding = System.Text.Encoding.GetEncoding("shift_jis")
+            Dim iso2 As System.Text.Encoding = System.Text.Encoding.GetEncoding("ISO-2022-JP")
             ' メール作成
             '日本語件名と送信者をエンコード
             Dim sub_seso As String = MyBEncode(to__name, iso2)
