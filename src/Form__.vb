@@ -1118,7 +1118,7 @@ Public Class Form設定
 
         Dim buf As String
         Dim tmpPath As String
-        Dim sArrayName(0) As String
+        Dim sArrayName(-1) As String
 
         buf = System.IO.Directory.GetCurrentDirectory
 
