@@ -730,11 +730,11 @@ Partial Public Class Form1
                 EN = 6630
                 If info価格更新 = True Then
                     ' Asked only when turning the notice on with info価格更新 set and infoChk_SMTPport
-                    ' equal to "3". Yes keeps the notice but clears info価格更新. No unchecks it
-                    ' again.
-                    If infoChk_SMTPport = "3" Then
+                    ' equal to "2" (Yahoo!Mail). Yes keeps the notice but clears info価格更新. No
+                    ' unchecks it again.
+                    If infoChk_SMTPport = "2" Then
                         EN = 6634
-                        Select Case MsgBox("現在のバージョンでは、" & vbCrLf & "現在ご利用のGmailからの価格変更(メール受信)へは対応しておりません" & vbCrLf & vbCrLf & _
+                        Select Case MsgBox("現在のバージョンでは、" & vbCrLf & "現在ご利用のYahoo!Mailからの価格変更(メール受信)へは対応しておりません" & vbCrLf & vbCrLf & _
                                            "※送信は可能です" & vbCrLf & vbCrLf & _
                                            "「価格更新通知」のみ受け取りますか？", MsgBoxStyle.YesNo, "確認")
 
