@@ -173,7 +173,7 @@ Partial Public Class Form1
                 '詳細データしか取得出来ないので迷惑メールは外しておく）
                 Try
 
-                    If lst(Idx).flags(0) <> "\Seen" AndAlso lst(Idx).flags(0) <> "\answered" AndAlso lst(Idx).flags(0) <> "$NotJunk" AndAlso lst(Idx).flags(0) <> "$Phishing" Then
+                    If lst(Idx).flags <> "\Seen" AndAlso lst(Idx).flags <> "\answered" AndAlso lst(Idx).flags <> "$NotJunk" AndAlso lst(Idx).flags <> "$Phishing" Then
 
                         Dim m As TKMP.Net.MailData_Imap = lst(Idx)
 
