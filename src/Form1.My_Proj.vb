@@ -505,7 +505,9 @@ Module Module1
 
             Do Until bol_retu
                 Try
-                    tmpurl = Form1.WebView1.ExecuteScriptAsync("document.documentElement.outerHTML").ToString
+                    Form1.WebView1_ExeScriptAsync("document.documentElement.outerHTML")
+                    Form1.WebView1_ExeScript_NaviWeit()
+                    tmpurl = Mod_View1_jsHtml
                     bol_retu = True
                 Catch ex As Exception
                     Threading.Thread.Sleep(100)
@@ -519,7 +521,8 @@ Module Module1
 
                 PUB_LoginEXE()
                 Form1.SafeSleep_Main(1500)
-                Form1.WebView1.Refresh()
+                Form1.RELORD_Flag = True
+                Form1.WebView1_NaviGationExe(urltmp)
 
             End If
         Catch ex As Exception
@@ -527,6 +530,24 @@ Module Module1
         End Try
     End Sub
     Public Sub PUB_LoginEXE()
+        Try
+            Form1.RELORD_Flag = True
+            Form1.WebView1_NaviGationExe("http://login.yahoo.co.jp/config/login?.lg=jp&.intl=jp&logout=1&.src=auc&.done=http://auctions.yahoo.co.jp/jp")
+            Form1.RELORD_Flag = True
+            Form1.WebView1_NaviGationExe("https://login.yahoo.co.jp/config/login?.lg=jp&.intl=jp&.src=auc&.done=http://auctions.yahoo.co.jp/jp")
+
+            Form1.WebView1_ExeScriptAsync("document.forms[0].elements['login'].value = '" & Form1.txtLoginID.Text & "';")
+            Form1.WebView1_ExeScriptAsync("document.forms[0].elements['passwd'].value = '" & Form1.txtPassWord.Text & "';")
+            Form1.WebView1_ExeScriptAsync("document.forms[0].elements['.persistent'].checked = true;")
+
+            Form1.RELORD_Flag = True
+            Form1.WebView1_ExeScriptAsync("document.forms[0].submit();")
+            Form1.CodeWeit1(Form1.mstrStatusCode)
+
+            Form1.txtIventLog.Text = Form1.txtIventLog.Text & vbCrLf & vbCrLf & Form1.Get_S_time() & "準備ログイン完了"
+        Catch ex As Exception
+
+        End Try
     End Sub
 
     Public Sub PUB_ERROR_SAVE(getstr As String, geterr As String, getsub As String)
