@@ -270,10 +270,10 @@ Module Module1
                         strSetTemp = TempHtml
 
                         If Count_Error <= 1 Then
-                            strSetTemp = strSetTemp.Substring((strSetTemp.IndexOf("Price__value") + 13), 16).Trim
+                            strSetTemp = strSetTemp.Substring((strSetTemp.IndexOf("Price__value") + 14), 16).Trim
 
                         Else
-                            strSetTemp = strSetTemp.Substring((strSetTemp.IndexOf("Price__value") + 13), 16).Trim
+                            strSetTemp = strSetTemp.Substring((strSetTemp.IndexOf("Price__value") + 14), 16).Trim
                         End If
 
 
