@@ -495,8 +495,11 @@ Partial Public Class Form1
                 If timeLeft < 60 And ImaSaikouNyuusatusya_Yes_No = False Then
                     '残り時間が60秒未満かつ、自分が１番入札者じゃない場合
                     EN = 5592
+                    RELORD_Flag = True
                     WebView1.Reload()
+                    mstrStatusCode = ""
                     EN = 5594
+                    CodeWeit1(mstrStatusCode)
                     EN = 5598
                     intPrice = CInt(fnc_GetSEPrice("S_price"))
                     EN = 5600

@@ -34,7 +34,10 @@ Partial Public Class Form1
                 ' is armed and more than 30 seconds remain, so no reload lands near the close.
                 If RefTime2 >= 9000 And syori_itizi_end = False And bolAutoBtnFrag = True And timeLeft > 30 Then
                     EN = 28
+                    RELORD_Flag = True
                     WebView1.Reload()
+                    mstrStatusCode = ""
+                    CodeWeit1(mstrStatusCode)
                     RefTime2 = 0
                 End If
 
