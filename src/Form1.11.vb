@@ -679,6 +679,7 @@ Partial Public Class Form1
             wk_count = 100
             MyCodeWeit(wk_count)
 
+            View2_NCT = ""
             WebView2.ExecuteScriptAsync("document.getElementById('modalArea').getElementsByTagName('button')[1].click();")
             EN = 4972
 
