@@ -200,7 +200,12 @@ Partial Public Class Form1
                         '----------------------------------------------
 
                         Dim keytemp As String = txtLoginID.Text & " / 評価："
-                        html.IndexOf(keytemp)
+                        If html.IndexOf(keytemp) <> -1 Then
+                            txtIventLog.Text = txtIventLog.Text + vbCrLf + vbCrLf & Get_S_time() & "【あなたが落札しました！】"
+                        Else
+                            txtIventLog.Text = txtIventLog.Text + vbCrLf + vbCrLf & Get_S_time() & "【落札できませんでした】"
+                        End If
+                        txtIventLog.Text = txtIventLog.Text + vbCrLf + vbCrLf & Get_S_time() & "★終値は" & fnc_GetSEPrice("E_price") & "円です★"
                         EN = 148
                         If ChkPcOFF.Checked = True And urltmp <> vbNullString Then
                             txtIventLog.Text = txtIventLog.Text + vbCrLf + vbCrLf & Get_S_time() & "ＰＣをシャットダウン実行"

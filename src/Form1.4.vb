@@ -184,7 +184,9 @@ Partial Public Class Form1
     End Sub
     Private Sub Sub_logout()
         EN = 915
-
+        ' 自動入札中でもログアウトページへ移動できるようにする
+        RELORD_Flag = True
+        WebView1_NaviGationExe("http://login.yahoo.co.jp/config/login?.lg=jp&.intl=jp&logout=1&.src=auc&.done=http://auctions.yahoo.co.jp/jp")
         EN = 917
 
 
