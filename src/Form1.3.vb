@@ -409,6 +409,15 @@ Partial Public Class Form1
                                 bolSokketu = False
                             End If
 
+                            txtIventLog.Text = txtIventLog.Text & "-【自動延長】-" & vbCrLf
+                            If HTML2.IndexOf("自動延長： あり") <> -1 Then
+                                txtIventLog.Text = txtIventLog.Text & "・あり" & vbCrLf
+                                ZirashiCheck = False
+                            Else
+                                txtIventLog.Text = txtIventLog.Text & "◎なし" & vbCrLf
+                                ZirashiCheck = True
+                            End If
+
                             EN = 370
                             ' The field is set only when the result is not negative. Get_NextPrice
                             ' is called a second time to get the value.
