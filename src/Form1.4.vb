@@ -231,6 +231,7 @@ Partial Public Class Form1
             EN = 1064
             '残り時間を取得するため、countdownページを表示する
             Try
+                Do
                 Try
                     WebView_Sub1_NaviGationExe("https://page.auctions.yahoo.co.jp/jp/show/countdown?aID=" & auctionID)
                     WebView_Sub1_ExeScriptAsync("document.documentElement.outerHTML")
@@ -248,6 +249,7 @@ Partial Public Class Form1
                     Threading.Thread.Sleep(100)
                     Max = Max + 1
                 End Try
+                Loop While M = -1 And Max < 15
 
                 EN = 1085
 
