@@ -14,7 +14,7 @@ Partial Public Class Form1
 
         ' The timer is stopped for the whole tick because the body calls DoEvents and sleeps.
         ' Otherwise another Tick could start inside this one. It is switched back on at the end of
-        ' the tick and in the Catch.
+        ' the tick, before each early Exit Sub and in the Catch.
         CountDown.Enabled = False
         EN = 0
 
@@ -282,6 +282,7 @@ Partial Public Class Form1
             If txtCountDown.Text = vbNullString AndAlso On_or_OFF <> -1 Then
 
                 If str_url.IndexOf(tmp_badUrl) <> -1 Then
+                    CountDown.Enabled = True
                     Exit Sub
                 End If
                 ' sflag is True once the page has been parsed. It stays True until the URL changes
@@ -380,6 +381,7 @@ Partial Public Class Form1
 
                             Catch ex As Exception
                                 MsgBox("オークションIDが取得できません")
+                                CountDown.Enabled = True
                                 Exit Sub
                             End Try
 
