@@ -413,10 +413,10 @@ Partial Public Class Form1
                                 WebView1_ExeScriptAsync("document.documentElement.outerHTML")
                                 WebView1_ExeScript_NaviWeit()
                                 x = Mod_View1_jsHtml
-                                ' The product name is the text starting 15 characters after
+                                ' The product name is the text starting 14 characters after
                                 ' "productName", up to the next `",`. The page here still contains
                                 ' its whitespace.
-                                x = x.Substring(x.IndexOf("productName") + 15, x.IndexOf(""",", x.IndexOf("productName") + 15) - x.IndexOf("productName") - 15)
+                                x = x.Substring(x.IndexOf("productName") + 14, x.IndexOf(""",", x.IndexOf("productName") + 14) - x.IndexOf("productName") - 14)
 
                                 txtIventLog.Text = txtIventLog.Text & "開始日時  ： " & Format(Now, "MM/dd") &
                                                                     vbCrLf & "予約価格  ： " & txtAutoNyuusatuKingaku.Text & "円" &
