@@ -14,7 +14,7 @@ Partial Public Class Form1
 
         ' The timer is stopped for the whole tick because the body calls DoEvents and sleeps.
         ' Otherwise another Tick could start inside this one. It is switched back on at the end of
-        ' the tick and in the Catch.
+        ' the tick, before each early Exit Sub and in the Catch.
         CountDown.Enabled = False
         EN = 0
 
@@ -203,7 +203,12 @@ Partial Public Class Form1
                         '----------------------------------------------
 
                         Dim keytemp As String = txtLoginID.Text & " / 評価："
-                        html.IndexOf(keytemp)
+                        If html.IndexOf(keytemp) <> -1 Then
+                            txtIventLog.Text = txtIventLog.Text + vbCrLf + vbCrLf & Get_S_time() & "【あなたが落札しました！】"
+                        Else
+                            txtIventLog.Text = txtIventLog.Text + vbCrLf + vbCrLf & Get_S_time() & "【落札できませんでした】"
+                        End If
+                        txtIventLog.Text = txtIventLog.Text + vbCrLf + vbCrLf & Get_S_time() & "★終値は" & fnc_GetSEPrice("E_price") & "円です★"
                         EN = 148
                         If ChkPcOFF.Checked = True And urltmp <> vbNullString Then
                             txtIventLog.Text = txtIventLog.Text + vbCrLf + vbCrLf & Get_S_time() & "ＰＣをシャットダウン実行"
@@ -280,6 +285,7 @@ Partial Public Class Form1
             If txtCountDown.Text = vbNullString AndAlso On_or_OFF <> -1 Then
 
                 If str_url.IndexOf(tmp_badUrl) <> -1 Then
+                    CountDown.Enabled = True
                     Exit Sub
                 End If
                 ' sflag is True once the page has been parsed. It stays True until the URL changes
@@ -378,6 +384,7 @@ Partial Public Class Form1
 
                             Catch ex As Exception
                                 MsgBox("オークションIDが取得できません")
+                                CountDown.Enabled = True
                                 Exit Sub
                             End Try
 
@@ -405,6 +412,15 @@ Partial Public Class Form1
                             Else
                                 txtIventLog.Text = txtIventLog.Text & "・なし" & vbCrLf
                                 bolSokketu = False
+                            End If
+
+                            txtIventLog.Text = txtIventLog.Text & "-【自動延長】-" & vbCrLf
+                            If HTML2.IndexOf("自動延長： あり") <> -1 Then
+                                txtIventLog.Text = txtIventLog.Text & "・あり" & vbCrLf
+                                ZirashiCheck = False
+                            Else
+                                txtIventLog.Text = txtIventLog.Text & "◎なし" & vbCrLf
+                                ZirashiCheck = True
                             End If
 
                             EN = 370
