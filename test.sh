@@ -5,5 +5,6 @@ cd "$(dirname "$0")"
 dotnet build tests/dallanor.Tests.vbproj -nologo -v q
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 export MONO_IOMAP=all
+cd tests/bin/Debug/net48
 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" \
-  tests/bin/Debug/net48/dallanor.Tests.dll -parallel none -noshadow -noappdomain "$@"
+  dallanor.Tests.dll -parallel none -noshadow -noappdomain "$@"

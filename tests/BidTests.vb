@@ -84,12 +84,14 @@ Public Class BidTests
 
     <Fact>
     Public Sub 自動入札_終了N秒前に入札し競り負けると上限まで再入札して止まる()
-        Const id = "t100000005"   ' 800円から、自動延長なし
-        Dim f = 開く(id, 26)
+        Const id = "t100000005"   ' 800円から、自動延長あり
+        Dim f = 開く(id)
         Try
-            予約(f, 900, 15)
-            ' 入札時刻の前に他の入札者が最高 1,000 円で入札している
+            ' 終了の5分より前に他の入札者が最高 1,000 円で入札している
             Prog.Server("/_stand-in/bid?aID=" & id & "&max=1000")
+            Prog.Server("/_stand-in/end?aID=" & id & "&in=26")
+            Ui(Sub() f.btnGetTime.PerformClick())
+            予約(f, 900, 15)
             WaitFor(Function() f.txtIventLog.Text.Contains("自動入札開始！"), 20)
             WaitFor(Function() f.txtIventLog.Text.Contains("設定価格 900円に到達、自動入札を解除しました") AndAlso f.btnAutoNyuusatu.Text = "予約実行", 20)
             Assert.Contains("890円で入札しました", Ui(Function() f.txtIventLog.Text))

@@ -28,7 +28,7 @@ Public Module Prog
         "t100000002" & vbTab & "試験用の文庫本" & vbTab & "seller_b" & vbTab & "300" & vbTab & "-" & vbTab & "1" & vbTab & "no" & vbTab & "3600" & vbTab & "コンビニ支払い",
         "t100000003" & vbTab & "試験用のイヤホン" & vbTab & "seller_a" & vbTab & "2000" & vbTab & "5000" & vbTab & "3" & vbTab & "yes" & vbTab & "3600" & vbTab & "PayPay銀行支払い",
         "t100000004" & vbTab & "試験用のカメラ" & vbTab & "seller_b" & vbTab & "500" & vbTab & "-" & vbTab & "1" & vbTab & "no" & vbTab & "3600" & vbTab & "Yahoo!かんたん決済",
-        "t100000005" & vbTab & "試験用のレンズ" & vbTab & "seller_b" & vbTab & "800" & vbTab & "-" & vbTab & "1" & vbTab & "no" & vbTab & "3600" & vbTab & "Yahoo!かんたん決済",
+        "t100000005" & vbTab & "試験用のレンズ" & vbTab & "seller_b" & vbTab & "800" & vbTab & "-" & vbTab & "1" & vbTab & "yes" & vbTab & "3600" & vbTab & "Yahoo!かんたん決済",
         "t100000006" & vbTab & "試験用の万年筆" & vbTab & "seller_a" & vbTab & "1500" & vbTab & "-" & vbTab & "1" & vbTab & "yes" & vbTab & "3600" & vbTab & "Yahoo!かんたん決済",
         "t100000007" & vbTab & "試験用の革財布" & vbTab & "seller_b" & vbTab & "2500" & vbTab & "-" & vbTab & "1" & vbTab & "no" & vbTab & "3600" & vbTab & "Yahoo!かんたん決済",
         "t100000008" & vbTab & "試験用の置時計" & vbTab & "seller_a" & vbTab & "700" & vbTab & "-" & vbTab & "1" & vbTab & "yes" & vbTab & "3600" & vbTab & "Yahoo!かんたん決済",
