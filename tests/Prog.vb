@@ -19,6 +19,7 @@ Public Module Prog
     Private marshal As Control
     Private startError As Exception
     Private shown As Boolean
+    Private ReadOnly 閉じた画面 As New List(Of Form)
 
     Public Const 利用者ID As String = "tester01"
 
@@ -116,7 +117,13 @@ Public Module Prog
                     Messages.Add(f.Name)
                 End SyncLock
                 f.Close()
+                閉じた画面.Add(f)
             End If
+        Next
+        ' 閉じた画面は次の回に破棄します（終了時のファイナライザーでの描画を避けるため）
+        For Each f In 閉じた画面.Where(Function(c) Not c.Visible).ToList()
+            閉じた画面.Remove(f)
+            f.Dispose()
         Next
     End Sub
 
