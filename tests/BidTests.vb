@@ -102,6 +102,20 @@ Public Class BidTests
     End Sub
 
     <Fact>
+    Public Sub 自動延長なしの競りは上限の価格で入札する()
+        Const id = "t100000002"   ' 300円から、自動延長なし
+        Dim f = 開く(id, 26)
+        Try
+            予約(f, 700, 15)
+            WaitFor(Function() f.txtIventLog.Text.Contains("自動入札開始！"), 20)
+            WaitFor(Function() Not dallanor.Module1.zidou_Nyuusatu_kaishi_Flug OrElse 状態(id, "leader") = Prog.利用者ID, 20)
+            Assert.Equal("tester01:700", 状態(id, "maxes"))
+        Finally
+            後片付け(f, id)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub 今すぐ入札で次の価格を入札し最高額入札者になる()
         Const id = "t100000007"   ' 2,500円から
         Dim f = 開く(id)
