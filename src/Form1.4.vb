@@ -182,7 +182,7 @@ Partial Public Class Form1
         EN = 907
 
     End Sub
-    Private Sub Sub_logout()
+    Friend Sub Sub_logout()
         EN = 915
         ' 自動入札中でもログアウトページへ移動できるようにする
         RELORD_Flag = True

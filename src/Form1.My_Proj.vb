@@ -531,8 +531,7 @@ Module Module1
     End Sub
     Public Sub PUB_LoginEXE()
         Try
-            Form1.RELORD_Flag = True
-            Form1.WebView1_NaviGationExe("http://login.yahoo.co.jp/config/login?.lg=jp&.intl=jp&logout=1&.src=auc&.done=http://auctions.yahoo.co.jp/jp")
+            Form1.Sub_logout()
             Form1.RELORD_Flag = True
             Form1.WebView1_NaviGationExe("https://login.yahoo.co.jp/config/login?.lg=jp&.intl=jp&.src=auc&.done=http://auctions.yahoo.co.jp/jp")
 
