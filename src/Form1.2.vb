@@ -226,6 +226,7 @@ Partial Public Class Form1
         InitializeAsync()
         CodeWeit()
 
+        subInit()
         If Trim(InfoPotalSite) = "" Then
             WebView1_NaviGationExe("https://auctions.yahoo.co.jp/openwatchlist/jp/show/mystatus?select=watchlist&watchclosed=0")
 
@@ -238,7 +239,6 @@ Partial Public Class Form1
             WebView1_NaviGationExe(InfoPotalSite)
         End If
 
-        subInit()
         EN = 3329
         txtAutoNyuusatuKingaku.Focus()
 
