@@ -295,6 +295,32 @@ Partial Public Class Form1
     End Sub
 
     Private Function RES_ADDRESS(ByVal s As String) As String
+        Dim elem As RegularExpressions.Match
+        Dim url As String
+        Dim str As String
+        Dim O As String = ""
+        Try
+            'WebView1のページからリンク(<a href>)を順に調べます
+            WebView1_ExeScriptAsync("document.documentElement.outerHTML")
+            WebView1_ExeScript_NaviWeit()
+            For Each elem In RegularExpressions.Regex.Matches(Mod_View1_jsHtml, "<a\s[^>]*?href\s*=\s*[""']([^""']*)[""'][^>]*>(.*?)</a>", RegularExpressions.RegexOptions.IgnoreCase Or RegularExpressions.RegexOptions.Singleline)
+                url = New Uri(WebView1.Source, WebUtility.HtmlDecode(elem.Groups(1).Value)).AbsoluteUri
+                str = WebUtility.HtmlDecode(RegularExpressions.Regex.Replace(elem.Groups(2).Value, "<[^>]*>", "")).Replace(vbCr, "").Replace(vbLf, "").Trim()
+
+                Select Case s
+                    Case "HYOUKA"
+                        If str = "評価の詳細" Then Return url
+                    Case "SONOTA_AUC"
+                        If str = "出品者のその他のオークションを見る" Then Return url
+                    Case "SHITUMON"
+                        If str = "出品者への質問" Then Return url
+                End Select
+            Next
+        Catch ex As Exception
+            O = ""
+        End Try
+
+        Return O
     End Function
 
     Private Sub ソフト更新確認ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ソフト更新確認ToolStripMenuItem.Click

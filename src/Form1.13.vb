@@ -446,6 +446,7 @@ Partial Public Class Form1
                 EN = 6404
                 If bol_seniEnd1 = True Then
                     EN = 6406
+                    WebView1_NaviGationExe(e.Url.ToString())
                     EN = 6408
                 End If
                 e.Cancel = True
@@ -474,7 +475,7 @@ Partial Public Class Form1
                         EN = 6426
                         Try
                             EN = 6429
-
+                            WebView1_NaviGationExe(e.Url.ToString())
                             EN = 6433
 
                             EN = 6434

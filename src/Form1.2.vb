@@ -302,6 +302,10 @@ Partial Public Class Form1
             SplitContainer3.Panel1Collapsed = True
             SplitContainer4.Panel1Collapsed = True
             EN = 3368
+        Else
+            Rad_3.Visible = True
+            Rad_2.Visible = True
+            Rad_1.Visible = True
         End If
         EN = 3370
 
