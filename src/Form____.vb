@@ -358,6 +358,31 @@ B:
             Exit Sub
         End If
 
+        Dim index As Integer = 0
+        Try
+            Select Case cmb評価.Text
+                Case "非常に良い"
+                    index = 5
+                Case "良い"
+                    index = 4
+                Case "どちらでもない"
+                    index = 3
+                Case "悪い"
+                    index = 2
+                Case "非常に悪い"
+                    index = 1
+            End Select
+
+            'WebView1のページの最初の comment に本文、最初の rating に評価を入れます
+            Form1.WebView1_ExeScriptAsync("document.getElementsByName('comment')[0].value = '" & txt本文.Text.Replace("\", "\\").Replace("'", "\'").Replace(vbCr, "\r").Replace(vbLf, "\n") & "';")
+            Form1.WebView1_ExeScript_NaviWeit()
+            Form1.WebView1_ExeScriptAsync("document.getElementsByName('rating')[0].value = '" & index & "';")
+            Form1.WebView1_ExeScript_NaviWeit()
+
+            cmbタイトル.Focus()
+        Catch ex As Exception
+            cmbタイトル.Focus()
+        End Try
     End Sub
 
     Private Sub btnヒント_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnヒント.Click

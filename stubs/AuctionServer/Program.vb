@@ -203,6 +203,11 @@ Module Program
             MyStatus(ctx, host, Get1(q, "select"), user)
         ElseIf path = "/jp/show/rating" Then
             Html(ctx, 200, "評価の詳細", user, "<p>" & H(Get1(q, "userID")) & " の評価</p><p>直近の評価の内訳</p><ul><li>非常に良い 10</li><li>悪い 0</li></ul>")
+        ElseIf path = "/jp/show/leavefeedback" Then
+            ' The rating form: its "rating" and "comment" elements are what the trade-contact helper fills.
+            Html(ctx, 200, "評価の入力", user, "<form method=""post"" action=""https://auctions.yahoo.co.jp/jp/show/leavefeedback""><input type=""hidden"" name=""aID"" value=""" & H(Get1(q, "aID")) & """>" &
+                 "<select name=""rating"">" & String.Concat(Enumerable.Range(1, 5).Reverse().Select(Function(i) "<option value=""" & i & """>" & i & "</option>")) & "</select>" &
+                 "<textarea name=""comment""></textarea><input type=""submit"" value=""評価を公開する""></form>")
         ElseIf path.StartsWith("/seller/") Then
             Dim s = Uri.UnescapeDataString(path.Substring(8))
             Html(ctx, 200, "出品者のオークション", user, "<p>" & H(s) & " の出品</p>" & List(Auctions.Values.Where(Function(x) x.Seller = s AndAlso Not x.Ended)))

@@ -265,7 +265,7 @@ Namespace Microsoft.Web.WebView2.Core
         Private Shared Function Literal(text As String) As Object
             text = text.Trim()
             Dim m = Regex.Match(text, "^(['""])(.*)\1$", RegexOptions.Singleline)
-            If m.Success Then Return Regex.Replace(m.Groups(2).Value, "\\(.)", "$1")
+            If m.Success Then Return Regex.Replace(m.Groups(2).Value, "\\(.)", Function(c) If(c.Groups(1).Value = "n", vbLf, If(c.Groups(1).Value = "r", vbCr, If(c.Groups(1).Value = "t", vbTab, c.Groups(1).Value))))
             If text = "true" Then Return True
             If text = "false" Then Return False
             Return text
