@@ -226,6 +226,7 @@ Partial Public Class Form1
         InitializeAsync()
         CodeWeit()
 
+        subInit()
         If Trim(InfoPotalSite) = "" Then
             WebView1_NaviGationExe("https://auctions.yahoo.co.jp/openwatchlist/jp/show/mystatus?select=watchlist&watchclosed=0")
 
@@ -238,7 +239,6 @@ Partial Public Class Form1
             WebView1_NaviGationExe(InfoPotalSite)
         End If
 
-        subInit()
         EN = 3329
         txtAutoNyuusatuKingaku.Focus()
 
@@ -302,6 +302,10 @@ Partial Public Class Form1
             SplitContainer3.Panel1Collapsed = True
             SplitContainer4.Panel1Collapsed = True
             EN = 3368
+        Else
+            Rad_3.Visible = True
+            Rad_2.Visible = True
+            Rad_1.Visible = True
         End If
         EN = 3370
 
