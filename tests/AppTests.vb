@@ -111,8 +111,11 @@ Public Class AppTests
                    f.cmbLog.SelectedItem = 名前
                End Sub)
             Assert.Equal(本文, Ui(Function() f.txtIventLog.Text))
-            Ui(Sub() f.LogClear.PerformClick())
-            Assert.Equal("", Ui(Function() f.txtIventLog.Text))
+            ' 時計の刻みが案内を書き足す前に、同じ呼び出しの中で読みます
+            Assert.Equal("", Ui(Function()
+                                    f.LogClear.PerformClick()
+                                    Return f.txtIventLog.Text
+                                End Function))
         Finally
             File.Delete(ログ)
             Ui(Sub()

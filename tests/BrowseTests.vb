@@ -35,8 +35,8 @@ Public Class BrowseTests
     <Fact>
     Public Sub 戻る進む再読込と移動ボタンでページが変わる()
         Dim f = Prog.Main
-        開く(f, 一覧)
-        開く(f, 残り時間)
+        閲覧.開く(f, 一覧)
+        閲覧.開く(f, 残り時間)
         Dim 最初 = ページ(f)
         Assert.Contains("var timeLeft = ", 最初)
 
@@ -70,14 +70,14 @@ Public Class BrowseTests
                                dallanor.Module1.kakinninsyo = 試用
                            End Sub)
         Try
-            開く(f, 商品)
+            閲覧.開く(f, 商品)
             押す(f.btnお気に入り)
             Assert.NotEqual(元, File.ReadAllBytes(設定))
             Ui(Sub() dallanor.Module1.InfoPotalSite = "")
             読込()
             Assert.Equal(商品, Ui(Function() dallanor.Module1.InfoPotalSite))
 
-            開く(f, 一覧)
+            閲覧.開く(f, 一覧)
             押す(f.btnMYページへ移動)
             WaitFor(Function() f.txtShowUrl.Text = 商品, 20)
         Finally

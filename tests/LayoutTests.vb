@@ -12,7 +12,7 @@ Public Class LayoutTests
     <Fact>
     Public Sub パネルの開閉とオークション画面以外での画面切替()
         Dim f = Prog.Main
-        開く(f, 一覧)
+        閲覧.開く(f, 一覧)
         WaitFor(Function() Not dallanor.Module1.現在の表示, 10)
 
         ' 操作パネルを閉じて開く
@@ -39,11 +39,11 @@ Public Class LayoutTests
     Public Sub 出品者の欄のアドレスを商品ページのリンクから読む()
         Dim f = Prog.Main
         Dim 読む = Function(kind As String) Ui(Function() CStr(GetType(dallanor.Form1).GetMethod("RES_ADDRESS", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {kind})))
-        開く(f, 商品)
+        閲覧.開く(f, 商品)
         Assert.Equal("https://auctions.yahoo.co.jp/jp/show/rating?userID=seller_b", 読む("HYOUKA"))
         Assert.Equal("https://auctions.yahoo.co.jp/seller/seller_b", 読む("SONOTA_AUC"))
         Assert.Equal("https://auctions.yahoo.co.jp/jp/show/qanda?aID=t100000002", 読む("SHITUMON"))
-        開く(f, 一覧)
+        閲覧.開く(f, 一覧)
         Assert.Equal("", 読む("HYOUKA"))
     End Sub
 End Class

@@ -118,6 +118,7 @@ Public Class MailTests
                    dallanor.Module1.info価格更新 = 初期設定.保存値("[23]") = "True"
                    dallanor.Module1.infoChk_SMTPport = 初期設定.保存値("[35]")
                    dallanor.Module1.kakinninsyo = True
+                   dallanor.Module1.ZirashiCheck = False
                End Sub)
 
             ' 「携帯で監視」: Gmail では問わずに価格更新を保ちます

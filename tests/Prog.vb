@@ -17,6 +17,7 @@ Public Module Prog
 
     Private 代役 As Process
     Private marshal As Control
+    Private uiThread As Thread
     Private startError As Exception
     Private shown As Boolean
     Private ReadOnly 閉じた画面 As New List(Of Form)
@@ -33,7 +34,7 @@ Public Module Prog
         "t100000006" & vbTab & "試験用の万年筆" & vbTab & "seller_a" & vbTab & "1500" & vbTab & "-" & vbTab & "1" & vbTab & "yes" & vbTab & "3600" & vbTab & "Yahoo!かんたん決済",
         "t100000007" & vbTab & "試験用の革財布" & vbTab & "seller_b" & vbTab & "2500" & vbTab & "-" & vbTab & "1" & vbTab & "no" & vbTab & "3600" & vbTab & "Yahoo!かんたん決済",
         "t100000008" & vbTab & "試験用の置時計" & vbTab & "seller_a" & vbTab & "700" & vbTab & "-" & vbTab & "1" & vbTab & "yes" & vbTab & "3600" & vbTab & "Yahoo!かんたん決済",
-        "t100000009" & vbTab & "試験用の鉄道模型" & vbTab & "seller_b" & vbTab & "3000" & vbTab & "-" & vbTab & "1" & vbTab & "no" & vbTab & "3600" & vbTab & "Yahoo!かんたん決済",
+        "t100000009" & vbTab & "試験用の鉄道模型" & vbTab & "seller_b" & vbTab & "3000" & vbTab & "-" & vbTab & "1" & vbTab & "yes" & vbTab & "3600" & vbTab & "Yahoo!かんたん決済",
         "t100000010" & vbTab & "試験用の絵本" & vbTab & "seller_a" & vbTab & "200" & vbTab & "-" & vbTab & "1" & vbTab & "no" & vbTab & "3600" & vbTab & "Yahoo!かんたん決済"}
 
     Public ReadOnly Property Main As dallanor.Form1
@@ -67,9 +68,9 @@ Public Module Prog
             Environment.SetEnvironmentVariable("DALLANOR_NTP_SERVER", "127.0.0.1")
 
             Dim ready As New ManualResetEventSlim()
-            Dim ui As New Thread(Sub() UiMain(ready)) With {.IsBackground = True}
-            ui.SetApartmentState(ApartmentState.STA)
-            ui.Start()
+            uiThread = New Thread(Sub() UiMain(ready)) With {.IsBackground = True}
+            uiThread.SetApartmentState(ApartmentState.STA)
+            uiThread.Start()
             ready.Wait()
         End SyncLock
         WaitFor(Function() shown, 120)
@@ -128,6 +129,14 @@ Public Module Prog
     End Sub
 
     Private Sub Stop_()
+        ' 画面のスレッドを途中で打ち切らないように、窓を閉じて終わるのを待ちます
+        Try
+            If uiThread IsNot Nothing AndAlso uiThread.IsAlive Then
+                marshal.BeginInvoke(New Action(AddressOf Application.ExitThread))
+                uiThread.Join(15000)
+            End If
+        Catch
+        End Try
         Try
             If 代役 IsNot Nothing AndAlso Not 代役.HasExited Then 代役.Kill()
         Catch

@@ -115,7 +115,7 @@ Public Class TradeTests
                                             End Function)
         Dim t As dallanor.Form取引連絡 = Nothing
         Try
-            開く(f, 評価ページ)
+            閲覧.開く(f, 評価ページ)
             t = 補助画面(f)
             Ui(Sub()
                    t.txt本文.Text = 本文
