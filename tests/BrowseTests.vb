@@ -89,6 +89,6 @@ Public Class BrowseTests
                    Next
                End Sub)
         End Try
-        Assert.Equal("", Ui(Function() dallanor.Module1.InfoPotalSite))
+        Assert.Equal(Prog.開始ページ, Ui(Function() dallanor.Module1.InfoPotalSite))
     End Sub
 End Class

@@ -23,6 +23,9 @@ Public Module Prog
     Private ReadOnly 閉じた画面 As New List(Of Form)
 
     Public Const 利用者ID As String = "tester01"
+    ''' <summary>初期設定で保存する開始ページと、起動して最初に開いたページ。</summary>
+    Public Const 開始ページ As String = "http://auctions.yahoo.co.jp/jp/"
+    Public 最初のページ As String
 
     ''' <summary>代役サーバーの競り（タブ区切り: ID 題名 出品者 開始 即決 個数 自動延長 終了秒 支払い）。</summary>
     Private ReadOnly 競り As String() = {
@@ -87,6 +90,7 @@ Public Module Prog
             Dim 設定 As New dallanor.Form設定
             設定.txtUserID.Text = 利用者ID
             設定.txtPassWord.Text = "secret01"
+            設定.txtPotalSite.Text = 開始ページ
             設定.txtSMTP.Text = "127.0.0.1"
             設定.txtPOP.Text = "127.0.0.1"
             設定.txtMail_U_ID.Text = "dallanor"
@@ -105,7 +109,10 @@ Public Module Prog
         For Each f In Application.OpenForms.Cast(Of Form)().ToList()
             If TypeOf f Is dallanor.Form1 AndAlso f.Tag Is Nothing Then
                 f.Tag = "watched"
-                AddHandler f.Shown, Sub() shown = True
+                AddHandler f.Shown, Sub()
+                                        最初のページ = CType(f, dallanor.Form1).WebView1.Source.AbsoluteUri
+                                        shown = True
+                                    End Sub
             ElseIf f.GetType().Name = "MessageBoxForm" Then
                 Dim text = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                 SyncLock Messages
