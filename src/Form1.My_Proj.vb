@@ -337,7 +337,7 @@ Module Module1
 
 
                         If Count_Error <= 5 Then
-                            strSetTemp = strSetTemp.Substring((strSetTemp.IndexOf("Price__value") + 13), 16).Trim
+                            strSetTemp = strSetTemp.Substring((strSetTemp.IndexOf("Price__value") + 14), 16).Trim
                         Else
                             strSetTemp = strSetTemp.Substring((strSetTemp.IndexOf("decTxtAucPrice") + 40), 10).Trim
                         End If

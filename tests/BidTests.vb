@@ -102,7 +102,7 @@ Public Class BidTests
     End Sub
 
     <Fact>
-    Public Sub 自動延長なしの競りは上限の価格で入札する()
+    Public Sub 自動延長なしの競りは上限の価格で入札し落札を記録する()
         Const id = "t100000002"   ' 300円から、自動延長なし
         Dim f = 開く(id, 26)
         Try
@@ -110,6 +110,10 @@ Public Class BidTests
             WaitFor(Function() f.txtIventLog.Text.Contains("自動入札開始！"), 20)
             WaitFor(Function() Not dallanor.Module1.zidou_Nyuusatu_kaishi_Flug OrElse 状態(id, "leader") = Prog.利用者ID, 20)
             Assert.Equal("tester01:700", 状態(id, "maxes"))
+            ' 終了すると落札と終値がログファイルに記録されます
+            Dim ログ = Path.Combine(Prog.WorkDir, "LOG_FILE", "試験用の文庫本.txt")
+            WaitFor(Function() File.Exists(ログ) AndAlso File.ReadAllText(ログ, Text.Encoding.Default).Contains("【あなたが落札しました！】"), 40)
+            Assert.Contains("★終値は300円です★", File.ReadAllText(ログ, Text.Encoding.Default))
         Finally
             後片付け(f, id)
         End Try
