@@ -362,8 +362,6 @@ Partial Public Class Form1
         Dim logon As TKMP.Net.BasicImapLogon
         Dim imapClient As TKMP.Net.ImapClient
 
-        host = System.Net.Dns.GetHostEntry(infoMailServerADD).AddressList(0)
-
         writer = New MailWriter()
 
         logon = New TKMP.Net.BasicImapLogon(infoMailUserID, infoMailPass)
@@ -381,6 +379,8 @@ Partial Public Class Form1
 
 
         Try
+
+            host = System.Net.Dns.GetHostEntry(infoMailServerADD).AddressList(0)
 
             If imapClient.Connect() = False Then
                 int_MailErrorCnt = int_MailErrorCnt + 1
@@ -537,6 +537,7 @@ Partial Public Class Form1
 
         Catch ex As Exception
 
+            int_MailErrorCnt = int_MailErrorCnt + 1
             imapClient.Close()
             imapClient = Nothing
             MailHeaderIdx = 0

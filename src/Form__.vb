@@ -920,12 +920,12 @@ Public Class Form設定
 
         Dim rv_pop_ssl As Boolean = True
         Dim rv_pop_port As Integer = 993
-        Dim IP As IPAddress = Dns.GetHostEntry(pop_server).AddressList(0)
 
         '--- オブジェクト類
         Dim Writer As New MailWriter()
 
         Try
+            Dim IP As IPAddress = Dns.GetHostEntry(pop_server).AddressList(0)
 
             Dim STRMSGH(1) As String
 
@@ -976,12 +976,12 @@ Public Class Form設定
 
         Dim rv_pop_ssl As Boolean = True
         Dim rv_pop_port As Integer = 993
-        Dim IP As IPAddress = Dns.GetHostEntry(pop_server).AddressList(0)
 
         '--- オブジェクト類
         Dim Writer As New MailWriter()
 
         Try
+            Dim IP As IPAddress = Dns.GetHostEntry(pop_server).AddressList(0)
 
             Dim STRMSGH(1) As String
 

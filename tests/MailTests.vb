@@ -179,4 +179,39 @@ Public Class MailTests
             戻す()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub 打ち間違えたメールサーバー名は受信確認が誤りと答え価格更新の受信は失敗を数えて続く()
+        Prog.Start()
+        Const 誤り As String = "imap.gmail.con"
+        Dim 開いたまま = False
+        Prog.ClearMessages()
+        初期設定.開く(Sub(画面)
+                      画面.txtPOP.Text = 誤り
+                      Prog.Answers.Enqueue(DialogResult.Yes)
+                      Prog.Answers.Enqueue(DialogResult.No)
+                      画面.Btn受信確認.PerformClick()
+                      開いたまま = 画面.Visible
+                  End Sub)
+        SyncLock Prog.Messages
+            Assert.Equal("エラー:メール受信設定に誤りがあります", Prog.Messages.Last())
+        End SyncLock
+        Assert.True(開いたまま)
+
+        ' 予約中に別スレッドで走るメール受信 (Shared_Mail価格更新) は失敗を数えて戻ります
+        Dim 元 = Ui(Function() dallanor.Module1.infoMailServerADD)
+        Try
+            Ui(Sub()
+                   dallanor.Module1.infoMailServerADD = 誤り
+                   dallanor.Module1.int_MailErrorCnt = 0
+               End Sub)
+            dallanor.Form1.Shared_Mail価格更新()
+            Assert.Equal(1, Ui(Function() dallanor.Module1.int_MailErrorCnt))
+        Finally
+            Ui(Sub()
+                   dallanor.Module1.infoMailServerADD = 元
+                   dallanor.Module1.int_MailErrorCnt = 0
+               End Sub)
+        End Try
+    End Sub
 End Class
