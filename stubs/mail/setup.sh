@@ -15,7 +15,6 @@
 # verify it. Nothing leaves this machine: every recipient, of any domain, is rewritten to
 # dallanor@localhost and delivered to /home/dallanor/Maildir, which dovecot reads; any other
 # transport is an error. Logs: /var/log/dovecot.log and /var/log/postfix.log.
-# Check: python3 stubs/mail/check.py (send over 465, read back over 993 and 110).
 set -euo pipefail
 
 MAILUSER=dallanor
