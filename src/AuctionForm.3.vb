@@ -172,8 +172,9 @@ Partial Public Class AuctionForm
                 Dim Html As String = ""
                 Dim StringPage As String = ""
 
-                ' The loop has no attempt limit. It ends only when all three parses below succeed,
-                ' and it sleeps 100 ms and pumps messages between tries.
+                ' The loop has no attempt limit. It ends when all three parses below succeed, or
+                ' rethrows once the page has finished loading, and it sleeps 100 ms and pumps
+                ' messages between tries.
                 Do Until Flag1
                     Try
 
@@ -196,6 +197,7 @@ Partial Public Class AuctionForm
                         入札額さん = String_html.Replace(",", "")
                         Flag1 = True
                     Catch ex As Exception
+                        If MainBrowser.ReadyState = System.Windows.Forms.WebBrowserReadyState.Complete Then Throw
                         Thread.Sleep(100)
 
                         System.Windows.Forms.Application.DoEvents()
@@ -288,6 +290,7 @@ Partial Public Class AuctionForm
                     入札額さん = String_html.Replace(",", "")
                     Flag1 = True
                 Catch ex As Exception
+                    If MainBrowser.ReadyState = System.Windows.Forms.WebBrowserReadyState.Complete Then Throw
                     Thread.Sleep(100)
 
                     System.Windows.Forms.Application.DoEvents()
@@ -381,7 +384,12 @@ Partial Public Class AuctionForm
             'smtp(送信)オブジェクトの作成
             Dim client_h As System.Net.Mail.SmtpClient = New System.Net.Mail.SmtpClient(送受信ＳＶ)
             'メール送信の実行
-            client_h.Send(hyd)
+            Try
+                client_h.Send(hyd)
+            Finally
+                client_h.Dispose()
+                hyd.Dispose()
+            End Try
 
         Catch ex As Exception
             ' Send failures are only logged, and callers carry on as if the mail was sent.
@@ -440,8 +448,11 @@ Partial Public Class AuctionForm
                 ResultTextBox.Text = String.Concat(ResultTextBox.Text, vbCrLf) & GetTimestamp() & "SMTPサーバー接続失敗"
                 Exit Sub
             End If
-            client.SendMail(writer)
-            client.Close()
+            Try
+                client.SendMail(writer)
+            Finally
+                client.Close()
+            End Try
 
         Catch ex As Exception
             ResultTextBox.Text = String.Concat(ResultTextBox.Text, vbCrLf) & GetTimestamp() & "メール送信処理でエラーが発生しています"
