@@ -3,6 +3,8 @@ Partial Public Class AuctionForm
 
     Friend WithEvents Auction_Timer As System.Windows.Forms.Timer
 
+    Private exitConfirmed As Boolean = False
+
     '認証後に設定画面を表示
     Private Sub OnAuthButtonClick(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles AuthMenuItem.Click
         Dim dialog As Object = New BidDialog
@@ -75,6 +77,7 @@ Partial Public Class AuctionForm
             Call SleepWithButtonsLocked(1500)
         End If
 
+        exitConfirmed = True
         Application.Exit()
 
     End Sub
@@ -878,11 +881,13 @@ Partial Public Class AuctionForm
 
     Private Overloads Sub OnFormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles Me.Closing
 
-        ' Cancel stops only the close. SaveStartInfo and the logout below still run.
+        ' Cancel stops the close, and SaveStartInfo and the logout below are skipped.
+        If exitConfirmed Then Exit Sub
         If AuctionUtil.IsResultSaved = True Then
             '終了実行確認
             If MessageBox.Show("自動入札セット中です" & ControlChars.NewLine & "終了しますか？", "終了確認", MessageBoxButtons.YesNo) = DialogResult.No Then
                 eventArgs.Cancel = True
+                Exit Sub
             ElseIf AuctionUtil.IsDebugMode = False Then
                 SaveAuctionLog()
             End If
