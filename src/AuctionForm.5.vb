@@ -116,15 +116,22 @@ Partial Public Class AuctionForm
         Dim s As StreamReader
         Dim LString As Stream
         Dim aws As New WebClient
-        LString = aws.OpenRead(ls)
-        ' The page is always decoded as EUC-JP, whatever the server declares. Network errors
-        ' propagate to the caller.
-        b = Encoding.GetEncoding("EUC-JP")
-        s = New StreamReader(LString, b)
+        Try
+            LString = aws.OpenRead(ls)
+            Try
+                ' The page is always decoded as EUC-JP, whatever the server declares. Network errors
+                ' propagate to the caller.
+                b = Encoding.GetEncoding("EUC-JP")
+                s = New StreamReader(LString, b)
 
-        strlocal = s.ReadToEnd
-        s.Close()
-        LString.Close()
+                strlocal = s.ReadToEnd
+                s.Close()
+            Finally
+                LString.Close()
+            End Try
+        Finally
+            aws.Dispose()
+        End Try
         O = strlocal
         Return O
     End Function
@@ -583,7 +590,7 @@ Partial Public Class AuctionForm
             Web_Update.Dispose()
 
             ' Reads 4 characters after "Ver_Idx:" and compares them with DefaultFontSize. Any
-            ' network or parse failure is swallowed with no message.
+            ' network or parse failure is reported with a message.
             If CInt(Update_Window_Settings.Substring(Update_Window_Settings.IndexOf("Ver_Idx:") + 8, 4).Trim()) > AuctionUtil.DefaultFontSize Then
                 AuctionUtil.IsCompleted = False
                 ShowUpdateDialog()
@@ -593,6 +600,7 @@ Partial Public Class AuctionForm
 
 
         Catch ex As Exception
+            MsgBox("更新情報を取得できませんでした。インターネットへ接続してください")
         End Try
     End Sub
 
@@ -617,7 +625,8 @@ Partial Public Class AuctionForm
                     Dim Msg_Start As Integer = 0
                     ' The note is the text between "UpdateMsg:" and "U_Msg_end". If extraction
                     ' fails, DefaultNote keeps its old value and the dialog still opens.
-                    Msg_Start = Update_Window_Settings.IndexOf("UpdateMsg:") + 10
+                    Msg_Start = Update_Window_Settings.IndexOf("UpdateMsg:")
+                    If Msg_Start <> -1 Then Msg_Start = Msg_Start + 10
 
                     Dim Msg_End As Integer = 0
                     Msg_End = Update_Window_Settings.IndexOf("U_Msg_end", Msg_Start)
@@ -629,6 +638,7 @@ Partial Public Class AuctionForm
                 Update_Uri_Check = New ShareUpgradeForm()
 
                 Update_Uri_Check.ShowDialog()
+                Update_Uri_Check.Dispose()
             End If
 
         Catch ex As Exception
