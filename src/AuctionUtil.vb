@@ -343,6 +343,9 @@ Module AuctionUtil
                     gotText = True
 
                 Catch ex As Exception
+                    If Not My.Forms.MainForm.AuctionBrowser.IsBusy Then
+                        Exit While
+                    End If
                     System.Threading.Thread.Sleep(100)
                     System.Windows.Forms.Application.DoEvents()
                 End Try
