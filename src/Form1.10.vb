@@ -848,6 +848,7 @@ Partial Public Class Form1
             EN = 4307
             If MessageBox.Show("自動入札セット中です" & vbNewLine & "終了しますか？", "終了確認", MessageBoxButtons.YesNo) = DialogResult.No Then
                 e.Cancel = True
+                Exit Sub
             Else
                 ' The log is written only when infoChk_AucLogHozon is False, and only while
                 ' bolAutoBtnFrag is set.
@@ -859,8 +860,8 @@ Partial Public Class Form1
         End If
         EN = 4318
         EN = 4320
-        ' This runs on every close, including when the confirmation above cancelled it, and the
-        ' logout below runs in that case as well.
+        ' This runs on every close that the confirmation above did not cancel, and so does the
+        ' logout below.
         subStartInfo_Write()
         EN = 4322
         If infoChk_logout Then
@@ -897,12 +898,16 @@ Partial Public Class Form1
                     NotifyIcon1.Visible = False
                     ' Application.Exit raises the closing events, so Form1_Closing also runs,
                     ' saves the settings again and may ask again.
-                    Application.Exit()
+                    Dim ceExit As New CancelEventArgs
+                    Application.Exit(ceExit)
+                    If ceExit.Cancel Then NotifyIcon1.Visible = True
                 End If
             Else
                 subStartInfo_Write()
                 NotifyIcon1.Visible = False
-                Application.Exit()
+                Dim ceExit As New CancelEventArgs
+                Application.Exit(ceExit)
+                If ceExit.Cancel Then NotifyIcon1.Visible = True
                 EN = 4357
             End If
             EN = 4359

@@ -104,6 +104,15 @@ Public Class WatchTests
             WaitFor(Function() f.btnAutoNyuusatu.Text = "", 5)
             WaitFor(Function() f.btnAutoNyuusatu.Text = "待機中...", 5)
 
+            ' 予約中に閉じようとして「いいえ」と答えれば、画面は開いたままでログアウトもしない
+            Ui(Sub()
+                   dallanor.Module1.infoChk_logout = True
+                   f.Close()
+                   dallanor.Module1.infoChk_logout = False
+               End Sub)
+            Assert.False(Ui(Function() f.IsDisposed))
+            Assert.EndsWith("/jp/auction/t100000001", Ui(Function() f.WebView1.Source.AbsoluteUri))
+
             Prog.Answers.Enqueue(DialogResult.Yes)
             Ui(Sub() f.btnAutoNyuusatu.PerformClick())
             Assert.False(Ui(Function() dallanor.Module1.zidou_Nyuusatu_kaishi_Flug))
