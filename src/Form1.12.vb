@@ -62,6 +62,7 @@ Partial Public Class Form1
             Dim mails As TKMP.Net.MailData() = PopClient.MailDatas
             EN = 5160
             ReDim MailHeaderList(mails.Length - 1, 3)
+            Dim SrvIdx(mails.Length - 1) As Integer
             EN = 5162
             EN = 5163
             Dim cou As Integer
@@ -69,6 +70,7 @@ Partial Public Class Form1
 
                 Dim mail As TKMP.Net.MailData = mails(cou)
 
+                SrvIdx(MailHeaderIdx) = cou
                 Get_maildata(mail)
                 Application.DoEvents()
             Next
@@ -82,6 +84,7 @@ Partial Public Class Form1
 
                 For cou = 0 To UBound(MailHeaderList)
                     EN = 5180
+                    If MailHeaderList(cou, 0) Is Nothing Then Exit For
 
                     If MailHeaderList(cou, 2).IndexOf("更新通知") <> -1 AndAlso MailHeaderList(cou, 2).IndexOf("Re") <> -1 AndAlso MailHeaderList(cou, 3).IndexOf(auctionID) <> -1 Then
                         IdxBackup = cou
@@ -115,7 +118,7 @@ Partial Public Class Form1
             EN = 5213
             If IdxBackup <> -1 Then
                 EN = 5215
-                PopClient.MailDatas(IdxBackup).Delete()
+                PopClient.MailDatas(SrvIdx(IdxBackup)).Delete()
                 EN = 5220
             End If
 
@@ -438,11 +441,12 @@ Partial Public Class Form1
                 '中止アップデートの表示を追加
                 Try
                     Dim intNo_update_Start As Integer = 0
-                    intNo_update_Start = result.IndexOf("UpdateMsg:") + 10
+                    intNo_update_Start = result.IndexOf("UpdateMsg:")
+                    If intNo_update_Start <> -1 Then intNo_update_Start = intNo_update_Start + 10
 
                     EN = 5480
                     Dim intNo_update_end As Integer = 0
-                    intNo_update_end = result.IndexOf("U_Msg_end", intNo_update_Start)
+                    intNo_update_end = If(intNo_update_Start = -1, -1, result.IndexOf("U_Msg_end", intNo_update_Start))
                     EN = 5483
                     If intNo_update_Start <> -1 And intNo_update_end <> -1 Then
                         infoUpdate_msg = result.Substring(intNo_update_Start, intNo_update_end - intNo_update_Start)
