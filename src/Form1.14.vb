@@ -305,16 +305,22 @@ Partial Public Class Form1
         Dim strURL As String = "http://www.author-site.example/software/update.html" '※←※利用者は変更禁止
         EN = 5374
         Dim wCli As New System.Net.WebClient
-        wCli.Encoding = Encoding.GetEncoding(65001)
-        Dim Rs As String = wCli.DownloadString(strURL)
-        EN = 5379
-        wCli.Dispose()
-        EN = 5381
-        If CInt(Rs.Substring(Rs.IndexOf("Ver_Idx:") + 8, 4).Trim) > Module1.Ver_Idx Then
-            ソフト更新確認()
-        Else
-            MsgBox("現在、最新版です")
-        End If
+        Try
+            wCli.Encoding = Encoding.GetEncoding(65001)
+            Dim Rs As String = wCli.DownloadString(strURL)
+            EN = 5379
+            wCli.Dispose()
+            EN = 5381
+            If CInt(Rs.Substring(Rs.IndexOf("Ver_Idx:") + 8, 4).Trim) > Module1.Ver_Idx Then
+                ソフト更新確認()
+            Else
+                MsgBox("現在、最新版です")
+            End If
+        Catch ex As Exception
+            wCli.Dispose()
+            M_Err = M_Err & "," & EN
+            MsgBox("インターネットへ接続してください")
+        End Try
     End Sub
 
     Function FNC_ERROR_CHK()  'ERROR_CHK（For入札ループ内部処理）
@@ -423,6 +429,9 @@ Partial Public Class Form1
 
                         'メールヘッダーを受信
                         If message.ReadHeader() = False Then
+                            imapClient.Close()
+                            imapClient = Nothing
+                            MailHeaderIdx = 0
                             Exit Sub
                         End If
 
@@ -575,10 +584,12 @@ Partial Public Class Form1
             skt.ReceiveTimeout = 1000
 
             '// 取得する
-            skt.Receive(sntpData)
-
-            '// 終了する
-            skt.Close()
+            Try
+                skt.Receive(sntpData)
+            Finally
+                '// 終了する
+                skt.Close()
+            End Try
 
             Dim dblNTPTime As Decimal
             Dim decDay As Decimal
