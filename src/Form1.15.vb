@@ -60,18 +60,19 @@ Partial Public Class Form1
                 idx_form(0) = html.IndexOf(idx_cp1)
                 ' Each search starts one past the previous hit, so the entries hold successive
                 ' <form positions; a miss gives -1.
-                idx_form(1) = html.IndexOf(idx_cp1, idx_form(0) + 1)
-                idx_form(2) = html.IndexOf(idx_cp1, idx_form(1) + 1)
-                idx_form(3) = html.IndexOf(idx_cp1, idx_form(2) + 1)
-                idx_form(4) = html.IndexOf(idx_cp1, idx_form(3) + 1)
+                idx_form(1) = If(idx_form(0) < 0, -1, html.IndexOf(idx_cp1, idx_form(0) + 1))
+                idx_form(2) = If(idx_form(1) < 0, -1, html.IndexOf(idx_cp1, idx_form(1) + 1))
+                idx_form(3) = If(idx_form(2) < 0, -1, html.IndexOf(idx_cp1, idx_form(2) + 1))
+                idx_form(4) = If(idx_form(3) < 0, -1, html.IndexOf(idx_cp1, idx_form(3) + 1))
 
                 ' Slot 5 holds the preview URL position; the loop stops before it and compares it
                 ' against each form start.
                 idx_form(5) = html.IndexOf(idx_cp2)
 
                 For idx_cnt = 0 To idx_form.Length - 2
-                    If (idx_form(5) <= idx_form(idx_cnt)) Then
+                    If (idx_form(5) >= 0 AndAlso idx_form(5) <= idx_form(idx_cnt)) Then
                         SubmitIDX = idx_cnt - (1).ToString
+                        Exit For
                     End If
 
                 Next
