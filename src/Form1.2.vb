@@ -116,7 +116,7 @@ Partial Public Class Form1
             NavifationExe_web2_flag = False
 
         Catch ex As Exception
-
+            NavifationExe_web2_flag = False
         End Try
     End Sub
 
@@ -137,8 +137,8 @@ Partial Public Class Form1
                 Thread.Sleep(1)
                 lcntWeit += 1
                 Application.DoEvents()
-                View2_Sub_Weit_flag = False
             Loop
+            View2_Sub_Weit_flag = False
         Catch ex As Exception
 
         End Try
