@@ -209,7 +209,7 @@ Partial Public Class Form1
         EN = 1027
 
         If url = "" Then
-            WebView1.CoreWebView2.Source.ToString()
+            url = WebView1.CoreWebView2.Source.ToString()
         Else
         End If
 
