@@ -216,17 +216,16 @@ Partial Public Class Form1
 
                             Try
                                 If NyuusatuMaeKingakuSet.IndexOf("あなたが現在の最高額入札者です") <> -1 Then
-                                    ' Seven characters are taken, starting 14 after the start of
-                                    ' "Price__value" (12 letters plus 2), and then cut at 円. For
+                                    ' The text is taken from 14 after the start of
+                                    ' "Price__value" (12 letters plus 2) through the next 円, and then cut at 円. For
                                     ' example, `">1,200円<` gives "1,200", which becomes "1200".
-                                    click_kekka = NyuusatuMaeKingakuSet.Substring(NyuusatuMaeKingakuSet.IndexOf("Price__value") + 14, 7)
+                                    click_kekka = NyuusatuMaeKingakuSet.Substring(NyuusatuMaeKingakuSet.IndexOf("Price__value") + 14, NyuusatuMaeKingakuSet.IndexOf("円", NyuusatuMaeKingakuSet.IndexOf("Price__value") + 14) - NyuusatuMaeKingakuSet.IndexOf("Price__value") - 13)
                                 Else
-                                    click_kekka = NyuusatuMaeKingakuSet.Substring(NyuusatuMaeKingakuSet.IndexOf("Price__value") + 14, 7)
+                                    click_kekka = NyuusatuMaeKingakuSet.Substring(NyuusatuMaeKingakuSet.IndexOf("Price__value") + 14, NyuusatuMaeKingakuSet.IndexOf("円", NyuusatuMaeKingakuSet.IndexOf("Price__value") + 14) - NyuusatuMaeKingakuSet.IndexOf("Price__value") - 13)
                                 End If
 
-                                ' If the price has more than six characters before 円, such as
-                                ' 123,000円, the 円 falls outside the seven taken. IndexOf then
-                                ' returns -1, Substring throws, and the Catch uses int_yobi
+                                ' If no 円 follows the price, the length is negative,
+                                ' Substring throws, and the Catch uses int_yobi
                                 ' instead.
                                 click_kekka = click_kekka.Substring(0, click_kekka.IndexOf("円"))
                                 mail_kingaku_temp = click_kekka.Replace(",", "")
@@ -278,6 +277,7 @@ Partial Public Class Form1
                         '■■■■■■ 起動パスをかけます。
                         If Info起動パスワード <> "" And Info認証可否 = False And Info自動入札パス確認 = False Then
                             frm_Nin.ShowDialog()
+                            frm_Nin.Dispose()
                             EN = 1384
                             If Info認証可否 Then
                             Else
@@ -378,8 +378,8 @@ Partial Public Class Form1
 
                         EN = 1449
                         Dim sikityou As Boolean = False
-                        ' Unlike the price loop, this loop has no error count. It repeats every
-                        ' 100 ms until the summary text can be built.
+                        ' Like the price loop, this loop stops once Count_Error exceeds intErrLoop.
+                        ' It repeats every 100 ms until the summary text can be built.
                         Do Until sikityou = True
                             Try
                                 Dim str_keika As String = ""
@@ -430,8 +430,14 @@ Partial Public Class Form1
                                                                     vbCrLf
 
                                 sikityou = True
+                                Count_Error = 0
                             Catch ex As Exception
                                 M_Err = M_Err & "," & EN
+                                Count_Error = Count_Error + 1
+                                If Count_Error > intErrLoop Then
+                                    sikityou = True
+                                    Count_Error = 0
+                                End If
                                 System.Threading.Thread.Sleep(100)
                                 System.Windows.Forms.Application.DoEvents()
                             End Try
