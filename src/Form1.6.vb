@@ -135,7 +135,7 @@ Partial Public Class Form1
                 EN = 1696
                 ' The text box value is compared numerically against the next allowed bid. Above
                 ' the limit, no bid is placed.
-                If Sai_price > txtAutoNyuusatuKingaku.Text Then
+                If Sai_price > Val(txtAutoNyuusatuKingaku.Text) Then
                     '入札せずに待機
                     EN = 1699
                     ' If the wait flag is off, the run ends through the end branch. Otherwise the
@@ -238,7 +238,6 @@ Partial Public Class Form1
                     Catch ex As Exception
                         'エラーログ取得
                         M_Err = M_Err & "," & EN
-                        M_Err = EN
                         NTPTime()
                         ' When retries are exhausted, the last fetched HTML is checked to log a
                         ' reason, then Time and the notification mail run.
@@ -346,6 +345,7 @@ Partial Public Class Form1
 
         Do Until bolExit_do_LOOP1_OK
             Try
+                Count_Error = Count_Error + 1
                 EN = 1880
                 Sai_price = 0
                 Try
@@ -407,15 +407,26 @@ Partial Public Class Form1
 
                     EN = 1914
                     EN = 1915
+                    LoopCnt = 0
+                    Count_Error = 0
                     Exit Sub
                 End If
 
-                ' LoopCnt is reset only after a read that is not abandoned.
+                ' LoopCnt is reset here after a read that is not abandoned, and above when one is.
                 LoopCnt = 0
+                Count_Error = 0
                 bolExit_do_LOOP1_OK = True
             Catch ex As Exception
                 'エラーログ取得
                 M_Err = M_Err & "," & EN
+                If Count_Error > intErrLoop Then
+                    Count_Error = 0
+                    Sainyuusatu_Kyoka = False
+                    txtIventLog.Text = txtIventLog.Text & vbCrLf & "再入札に失敗しました、設定時刻に再試行します。"
+                    WebView1_NaviGationExe(urltmp)
+                    ImaSaikouNyuusatusya_Yes_No = False
+                    Exit Sub
+                End If
                 Thread.Sleep(100)
                 Application.DoEvents()
             End Try
