@@ -300,12 +300,13 @@ Partial Public Class Form1
                     txtIventLog.Text = txtIventLog.Text & vbCrLf & Get_S_time() & "１_SendMail_25現在の設定ではメールが送信できません"
                 ElseIf infoChk_SMTPport = "2" Then
                     SendMail_Gmail(strMsubject, strMbody, strName1, strAdrr1, strName2, strAdrr2, strSMTP1)
+                    txtIventLog.Text = txtIventLog.Text & vbCrLf & vbCrLf & Get_S_time() & "新価格をメール送信" & vbCrLf
                 ElseIf infoChk_SMTPport = "3" Then
                     SendMail_Gmail(strMsubject, strMbody, strName1, strAdrr1, strName2, strAdrr2, strSMTP1)
+                    txtIventLog.Text = txtIventLog.Text & vbCrLf & vbCrLf & Get_S_time() & "新価格をメール送信" & vbCrLf
                 ElseIf infoChk_SMTPport = "0" Then
                     txtIventLog.Text = txtIventLog.Text & vbCrLf & Get_S_time() & "0_SendMail_25現在の設定ではメールが送信できません"
                 End If
-                txtIventLog.Text = txtIventLog.Text & vbCrLf & vbCrLf & Get_S_time() & "新価格をメール送信" & vbCrLf
                 EN = 2402
             End If
         End If
@@ -385,9 +386,10 @@ Partial Public Class Form1
                 Dim intInfoAutoKinngaku As Integer = 0
                 Dim strHtmlTemp As String = ""
                 Dim strSaikouNyuusatu1 As String = ""
+                Dim intRetryCnt As Integer = 0
                 EN = 2486
-                ' Unlike the re-bid check this loop has no retry limit: it repeats about every 100
-                ' ms until the price parses.
+                ' This loop repeats about every 100 ms until the price parses, and gives up
+                ' after more than intErrLoop failures.
                 Do Until Error_err_flg = True
                     Try
                         WebView1_ExeScriptAsync("document.documentElement.outerHTML")    'Janvascript使用
@@ -401,10 +403,11 @@ Partial Public Class Form1
                             ' character after it; a second match at 500 yields the trimmed text at
                             ' 507 to 516.
                             Dim idx As Integer = strSaikouNyuusatu1.IndexOf("最高額入札者", 1)
-                            strSaikouNyuusatu1 = strSaikouNyuusatu1.Substring(strSaikouNyuusatu1.IndexOf("最高額入札者", idx + 7) + 7, 10).Trim()
+                            Dim idx2 As Integer = If(idx = -1, -1, strSaikouNyuusatu1.IndexOf("最高額入札者", idx + 7))
+                            strSaikouNyuusatu1 = If(idx2 = -1, "○○", strSaikouNyuusatu1.Substring(idx2 + 7, 10).Trim())
                         Catch ex As Exception
-                            ' Only a slice past the end of the page throws; a missing label does
-                            ' not, and yields whatever text follows index 6.
+                            ' A slice past the end of the page throws; a missing label gives
+                            ' the same "○○" above.
                             strSaikouNyuusatu1 = "○○"
                         End Try
                         EN = 2493
@@ -426,6 +429,11 @@ Partial Public Class Form1
                         Error_err_flg = True
                     Catch ex As Exception
                         M_Err = M_Err & "," & EN
+                        intRetryCnt = intRetryCnt + 1
+                        If intRetryCnt > intErrLoop Then
+                            txtIventLog.Text = txtIventLog.Text & vbCrLf & Get_S_time() & "更新通知処理でエラーが発生しました"
+                            Exit Sub
+                        End If
                         Threading.Thread.Sleep(100)
                         Application.DoEvents()
                     End Try
@@ -436,7 +444,7 @@ Partial Public Class Form1
                 ''通知価格チェック
                 If RefTimeFlag = 0 Then
                     ''通知価格と入札価格比較
-                    If intKenzaiKinnkaku >= CInt(txtAutoNyuusatuKingaku.Text) Then
+                    If intKenzaiKinnkaku >= If(txtAutoNyuusatuKingaku.Text <> "", CInt(txtAutoNyuusatuKingaku.Text), 0) Then
                         EN = 2510
                         mail_kingaku_temp = intKenzaiKinnkaku
                         EN = 2512
