@@ -51,7 +51,12 @@ Partial Public Class Form1
                         ' characters beginning 7 past that point, and any exception falls back to
                         ' "○○".
                         Dim num1 As Integer = MAIL_NYUSATU.IndexOf("最高額入札者", 1)
-                        MAIL_NYUSATU = MAIL_NYUSATU.Substring(MAIL_NYUSATU.IndexOf("最高額入札者", num1 + 7) + 7, 10).Trim
+                        Dim num2 As Integer = If(num1 = -1, -1, MAIL_NYUSATU.IndexOf("最高額入札者", num1 + 7))
+                        If num2 = -1 Then
+                            MAIL_NYUSATU = "○○"
+                        Else
+                            MAIL_NYUSATU = MAIL_NYUSATU.Substring(num2 + 7, 10).Trim
+                        End If
                     Catch ex As Exception
                         MAIL_NYUSATU = "○○"
                     End Try
@@ -194,8 +199,11 @@ Partial Public Class Form1
                 Exit Sub
             End If
             EN = 2751
-            smtp.SendMail(objMail)
-            smtp.Close()
+            Try
+                smtp.SendMail(objMail)
+            Finally
+                smtp.Close()
+            End Try
             EN = 2754
         Catch ex As Exception
             M_Err = M_Err & "," & EN
@@ -233,8 +241,11 @@ Partial Public Class Form1
                 Exit Sub
             End If
             EN = 2800
-            smtp.SendMail(objMail)
-            smtp.Close()
+            Try
+                smtp.SendMail(objMail)
+            Finally
+                smtp.Close()
+            End Try
             EN = 2803
         Catch ex As Exception
             M_Err = M_Err & "," & EN
