@@ -72,9 +72,10 @@ Partial Public Class Form1
 
 
     Public Sub WebView1_multi_ExeScript_price(ByVal _price As String)
+        Dim prevFlag As Boolean = NavifationExe_flag
         Try
             ' Holding NavifationExe_flag makes WebView1_NaviGationExe skip while the bid fields
-            ' are filled. The Catch releases it on any failure.
+            ' are filled. The Catch restores its earlier value on any failure.
             NavifationExe_flag = True
             ' The page may carry several bid forms, and each of the first five gets the same Bid
             ' value.
@@ -84,13 +85,14 @@ Partial Public Class Form1
             WebView1_ExeScriptAsync("document.forms[3].elements['Bid'].value = '" & _price & "';")
             WebView1_ExeScriptAsync("document.forms[4].elements['Bid'].value = '" & _price & "';")
 
-            NavifationExe_flag = False
+            NavifationExe_flag = prevFlag
         Catch ex As Exception
-            NavifationExe_flag = False
+            NavifationExe_flag = prevFlag
         End Try
     End Sub
 
     Public Sub WebView2_multi_ExeScript_price(ByVal _price As String)
+        Dim prevFlag As Boolean = NavifationExe_flag
         Try
             ' This shares NavifationExe_flag with WebView1, so a WebView1 navigation is blocked
             ' while this runs.
@@ -101,9 +103,9 @@ Partial Public Class Form1
             WebView2_ExeScriptAsync("document.forms[3].elements['Bid'].value = '" & _price & "';")
             WebView2_ExeScriptAsync("document.forms[4].elements['Bid'].value = '" & _price & "';")
 
-            NavifationExe_flag = False
+            NavifationExe_flag = prevFlag
         Catch ex As Exception
-            NavifationExe_flag = False
+            NavifationExe_flag = prevFlag
         End Try
     End Sub
 
