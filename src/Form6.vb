@@ -5,7 +5,9 @@ Public Class Form6
         btn_norikae.Enabled = False
         Button1.Enabled = False
         infoAutoUpdate = True
-        Call CObj(New FormUpdate()).ShowDialog()
+        Using dlgUpdate As New FormUpdate()
+            Call CObj(dlgUpdate).ShowDialog()
+        End Using
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
