@@ -340,11 +340,9 @@ Public Class Form評価
                         End If
                     End If
                 Catch ex As Exception
-                    ' On a list with no next page, any exception ends the loop, for example a TD
-                    ' index past the end or CInt of an empty count box.
-                    If bolpageht = False Then
-                        bolError = True
-                    End If
+                    ' Any exception ends the loop, for example a TD index past the end or CInt of
+                    ' an empty count box.
+                    bolError = True
 
                 End Try
 
@@ -490,6 +488,7 @@ ENDARU:
                 lbl_kensu.Text = "【出品データ全" & CStr(max_rowcnt - 1) & "件 / 取得完了】"
             Catch ex As Exception
                 bolloadend = True
+                lbl_torikomi.Text = CStr(x) & "番目のデータでエラーが発生しています"
             End Try
         Catch ex As Exception
             lbl_torikomi.Text = "データ取得失敗"
@@ -939,7 +938,7 @@ ENDARU:
     End Sub
     'フォームを閉じる
     Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
-        info売りもん一覧フォーム = False
+        info評価フォーム = False
         Me.Close()
     End Sub
 
