@@ -9,7 +9,7 @@ Public Class Form取引連絡
 
     ''' <summary>
     ''' Writes the body, encrypted, to LOG_FILE2\&lt;title&gt; under the process's current
-    ''' directory. Any failure ends the save silently, with no message.
+    ''' directory. Any failure ends the save with an error message.
     ''' </summary>
     Public Sub subLogFile_Write()
 
@@ -47,7 +47,7 @@ Public Class Form取引連絡
             ' Only the text before the first period becomes the file name, so "memo.v2.txt" is
             ' saved as "memo". Loading and deleting look the file up by the full title, so a title
             ' with a period is not found again under the same text. A title that starts with a
-            ' period gives an empty name, no file is written, and the outer Catch hides this.
+            ' period gives an empty name, no file is written, and the outer Catch reports it.
             If cntピリオド <> -1 Then
                 '区切り文字あり=拡張子の場合
                 'ファイル名の.より前を取得
@@ -100,7 +100,7 @@ Public Class Form取引連絡
             '新規保存完了を通知
             MsgBox("保存完了", MsgBoxStyle.OkOnly, "情報")
         Catch ex As Exception
-
+            MsgBox("保存に失敗しました。" & vbCrLf & ex.Message, MsgBoxStyle.OkOnly, "エラー")
         End Try
 
     End Sub
@@ -417,7 +417,9 @@ B:
                 objStreamReader.Close()
             End If
         Catch ex As Exception
-            objStreamReader.Close()
+            If objStreamReader IsNot Nothing Then
+                objStreamReader.Close()
+            End If
         End Try
 
     End Sub
@@ -477,9 +479,9 @@ B:
                 subコンボ更新()
                 cmbタイトル.Focus()
             Catch ex As Exception
-                ' End stops the whole application, not only this form.
+                ' After the message the form stays open.
                 MsgBox("削除に失敗しました。" & vbCrLf & "ファイルを削除する権限がない可能性があります")
-                End
+                Exit Sub
             End Try
         Else
             MsgBox("データが見つかりません")
