@@ -11,6 +11,7 @@ Public Class Form売りもん一覧
     Dim bolpageht As Boolean = False
     Dim bolscl As Boolean = False
     Dim intpageht As Integer = 0
+    Dim bolloading As Boolean = False
     ''' <summary>
     ''' Listing page URL with the page number appended; rebuilt for each extra page, so it keeps the
     ''' last page read.
@@ -398,6 +399,10 @@ Public Class Form売りもん一覧
     ''' access counts, questions, end time, buy-now price and category.
     ''' </summary>
     Private Sub 一覧取得()
+        If bolloading = True Then
+            Exit Sub
+        End If
+        bolloading = True
 
         Try
 
@@ -529,8 +534,10 @@ Public Class Form売りもん一覧
             Dim blankintx As Integer = 0
             Dim bloknintx As Integer = 0
 
+            Dim rowerr As Integer = 0
             Try
                 For i = 0 To max_rowcnt - 2
+                    Try
                     ' The label text shows on every third row and is blank otherwise, so it blinks
                     ' while loading.
                     Dim cntsp As Integer = i Mod 3
@@ -547,8 +554,7 @@ Public Class Form売りもん一覧
                             Exit For
                         End If
                         ' Assumes RES_ADDRESS found a link for every row. If it found fewer, the
-                        ' index throws, the Catch below ends the loop and the rest of the rows
-                        ' stay unfilled.
+                        ' index throws and the rows without a link stay unfilled.
                         WebBrowser7.Navigate(ARGAUCTION_GET_URL(i))
                         .Rows(i).Cells(14).Value = Trim(ARGAUCTION_GET_URL(i))
                         .Rows(i).Cells(19).Value = Trim(ARGAUCTION_GET_URL2(i))
@@ -613,8 +619,8 @@ Public Class Form売りもん一覧
                         If strtmpurl.IndexOf("出品者への質問 （") <> -1 Then
 
                             ' Throws if fewer than 60 characters follow the match, or if "出品中の商品"
-                            ' is not within them. Either way the Catch below stops the remaining
-                            ' rows.
+                            ' is not within them. Either way this row's details are skipped and
+                            ' the next row is read.
                             strtmpurl = strtmpurl.Substring(strtmpurl.IndexOf("出品者への質問 （") + 8, 60).Trim()
                             strtmpurl = strtmpurl.Substring(0, strtmpurl.IndexOf("出品中の商品")).Trim()
                             .Rows(i).Cells(13).Value = strtmpurl
@@ -633,7 +639,7 @@ Public Class Form売りもん一覧
                         ' breaks are removed.
                         .Rows(i).Cells(15).Value = Trim(Replace(lists(cnt2 - 14).innerText.ToString(), " カレンダーに追加", "").Replace(vbCr, "").Replace(vbLf, "")) '終了日時
 
-                        If strtmpurl.IndexOf("即決価格") <> -1 Then
+                        If WebBrowser7.Document.All.Item(0).InnerText.ToString().IndexOf("即決価格") <> -1 Then
                             .Rows(i).Cells(17).Value = Trim(lists(cnt2 - 30).innerText.ToString()) '即決価格
                         Else
                             .Rows(i).Cells(17).Value = "-"
@@ -648,6 +654,9 @@ Public Class Form売りもん一覧
                     If i >= 10 And bolscl = True Then
                         DataGridView1.FirstDisplayedScrollingRowIndex = i - 6
                     End If
+                    Catch exrow As Exception
+                        rowerr = rowerr + 1
+                    End Try
 
                 Next
 
@@ -658,6 +667,9 @@ Public Class Form売りもん一覧
                 DataGridView1.Columns.Item(2).Frozen = True
                 DataGridView1.Columns.Item(2).DividerWidth = 1
                 lbl_kensu.Text = "【出品データ全" & max_rowcnt - 1 & "件 / 取得完了】"
+                If rowerr > 0 Then
+                    MsgBox("詳細を取得できなかった行：" & rowerr & "件", vbOKOnly, "情報")
+                End If
             Catch ex As Exception
                 bolloadend = True
             End Try
@@ -665,6 +677,8 @@ Public Class Form売りもん一覧
         Catch ex As Exception
             lbl_torikomi.Text = "データ取得失敗"
             lbl_torikomi.Visible = True
+        Finally
+            bolloading = False
         End Try
     End Sub
 
