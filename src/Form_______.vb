@@ -49,6 +49,8 @@ Public Class Form評価拒否リスト
 
         Catch ex As Exception
             'エラー処理
+            MsgBox(ex.Message, vbOKOnly, "エラー")
+            Exit Sub
 
         End Try
         MsgBox("記録しました")
