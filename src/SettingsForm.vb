@@ -332,7 +332,7 @@ Public Class SettingsForm
             objFS.Close()
 
         Catch ex As Exception
-            objFS.Close() '読込終了
+            If objFS IsNot Nothing Then objFS.Close() '読込終了
             MsgBox("設定ファイルが壊れています！再度初期設定を行ってください")
             ClearFields()
 
@@ -596,6 +596,7 @@ Public Class SettingsForm
         Me.Close()
     End Sub
     Private Sub Chk価格更新_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Chk価格更新.CheckedChanged
+        If Not Me.Chk価格更新.Checked Then Exit Sub
         If Me._txtPOP.Text = "" Or Me._txtMail_U_ID.Text = "" Or Me._txtMailPass.Text = "" Then
             Me.Chk価格更新.Checked = False
             MsgBox("【POPサーバ】【アカウント名】【パスワード】に未入力の項目があります")
@@ -889,9 +890,11 @@ Public Class SettingsForm
                 Exit Sub
             End If
 
-            sender.SendMail(mailmsg)
-
-            sender.Close()
+            Try
+                sender.SendMail(mailmsg)
+            Finally
+                sender.Close()
+            End Try
 
             MessageBox.Show("メールを送信しました")
         Catch ex As Exception
