@@ -59,7 +59,9 @@ Public Class TradeContactForm
                     Exit Sub
 
                 Catch ex As Exception
-
+                    If defOut IsNot Nothing Then
+                        defOut.Close()
+                    End If
                 End Try
 
             End If
@@ -67,8 +69,11 @@ Public Class TradeContactForm
             strLogFile = strLogFile & strFile
             System.IO.Directory.CreateDirectory(strLogFolderPath)
             defOut = New System.IO.StreamWriter(strLogFile, False, System.Text.Encoding.Default)
-            defOut.Write(AuctionUtil.CryptText(BodyTextBox.Text, 0) & vbCrLf)
-            defOut.Close()
+            Try
+                defOut.Write(AuctionUtil.CryptText(BodyTextBox.Text, 0) & vbCrLf)
+            Finally
+                defOut.Close()
+            End Try
 
             MsgBox("保存完了", MsgBoxStyle.OkOnly, "情報")
 
@@ -413,7 +418,7 @@ Public Class TradeContactForm
                 cmbタイトル.Focus()
             Catch ex As Exception
                 MsgBox("削除に失敗しました。" & vbCrLf & "ファイルを削除する権限がない可能性があります")
-                End
+                Exit Sub
             End Try
 
         Else
