@@ -26,12 +26,13 @@ Partial Public Class Form1
             Dim 自動入札額 As Integer = 0
             Dim webTxt As String = ""
             Dim MAIL_NYUSATU As String = ""
+            Dim intRetryCnt As Integer = 0
 
 
             ' EN records how far the method got. A failed step appends its EN value to M_Err.
             EN = 2607
-            ' There is no retry limit. The loop exits only once the price parses into an Integer,
-            ' retrying every 100 ms otherwise.
+            ' The loop retries every 100 ms until the price parses into an Integer, and gives up
+            ' after more than intErrLoop failures.
             While 取得OK_flag = False
                 Try
                     ' ExecuteScriptAsync returns the HTML as a JSON string literal, so
@@ -77,6 +78,11 @@ Partial Public Class Form1
                     取得OK_flag = True
                 Catch ex As Exception
                     M_Err = M_Err & "," & EN
+                    intRetryCnt = intRetryCnt + 1
+                    If intRetryCnt > intErrLoop Then
+                        txtIventLog.Text = txtIventLog.Text & vbNewLine & Get_S_time() & "更新通知処理でエラーが発生しました"
+                        Exit Sub
+                    End If
                     Thread.Sleep(100)
                     Application.DoEvents()
                 End Try
