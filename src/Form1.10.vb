@@ -842,6 +842,8 @@ Partial Public Class Form1
 
     Private Sub Form1_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
         EN = 4304
+        ' The exit menu has already asked, saved and logged out.
+        If bolExitConfirmed Then Exit Sub
         EN = 4305
 
         If bolAutoBtnFrag Then

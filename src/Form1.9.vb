@@ -513,6 +513,8 @@ Partial Public Class Form1
         EN = 3271
     End Sub
 
+    Private bolExitConfirmed As Boolean = False
+
     Private Sub 終了EToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 終了EToolStripMenuItem.Click
         EN = 3279
 
@@ -559,6 +561,7 @@ Partial Public Class Form1
         End If
 
         EN = 3306
+        bolExitConfirmed = True
         Application.Exit()  'CE!
 
         EN = 3308
