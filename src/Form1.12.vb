@@ -382,6 +382,7 @@ Partial Public Class Form1
             EN = 5423
         Catch ex As Exception
             M_Err = M_Err & "," & EN
+            MsgBox("インターネットへ接続してください")
         End Try
 
         EN = 5426
@@ -418,6 +419,7 @@ Partial Public Class Form1
                         infoUpdate_msg = "「dallanor」のコンポーネントを更新します。大切な更新ですので、必ず実行してください（所要時間30秒程度。※この更新が完了すると「初期設定画面」にて、Gmailが設定可能になります"
                         EN = 5457
                         formUp.ShowDialog()
+                        formUp.Dispose()
                         Exit Sub
                     Else
                         Dim frm As New Form設定
@@ -457,6 +459,7 @@ Partial Public Class Form1
                 End Try
                 EN = 5491
                 formUp.ShowDialog()
+                formUp.Dispose()
 
                 EN = 5493
 
