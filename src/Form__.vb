@@ -542,7 +542,7 @@ Public Class Form設定
 
         Catch ex As Exception
 
-            sr.Close()
+            If sr IsNot Nothing Then sr.Close()
 
             MsgBox("設定ファイルが壊れています！再度初期設定を行ってください", MsgBoxStyle.OkOnly)
             Call sub項目初期化()
@@ -892,7 +892,7 @@ Public Class Form設定
     '価格更新にチェックされたなら
     Private Sub Chk価格更新_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles Chk価格更新.CheckedChanged
 
-        If txtPOP.Text = "" Or txtMail_U_ID.Text = "" Or txtMailPass.Text = "" Then
+        If Chk価格更新.Checked And (txtPOP.Text = "" Or txtMail_U_ID.Text = "" Or txtMailPass.Text = "") Then
 
             Chk価格更新.Checked = False
 
@@ -1363,8 +1363,11 @@ Public Class Form設定
             End If
 
             'メール送信
-            SmtpClient.SendMail(w)
-            SmtpClient.Close()
+            Try
+                SmtpClient.SendMail(w)
+            Finally
+                SmtpClient.Close()
+            End Try
 
             MessageBox.Show("メールを送信しました")
 
@@ -1431,8 +1434,11 @@ Public Class Form設定
             End If
 
             'メール送信
-            SmtpClient.SendMail(w)
-            SmtpClient.Close()
+            Try
+                SmtpClient.SendMail(w)
+            Finally
+                SmtpClient.Close()
+            End Try
 
             MessageBox.Show("メールを送信しました")
 
