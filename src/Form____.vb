@@ -76,8 +76,11 @@ Public Class Form取引連絡
                     '----------------------------------------------------------------
                     'ObjectNameがLOG_FILE2に存在する場合は古いファイルを新しいものに上書きする
                     objStreamWriter = New System.IO.StreamWriter(LOG_FILE & saveabject, False, System.Text.Encoding.Default)
-                    objStreamWriter.Write(PUB_FUC暗号化(txt本文.Text, 0) & vbCrLf)
-                    objStreamWriter.Close()
+                    Try
+                        objStreamWriter.Write(PUB_FUC暗号化(txt本文.Text, 0) & vbCrLf)
+                    Finally
+                        objStreamWriter.Close()
+                    End Try
                     MsgBox("保存完了(上書き)", MsgBoxStyle.OkOnly, "情報")
                     Exit Sub
 
@@ -94,8 +97,11 @@ Public Class Form取引連絡
             '----------------------------------------------------------------
             '暗号化してから保存します
             objStreamWriter2 = New System.IO.StreamWriter(LOG_FILE, False, System.Text.Encoding.Default)
-            objStreamWriter2.Write(PUB_FUC暗号化(txt本文.Text, 0) & vbCrLf)
-            objStreamWriter2.Close()
+            Try
+                objStreamWriter2.Write(PUB_FUC暗号化(txt本文.Text, 0) & vbCrLf)
+            Finally
+                objStreamWriter2.Close()
+            End Try
 
             '新規保存完了を通知
             MsgBox("保存完了", MsgBoxStyle.OkOnly, "情報")
