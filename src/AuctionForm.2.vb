@@ -93,6 +93,7 @@ Partial Public Class AuctionForm
                 ' The dialog's result is not read; only IsAutoLogin, checked after it closes, lets
                 ' setup continue.
                 Dl.ShowDialog()
+                Dl.Dispose()
                 If AuctionUtil.IsAutoLogin = False Then
                     Exit Sub
                 End If
@@ -136,16 +137,23 @@ Partial Public Class AuctionForm
 
             Dim FaStart_Auction As Boolean
             FaStart_Auction = False
-            ' This loop has no attempt limit; it repeats until the item title element can be read.
+            ' Like the price loop, this loop gives up after more than 40 failed reads; it repeats
+            ' until the item title element can be read.
             Do Until FaStart_Auction
                 Try
+                    AuctionUtil.SearchPage += 1
                     Me.ResultTextBox.Text = Me.ResultTextBox.Text & _
                     "開始日時： " & Format(Date.Now, "MM/dd") & vbCrLf & _
                     "予約価格： " & AmountTextBox.Text & "円" & vbCrLf & _
                     "予約秒数： " & QuantityComboBox.Text & "秒前" & vbCrLf & vbCrLf & _
                     "商品 : " & MainBrowser.Document.All(1).OuterText.ToString.Replace("- Yahoo!オークション", "") & vbCrLf
                     FaStart_Auction = True
+                    AuctionUtil.SearchPage = 0
                 Catch ex As Exception
+                    If AuctionUtil.SearchPage > 40 Then
+                        FaStart_Auction = True
+                        AuctionUtil.SearchPage = 0
+                    End If
                     Thread.Sleep(100)
                     Application.DoEvents()
                 End Try
@@ -339,7 +347,7 @@ Partial Public Class AuctionForm
                 ' The text is converted to a number for this comparison. With IsFreeVersion False
                 ' the higher price goes to HandleAutoBid; otherwise the page is only reloaded and
                 ' polling resumes.
-                If (Price > AmountTextBox.Text) Then
+                If (Price > Val(AmountTextBox.Text)) Then
                     If AuctionUtil.IsFreeVersion = False Then
                         Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & GetTimestamp() & "入札可能額が【" & Price & "円】、" & vbCrLf & "予約価格の【" & AmountTextBox.Text & "円】を超えています"
                         AuctionUtil.IsSilent = False
@@ -494,6 +502,7 @@ Partial Public Class AuctionForm
 
         Do Until false_one_start
             Try
+                AuctionUtil.SearchPage += 1
                 AuctionUtil.TimeoutSeconds = 0
                 Dim aucelement As HtmlElementCollection = MainBrowser.Document.All.GetElementsByName("Bid")
                 ''クラス変数の入札額に連動するVALUEを変数化
@@ -528,18 +537,29 @@ Partial Public Class AuctionForm
                     Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & "再入札に失敗しました、設定時刻に再試行します。"
                     MainBrowser.Navigate(AuctionUtil.SearchQuery)
                     AuctionUtil.IsSilent = False
+                    AuctionUtil.ElapsedSeconds = 0
+                    AuctionUtil.SearchPage = 0
 
                     Exit Sub
                 End If
 
-                ' Reset only after a change was seen, so the next wait starts its 50 polls from
-                ' zero.
+                ' Reset here after a change was seen, and above when the wait is abandoned, so the
+                ' next wait starts its 50 polls from zero.
                 AuctionUtil.ElapsedSeconds = 0
 
 
                 false_one_start = True
+                AuctionUtil.SearchPage = 0
 
             Catch ex As Exception
+                If AuctionUtil.SearchPage > 40 Then
+                    AuctionUtil.SearchPage = 0
+                    AuctionUtil.IsPremium = False
+                    Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & "再入札に失敗しました、設定時刻に再試行します。"
+                    MainBrowser.Navigate(AuctionUtil.SearchQuery)
+                    AuctionUtil.IsSilent = False
+                    Exit Sub
+                End If
                 Thread.Sleep(100)
                 Application.DoEvents()
             End Try

@@ -208,8 +208,9 @@ Partial Public Class AuctionForm
                 ' goes out until something resets WarningCount to 0.
                 Select Case AuctionUtil.WarningCount
                     Case 0
-                        ' An empty or non-numeric limit throws here and ends in the outer Catch.
-                        If 入札額さん >= CInt(AmountTextBox.Text) Then
+                        ' An empty limit counts as 0, and a non-numeric one throws here and ends in
+                        ' the outer Catch.
+                        If 入札額さん >= If(AmountTextBox.Text <> "", CInt(AmountTextBox.Text), 0) Then
                             AuctionUtil.WindowHeight = 入札額さん
 
                             If AmountTextBox.Text <> "" Then

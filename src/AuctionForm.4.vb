@@ -919,12 +919,16 @@ Partial Public Class AuctionForm
 
                 SaveStartInfo()
                 TrayIcon.Visible = False
-                Application.Exit()
+                Dim exitArgs As New System.ComponentModel.CancelEventArgs
+                Application.Exit(exitArgs)
+                If exitArgs.Cancel Then TrayIcon.Visible = True
 
             Else
                 SaveStartInfo()
                 TrayIcon.Visible = False
-                Application.Exit()
+                Dim exitArgs As New System.ComponentModel.CancelEventArgs
+                Application.Exit(exitArgs)
+                If exitArgs.Cancel Then TrayIcon.Visible = True
             End If
         End If
 

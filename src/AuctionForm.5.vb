@@ -578,12 +578,12 @@ Partial Public Class AuctionForm
         Dim zZ As String
         zZ = System.IO.Directory.GetCurrentDirectory()
 
+        Dim Web_Update As New System.Net.WebClient()
         Try
             Dim Update_Window_Settings As String
             '注意－次の一行はひとつづきの文です。改行を入れないで下さい DL用
             Dim Update_URL_HTML As String = "http://downloads.example/gekisatu.html"
             Dim Zip_File_Address As String = "http://downloads.example/gekisatu_auction.zip"
-            Dim Web_Update As New System.Net.WebClient()
             ' The version page is decoded as code page 932.
             Web_Update.Encoding = System.Text.Encoding.GetEncoding(932)
             Update_Window_Settings = Web_Update.DownloadString(Update_URL_HTML)
@@ -600,6 +600,7 @@ Partial Public Class AuctionForm
 
 
         Catch ex As Exception
+            Web_Update.Dispose()
             MsgBox("更新情報を取得できませんでした。インターネットへ接続してください")
         End Try
     End Sub

@@ -8,6 +8,7 @@ Public Class TrialPromptForm
         '-----------------------------------------------------------------------
         Dim aForm As Object = New ShareUpgradeForm()        'ロードする。
         aForm.ShowDialog()
+        aForm.Dispose()
 
     End Sub
 
