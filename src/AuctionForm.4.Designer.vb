@@ -1,4 +1,0 @@
-Partial Class AuctionForm
-    Inherits System.Windows.Forms.Form
-
-End Class
