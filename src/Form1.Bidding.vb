@@ -1,5 +1,4 @@
 Option Compare Text
-Imports TK.MP.Browser
 Imports TKMP
 Imports System.Web
 Imports System.Runtime.InteropServices
