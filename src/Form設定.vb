@@ -879,7 +879,7 @@ Public Class Form設定
 
     End Sub
     '「送金認証」ボタン
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles btnSoukinNIn.Click
+    Private Sub btnSoukinNIn_Click(sender As System.Object, e As System.EventArgs) Handles btnSoukinNIn.Click
 
         Dim newForm As Object = New Form送金認証
 

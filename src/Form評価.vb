@@ -18,7 +18,7 @@ Public Class Form評価
     Dim 拒否リスト() As String
     Dim 拒否取得チェック As Boolean = False
 
-    Private Sub Form売りもん一覧_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub Form評価_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
 
         info評価フォーム = False
 

@@ -3,7 +3,7 @@
 ''' </summary>
 Public Class GuideForm
     'マウスが動いたらフォームを閉じます
-    Private Sub Form5_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+    Private Sub GuideForm_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         '----------------------------------------
         Me.Close()
         show_mes = False
