@@ -454,16 +454,16 @@ Public Class Form評価
                         End If
 
                         If 拒否取得チェック Then '拒否リストに含まれるれば緑色表示
-                            Dim aauu As Boolean = False
+                            Dim 拒否リスト該当 As Boolean = False
                             For Each レコード In 拒否リスト
                                 ' Exact match against the trimmed partner ID. Option Compare Text
                                 ' makes this = comparison case-insensitive.
                                 If レコード = Trim(DataGridView1.Rows(x).Cells(5).Value) Then
                                     DataGridView1(0, x).Style.BackColor = Color.MediumSpringGreen
-                                    aauu = True
+                                    拒否リスト該当 = True
                                 End If
                             Next
-                            If Not aauu Then
+                            If Not 拒否リスト該当 Then
                                 DataGridView1(0, x).Style.BackColor = Color.IndianRed
                             End If
                         Else
@@ -700,7 +700,7 @@ ENDARU:
         Dim intAdds As Integer = 0
         Dim intMaxRow As Integer = UBound(ARGAUCTION_GET_URL3)
 
-        Dim ガッツポーズリスト() As String = Nothing
+        Dim 取引連絡リスト() As String = Nothing
 
         Try
 
@@ -743,8 +743,8 @@ ENDARU:
                         If Trim(文字列_リンク(1)) = "取引ナビで連絡" Then
                             ' A contact link is stored at the current intAdds, which pairs it with
                             ' the next 評価する link found on the same page.
-                            ReDim Preserve ガッツポーズリスト(intAdds)
-                            ガッツポーズリスト(intAdds) = 文字列_リンク(0)
+                            ReDim Preserve 取引連絡リスト(intAdds)
+                            取引連絡リスト(intAdds) = 文字列_リンク(0)
 
                         End If
                         '評価リンク取得処理
@@ -793,8 +793,8 @@ ENDARU:
 
                         ReDim Preserve ARGAUCTION_GET_URL5(intAdds)
                         ARGAUCTION_GET_URL5(intAdds) = strAddress.ToString
-                        ReDim Preserve ガッツポーズリスト(intAdds)
-                        ガッツポーズリスト(intAdds) = ARGAUCTION_GET_URL4(intstop)
+                        ReDim Preserve 取引連絡リスト(intAdds)
+                        取引連絡リスト(intAdds) = ARGAUCTION_GET_URL4(intstop)
                         intAdds = intAdds + 1
                     Else
                         bolページ無し落札者無し = False
@@ -810,15 +810,15 @@ ENDARU:
 
                 Next
 
-                Dim intgas As Integer = 0
+                Dim int取引連絡 As Integer = 0
                 ' GET_URL4 is rebuilt from the per-winner contact list so 一覧取得 can read it by grid
                 ' row.
                 ARGAUCTION_GET_URL4 = Nothing
 
-                For Each str取引連絡 In ガッツポーズリスト
-                    ReDim Preserve ARGAUCTION_GET_URL4(intgas)
-                    ARGAUCTION_GET_URL4(intgas) = str取引連絡.ToString
-                    intgas = intgas + 1
+                For Each str取引連絡 In 取引連絡リスト
+                    ReDim Preserve ARGAUCTION_GET_URL4(int取引連絡)
+                    ARGAUCTION_GET_URL4(int取引連絡) = str取引連絡.ToString
+                    int取引連絡 = int取引連絡 + 1
                 Next
 
                 RES_ADDRESS2 = ""
