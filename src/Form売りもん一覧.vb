@@ -273,8 +273,8 @@ Public Class Form売りもん一覧
             Else
                 ' Reloads pages 1 to intpageht and keeps matching across them; numsearch is not
                 ' reset, so the titles must run in the same order over all pages.
-                For asd As Integer = 1 To intpageht
-                    str_tmpurl = "http://openuser.auctions.yahoo.co.jp/jp/show/mystatus?alocale=0jp&select=selling&apg=" & asd
+                For intpage As Integer = 1 To intpageht
+                    str_tmpurl = "http://openuser.auctions.yahoo.co.jp/jp/show/mystatus?alocale=0jp&select=selling&apg=" & intpage
                     WebBrowser6.Navigate(str_tmpurl)
                     ' Navigate returns before the page loads. DoEvents keeps messages flowing so
                     ' loading can finish, but it also lets clicks and timer ticks run during the
