@@ -14,7 +14,7 @@ Public Class Form評価拒否リスト
         Me.Close()
     End Sub
     Private Sub btn_kiroku_Click(sender As Object, e As EventArgs) Handles btn_kiroku.Click
-        Dim objread As StreamWriter
+        Dim objWriter As StreamWriter
         Dim strpath As String
         ' Resolved against the working directory, not the executable's folder.
         strpath = System.IO.Directory.GetCurrentDirectory() & "\NO_ASSESS.dat"
@@ -42,9 +42,9 @@ Public Class Form評価拒否リスト
             Next
 
             'オブジェクトを作成する
-            objread = New StreamWriter(strpath, False, Encoding.Default)
-            objread.Write(w_str)
-            objread.Close()
+            objWriter = New StreamWriter(strpath, False, Encoding.Default)
+            objWriter.Write(w_str)
+            objWriter.Close()
 
 
         Catch ex As Exception
