@@ -1267,16 +1267,16 @@ Public Class Form設定
             Dim iso2 As System.Text.Encoding = System.Text.Encoding.GetEncoding("ISO-2022-JP")
             ' メール作成
             '日本語件名と送信者をエンコード
-            Dim sub_seso As String = MyBEncode(to__name, iso2)
-            Dim to_ad As String = to_add
+            Dim toDisplayName As String = MyBEncode(to__name, iso2)
+            Dim toMailAddress As String = to_add
 
-            Dim AD_seso As String = MyBEncode(from__name, iso2)
-            Dim AD_ad As String = from_add
+            Dim fromDisplayName As String = MyBEncode(from__name, iso2)
+            Dim fromMailAddress As String = from_add
 
 
             Dim msg As New MailMessage()
-            msg.To.Add(New MailAddress(to_ad, sub_seso))
-            msg.From = New MailAddress(AD_ad, AD_seso)
+            msg.To.Add(New MailAddress(toMailAddress, toDisplayName))
+            msg.From = New MailAddress(fromMailAddress, fromDisplayName)
             msg.Subject = MyBEncode(subject, iso2) '件名で日本語文字を使用
             '本文をblankに
             msg.Body = String.Empty
@@ -1322,11 +1322,11 @@ Public Class Form設定
             Dim iso2 As System.Text.Encoding = System.Text.Encoding.GetEncoding("ISO-2022-JP")
             ' メール作成
             '日本語件名と送信者をエンコード
-            Dim sub_seso As String = MyBEncode(to__name, iso2)
-            Dim to_ad As String = to_add
+            Dim toDisplayName As String = MyBEncode(to__name, iso2)
+            Dim toMailAddress As String = to_add
 
-            Dim AD_seso As String = MyBEncode(from__name, iso2)
-            Dim AD_ad As String = from_add
+            Dim fromDisplayName As String = MyBEncode(from__name, iso2)
+            Dim fromMailAddress As String = from_add
 
             Dim rv_SmtpPort As Integer = 0
 
@@ -1334,12 +1334,12 @@ Public Class Form設定
 
             Dim w As New TKMP.Writer.MailWriter
 
-            w.FromAddress = AD_ad
+            w.FromAddress = fromMailAddress
 
-            w.Headers.Add("From", AD_seso + " <" + AD_ad + ">")
+            w.Headers.Add("From", fromDisplayName + " <" + fromMailAddress + ">")
             ' 宛先
-            w.ToAddressList.Add(to_ad)
-            w.Headers.Add("To", sub_seso + " <" + to_ad + ">")
+            w.ToAddressList.Add(toMailAddress)
+            w.Headers.Add("To", toDisplayName + " <" + toMailAddress + ">")
             ' 件名
             w.Headers.Add("Subject", MyBEncode(subject, iso2))
             ' 本文(日本語を含む場合)
@@ -1393,11 +1393,11 @@ Public Class Form設定
             Dim iso2 As System.Text.Encoding = System.Text.Encoding.GetEncoding("ISO-2022-JP")
             ' メール作成
             '日本語件名と送信者をエンコード
-            Dim sub_seso As String = MyBEncode(to__name, iso2)
-            Dim to_ad As String = to_add
+            Dim toDisplayName As String = MyBEncode(to__name, iso2)
+            Dim toMailAddress As String = to_add
 
-            Dim AD_seso As String = MyBEncode(from__name, iso2)
-            Dim AD_ad As String = from_add
+            Dim fromDisplayName As String = MyBEncode(from__name, iso2)
+            Dim fromMailAddress As String = from_add
 
             Dim rv_SmtpPort As Integer = 0
 
@@ -1405,12 +1405,12 @@ Public Class Form設定
 
             Dim w As New TKMP.Writer.MailWriter
 
-            w.FromAddress = AD_ad
+            w.FromAddress = fromMailAddress
 
-            w.Headers.Add("From", AD_seso + " <" + AD_ad + ">")
+            w.Headers.Add("From", fromDisplayName + " <" + fromMailAddress + ">")
             ' 宛先
-            w.ToAddressList.Add(to_ad)
-            w.Headers.Add("To", sub_seso + " <" + to_ad + ">")
+            w.ToAddressList.Add(toMailAddress)
+            w.Headers.Add("To", toDisplayName + " <" + toMailAddress + ">")
             ' 件名
             w.Headers.Add("Subject", MyBEncode(subject, iso2))
             ' 本文(日本語を含む場合)
