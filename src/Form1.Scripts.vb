@@ -71,7 +71,7 @@ Partial Public Class Form1
 
                 For idx_cnt = 0 To idx_form.Length - 2
                     If (idx_form(5) >= 0 AndAlso idx_form(5) <= idx_form(idx_cnt)) Then
-                        SubmitIDX = idx_cnt - (1).ToString
+                        SubmitIDX = idx_cnt - 1
                         Exit For
                     End If
 

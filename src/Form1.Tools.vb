@@ -172,7 +172,7 @@ Partial Public Class Form1
                 EN = 6778
                 Dim mesfrm As Form情報表示 = New Form情報表示
                 PUB_sub_SHOW_MES(mesfrm)
-                With DirectCast(mesfrm, Form情報表示)
+                With mesfrm
                     .txtshow_Annai.Text = vbNewLine + vbNewLine + vbNewLine + vbNewLine + vbNewLine + vbNewLine + "              入札リスクチェック中です．．．"
                 End With
                 EN = 6782
@@ -332,7 +332,7 @@ Partial Public Class Form1
             EN = 6778
             Dim mesfrm As Form情報表示 = New Form情報表示
             PUB_sub_SHOW_MES(mesfrm)
-            With DirectCast(mesfrm, Form情報表示)
+            With mesfrm
                 .txtshow_Annai.Text = vbNewLine + vbNewLine + vbNewLine + vbNewLine + vbNewLine + vbNewLine + "              入札リスクチェック中です．．．"
             End With
             EN = 6782

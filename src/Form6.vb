@@ -6,7 +6,7 @@ Public Class Form6
         Button1.Enabled = False
         infoAutoUpdate = True
         Using dlgUpdate As New FormUpdate()
-            Call CObj(dlgUpdate).ShowDialog()
+            dlgUpdate.ShowDialog()
         End Using
     End Sub
 

@@ -754,7 +754,7 @@ Public Class Form売りもん一覧
 
         ' Minutes times 60 gives one tick per second at the 1000 ms interval. Example: 30 gives
         ' 1800 ticks.
-        int_timer = CStr(cbm_ref.Text) * 60
+        int_timer = cbm_ref.Text * 60
         time_ref.Enabled = True
         lbl_timer.Text = "タイマー実行中"
 
@@ -775,7 +775,7 @@ Public Class Form売りもん一覧
             lbl_torikomi.Visible = False
 
             lbl_timer.Text = ""
-            int_timer = CStr(cbm_ref.Text) * 60
+            int_timer = cbm_ref.Text * 60
             time_ref.Enabled = True
         Else
             int_timer -= 1
