@@ -667,7 +667,7 @@ Partial Public Class AuctionForm
 
     End Sub
 
-    Private Sub ResetAesOnStealthRequest(ByVal sender As System.Object, _
+    Private Sub RememberOptionMenuItem_Click(ByVal sender As System.Object, _
                  ByVal e As System.EventArgs) Handles RememberOptionMenuItem.Click
 
         If AuctionUtil.IsDefaultEnabled = True Then
@@ -698,7 +698,7 @@ Partial Public Class AuctionForm
 
     End Sub
 
-    Private Sub ResetAfvOnStealthRequest(ByVal sender As System.Object, _
+    Private Sub PcOffOptionMenuItem_Click(ByVal sender As System.Object, _
                  ByVal e As System.EventArgs) Handles PcOffOptionMenuItem.Click
 
         If AuctionUtil.IsDefaultEnabled = True Then
@@ -711,7 +711,7 @@ Partial Public Class AuctionForm
 
     End Sub
 
-    Private Sub ResetAesOnStealthRequestAlt(ByVal sender As System.Object, _
+    Private Sub RememberCheckBox_Click(ByVal sender As System.Object, _
                  ByVal e As System.EventArgs) Handles RememberCheckBox.Click
 
         If AuctionUtil.IsDefaultEnabled = True Then
@@ -724,7 +724,7 @@ Partial Public Class AuctionForm
 
     End Sub
 
-    Private Sub ResetAfvOnStealthRequestAlt(ByVal sender As System.Object,
+    Private Sub PcOffCheckBox_Click(ByVal sender As System.Object,
                     ByVal e As System.EventArgs) Handles PcOffCheckBox.Click
 
         If AuctionUtil.IsDefaultEnabled = True Then
@@ -736,7 +736,7 @@ Partial Public Class AuctionForm
         End If
 
     End Sub
-    Private Sub ClearStealthRequestA(ByVal sender As System.Object,
+    Private Sub VersionUpMenuItem_Click(ByVal sender As System.Object,
                   ByVal e As System.EventArgs) Handles VersionUpMenuItem.Click
 
         If AuctionUtil.IsDefaultEnabled = True Then
@@ -747,7 +747,7 @@ Partial Public Class AuctionForm
         End If
     End Sub
 
-    Private Sub ClearStealthRequestB(ByVal sender As System.Object,
+    Private Sub ContractMenuItem_Click(ByVal sender As System.Object,
                  ByVal e As System.EventArgs) Handles ContractMenuItem.Click
 
         If AuctionUtil.IsDefaultEnabled = True Then
@@ -765,7 +765,7 @@ Partial Public Class AuctionForm
 
     End Sub
 
-    Private Sub ResetAghOnStealthRequest(ByVal sender As System.Object,
+    Private Sub BoostCheckBox_Click(ByVal sender As System.Object,
                  ByVal e As System.EventArgs) Handles BoostCheckBox.Click
 
         If AuctionUtil.IsDefaultEnabled = True Then
@@ -778,7 +778,7 @@ Partial Public Class AuctionForm
 
     End Sub
 
-    Private Sub StartStealthAuctionMode(ByVal sender As System.Object, _
+    Private Sub AutoTimeMenuItem_Click(ByVal sender As System.Object, _
                       ByVal e As System.EventArgs) Handles AutoTimeMenuItem.Click
         If AuctionUtil.IsDefaultEnabled = True Then
             AuctionUtil.ShowReminderForm()
