@@ -404,7 +404,7 @@ Partial Public Class Form1
             Dim web As WebClient = New System.Net.WebClient() With {.Encoding = Encoding.GetEncoding(65001)}
             Dim result As String = web.DownloadString(address)
 
-            Dim formUp As Object = New FormUpdate
+            Dim formUp As New FormUpdate
 
             EN = 5444
             web.Dispose()

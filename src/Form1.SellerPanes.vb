@@ -594,7 +594,7 @@ Partial Public Class Form1
         EN = 6531
         Dim idxY As Integer
         Dim idxN As Integer
-        Dim myFrom As Object = New Form取引連絡
+        Dim myFrom As New Form取引連絡
         Dim myUrl As String = "http://closeduser.auctions.yahoo.co.jp/jp/show/mystatus?select=won"
 
         EN = 6535

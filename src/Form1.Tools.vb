@@ -64,7 +64,7 @@ Partial Public Class Form1
             Exit Sub
         End If
         EN = 6701
-        Dim frm As Object = New Form評価
+        Dim frm As New Form評価
         If info評価フォーム = False Then
             frm.Show()
             info評価フォーム = True
@@ -84,9 +84,9 @@ Partial Public Class Form1
             ' 一部機能を停止し、Browserソフトとして軽快に動作
             '=================================================================
             EN = 6714
-            Dim mesfrm01 As Object = New Form情報表示
+            Dim mesfrm01 As New Form情報表示
             PUB_sub_SHOW_MES(mesfrm01)
-            DirectCast(mesfrm01, Form情報表示).txtshow_Annai.Text = "「Browserモード」にすると、閲覧に必要の無い内部処理を停止し、" + _
+            mesfrm01.txtshow_Annai.Text = "「Browserモード」にすると、閲覧に必要の無い内部処理を停止し、" + _
                                                                     "操作レスポンスを良くします。" + vbNewLine + vbNewLine + _
                                                                     "ウェブブラウザとして使用したい際にご利用下さい" + vbNewLine + vbNewLine + _
                                                                     "再び自動入札機能を呼び出すには" + vbNewLine + _

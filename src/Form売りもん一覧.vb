@@ -889,7 +889,7 @@ Public Class Form売りもん一覧
     End Sub
 
     Private Sub btn_hyouka_Click(sender As Object, e As EventArgs)
-        Dim newForm As Object = New Form評価
+        Dim newForm As New Form評価
         If info評価フォーム = False Then
             newForm.Show()
             info評価フォーム = True
