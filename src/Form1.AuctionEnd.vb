@@ -674,10 +674,7 @@ Partial Public Class Form1
             ' The price field is set to 1 before the confirm button in the modal is clicked.
             WebView2.ExecuteScriptAsync("document.getElementById('inputPrice').value = '" & 1 & "';")
 
-            Dim wk_count As Integer
-
-            wk_count = 100
-            MyCodeWeit(wk_count)
+            MyCodeWeit(100)
 
             View2_NCT = ""
             WebView2.ExecuteScriptAsync("document.getElementById('modalArea').getElementsByTagName('button')[1].click();")

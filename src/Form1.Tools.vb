@@ -663,8 +663,7 @@ Partial Public Class Form1
     Private Sub Button2_Click_1(sender As Object, e As EventArgs) Handles Button2.Click
         WebView1.ExecuteScriptAsync("document.getElementById('bidButtonGroup').getElementsByTagName('button')[0].click();")
         WebView1.ExecuteScriptAsync("document.getElementById('inputPrice').value = '" & 250 & "';")
-        Dim weitTime As Integer = 100
-        MyCodeWeit(weitTime)  'Web速度対応版
+        MyCodeWeit(100)  'Web速度対応版
         WebView1.ExecuteScriptAsync("document.getElementById('modalArea').getElementsByTagName('button')[1].click();")
     End Sub
 

@@ -498,10 +498,9 @@ B:
     Private Sub btn_crip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_crip.Click
         'クリップボードへコピー
         Try
-            Dim SEERT As String = txt本文.Text
             ' SetText throws on an empty string. An empty body therefore leaves the clipboard
             ' unchanged with no message.
-            System.Windows.Forms.Clipboard.SetText(SEERT)
+            System.Windows.Forms.Clipboard.SetText(txt本文.Text)
         Catch ex As Exception
             Return
         End Try
