@@ -222,7 +222,7 @@ Partial Public Class Form1
         EN = 6824
         Try
             EN = 6826
-            If m.Msg = WM_POWERBROADCAST And m.WParam.ToInt32 = 0 Then
+            If m.Msg = WM_POWERBROADCAST And m.WParam.ToInt32 = PBT_APMQUERYSUSPEND Then
                 m.Result = CType(BROADCAST_QUERY_DENY, IntPtr)
                 Exit Sub
             Else
