@@ -725,11 +725,11 @@ Partial Public Class AuctionForm
         ' sets IsMinimized to True. ResetSession does neither.
         AuctionUtil.IsProductValid = False
         AuctionUtil.IsLoaded = False
-        AuctionUtil.CachedFlagA = False
-        AuctionUtil.CachedFlagB = False
-        AuctionUtil.IsWarned = False
+        AuctionUtil.IsWaitingForPageLoad = False
+        AuctionUtil.IsWaitingForPageLoadSilently = False
+        AuctionUtil.IsSleeping = False
         AuctionUtil.IsReloading = False
-        AuctionUtil.IsPaging = False
+        AuctionUtil.IsUpdatingCurrentUrl = False
         AuctionUtil.IsResultSaved = False
         AuctionUtil.IsNotifyEnabled = True
         AuctionUtil.IsFocused = False
@@ -798,11 +798,11 @@ Partial Public Class AuctionForm
 
         AuctionUtil.IsProductValid = False
         AuctionUtil.IsLoaded = False
-        AuctionUtil.CachedFlagA = False
-        AuctionUtil.CachedFlagB = False
-        AuctionUtil.IsWarned = False
+        AuctionUtil.IsWaitingForPageLoad = False
+        AuctionUtil.IsWaitingForPageLoadSilently = False
+        AuctionUtil.IsSleeping = False
         AuctionUtil.IsReloading = False
-        AuctionUtil.IsPaging = False
+        AuctionUtil.IsUpdatingCurrentUrl = False
         AuctionUtil.IsResultSaved = False
         AuctionUtil.IsNotifyEnabled = True
         AuctionUtil.IsFocused = False

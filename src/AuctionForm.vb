@@ -530,8 +530,8 @@ Partial Public Class AuctionForm
     End Sub
 
     Public Sub SleepWithButtonsLocked(ByVal milliseconds As Integer)
-        If AuctionUtil.IsWarned = True Then Exit Sub
-        AuctionUtil.IsWarned = True
+        If AuctionUtil.IsSleeping = True Then Exit Sub
+        AuctionUtil.IsSleeping = True
 
         CountdownTimer.Enabled = False
         PollTimer.Enabled = False
@@ -545,12 +545,12 @@ Partial Public Class AuctionForm
             PollTimer.Enabled = False
         End If
 
-        AuctionUtil.IsWarned = False
+        AuctionUtil.IsSleeping = False
     End Sub
 
     Private Sub WaitForPageLoad()
-        If AuctionUtil.CachedFlagA = True Then Exit Sub
-        AuctionUtil.CachedFlagA = True
+        If AuctionUtil.IsWaitingForPageLoad = True Then Exit Sub
+        AuctionUtil.IsWaitingForPageLoad = True
 
         Dim wait_count As Integer = 0
         CountdownTimer.Enabled = False
@@ -570,12 +570,12 @@ Partial Public Class AuctionForm
             PollTimer.Enabled = False
         End If
 
-        AuctionUtil.CachedFlagA = False
+        AuctionUtil.IsWaitingForPageLoad = False
     End Sub
 
     Private Sub WaitForPageLoadSilently()
-        If AuctionUtil.CachedFlagB = True Then Exit Sub
-        AuctionUtil.CachedFlagB = True
+        If AuctionUtil.IsWaitingForPageLoadSilently = True Then Exit Sub
+        AuctionUtil.IsWaitingForPageLoadSilently = True
 
         Dim wait_count As Integer = 0
 
@@ -586,7 +586,7 @@ Partial Public Class AuctionForm
             Thread.Sleep(10)
         End While
 
-        AuctionUtil.CachedFlagB = False
+        AuctionUtil.IsWaitingForPageLoadSilently = False
     End Sub
 
     '********************************************************************************************************
@@ -776,8 +776,8 @@ Partial Public Class AuctionForm
     Private Sub UpdateCurrentUrl()
 
         Try
-            If AuctionUtil.IsPaging = True Then Exit Sub
-            AuctionUtil.IsPaging = True
+            If AuctionUtil.IsUpdatingCurrentUrl = True Then Exit Sub
+            AuctionUtil.IsUpdatingCurrentUrl = True
 
             WaitForPageLoadSilently()
 
@@ -789,7 +789,7 @@ Partial Public Class AuctionForm
                 UserTextBox.Text = AuctionUtil.LoginUserName
             End If
 
-            AuctionUtil.IsPaging = False
+            AuctionUtil.IsUpdatingCurrentUrl = False
 
         Catch ex As Exception
 

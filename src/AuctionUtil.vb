@@ -158,12 +158,12 @@ Module AuctionUtil
     Public IsSyncing As Boolean = False
     Public IsSaved As Boolean = False
     Public IsLoaded As Boolean = False
-    Public CachedFlagA = False
-    Public CachedFlagB = False
-    Public IsWarned As Boolean = False
+    Public IsWaitingForPageLoad = False
+    Public IsWaitingForPageLoadSilently = False
+    Public IsSleeping As Boolean = False
     Public IsReloading As Boolean = False
 
-    Public IsPaging As Boolean = False
+    Public IsUpdatingCurrentUrl As Boolean = False
     Public IsSearchEnabled As Boolean = True
 
     Public SearchPage As Integer = 0
