@@ -195,9 +195,9 @@ Partial Public Class AuctionForm
             End If
             If AuctionUtil.IsVisible = False Then
                 ' Disposed browsers cannot be used again, and disarming does not recreate them.
-                DetailBrowser.Dispose()
-                ListBrowser.Dispose()
-                SecondaryBrowser.Dispose()
+                RatingBrowser.Dispose()
+                SellerAuctionsBrowser.Dispose()
+                QuestionBrowser.Dispose()
             End If
             SubtitleLabel.Visible = True
             ItemLabel.Visible = True

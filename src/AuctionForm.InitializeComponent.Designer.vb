@@ -70,10 +70,10 @@ Partial Class AuctionForm
         Me.ResultTextBox = New System.Windows.Forms.TextBox()
         Me.RightSplitter = New System.Windows.Forms.SplitContainer()
         Me.ContentSplitter = New System.Windows.Forms.SplitContainer()
-        Me.DetailBrowser = New System.Windows.Forms.WebBrowser()
+        Me.RatingBrowser = New System.Windows.Forms.WebBrowser()
         Me.OuterSplitter = New System.Windows.Forms.SplitContainer()
-        Me.ListBrowser = New System.Windows.Forms.WebBrowser()
-        Me.SecondaryBrowser = New System.Windows.Forms.WebBrowser()
+        Me.SellerAuctionsBrowser = New System.Windows.Forms.WebBrowser()
+        Me.QuestionBrowser = New System.Windows.Forms.WebBrowser()
         Me.MainBrowser = New System.Windows.Forms.WebBrowser()
         Me.OptionOneRadio = New System.Windows.Forms.RadioButton()
         Me.OptionTwoRadio = New System.Windows.Forms.RadioButton()
@@ -886,7 +886,7 @@ Partial Class AuctionForm
         '
         'ContentSplitter.Panel1
         '
-        Me.ContentSplitter.Panel1.Controls.Add(Me.DetailBrowser)
+        Me.ContentSplitter.Panel1.Controls.Add(Me.RatingBrowser)
         '
         'ContentSplitter.Panel2
         '
@@ -895,16 +895,16 @@ Partial Class AuctionForm
         Me.ContentSplitter.SplitterDistance = 96
         Me.ContentSplitter.TabIndex = 5
         '
-        'DetailBrowser
+        'RatingBrowser
         '
-        Me.DetailBrowser.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.DetailBrowser.Location = New System.Drawing.Point(0, 0)
-        Me.DetailBrowser.MinimumSize = New System.Drawing.Size(20, 20)
-        Me.DetailBrowser.Name = "WebBrowser3"
-        Me.DetailBrowser.Size = New System.Drawing.Size(485, 96)
-        Me.DetailBrowser.TabIndex = 4
-        Me.DetailBrowser.TabStop = False
-        Me.DetailBrowser.Url = New System.Uri("", System.UriKind.Relative)
+        Me.RatingBrowser.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.RatingBrowser.Location = New System.Drawing.Point(0, 0)
+        Me.RatingBrowser.MinimumSize = New System.Drawing.Size(20, 20)
+        Me.RatingBrowser.Name = "WebBrowser3"
+        Me.RatingBrowser.Size = New System.Drawing.Size(485, 96)
+        Me.RatingBrowser.TabIndex = 4
+        Me.RatingBrowser.TabStop = False
+        Me.RatingBrowser.Url = New System.Uri("", System.UriKind.Relative)
         '
         'OuterSplitter
         '
@@ -916,36 +916,36 @@ Partial Class AuctionForm
         '
         'OuterSplitter.Panel1
         '
-        Me.OuterSplitter.Panel1.Controls.Add(Me.ListBrowser)
+        Me.OuterSplitter.Panel1.Controls.Add(Me.SellerAuctionsBrowser)
         '
         'OuterSplitter.Panel2
         '
-        Me.OuterSplitter.Panel2.Controls.Add(Me.SecondaryBrowser)
+        Me.OuterSplitter.Panel2.Controls.Add(Me.QuestionBrowser)
         Me.OuterSplitter.Size = New System.Drawing.Size(485, 208)
         Me.OuterSplitter.SplitterDistance = 93
         Me.OuterSplitter.TabIndex = 8
         '
-        'ListBrowser
+        'SellerAuctionsBrowser
         '
-        Me.ListBrowser.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.ListBrowser.Location = New System.Drawing.Point(0, 0)
-        Me.ListBrowser.MinimumSize = New System.Drawing.Size(20, 20)
-        Me.ListBrowser.Name = "WebBrowser4"
-        Me.ListBrowser.Size = New System.Drawing.Size(485, 93)
-        Me.ListBrowser.TabIndex = 7
-        Me.ListBrowser.TabStop = False
-        Me.ListBrowser.Url = New System.Uri("", System.UriKind.Relative)
+        Me.SellerAuctionsBrowser.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SellerAuctionsBrowser.Location = New System.Drawing.Point(0, 0)
+        Me.SellerAuctionsBrowser.MinimumSize = New System.Drawing.Size(20, 20)
+        Me.SellerAuctionsBrowser.Name = "WebBrowser4"
+        Me.SellerAuctionsBrowser.Size = New System.Drawing.Size(485, 93)
+        Me.SellerAuctionsBrowser.TabIndex = 7
+        Me.SellerAuctionsBrowser.TabStop = False
+        Me.SellerAuctionsBrowser.Url = New System.Uri("", System.UriKind.Relative)
         '
-        'SecondaryBrowser
+        'QuestionBrowser
         '
-        Me.SecondaryBrowser.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.SecondaryBrowser.Location = New System.Drawing.Point(0, 0)
-        Me.SecondaryBrowser.MinimumSize = New System.Drawing.Size(20, 20)
-        Me.SecondaryBrowser.Name = "WebBrowser5"
-        Me.SecondaryBrowser.Size = New System.Drawing.Size(485, 111)
-        Me.SecondaryBrowser.TabIndex = 9
-        Me.SecondaryBrowser.TabStop = False
-        Me.SecondaryBrowser.Url = New System.Uri("", System.UriKind.Relative)
+        Me.QuestionBrowser.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.QuestionBrowser.Location = New System.Drawing.Point(0, 0)
+        Me.QuestionBrowser.MinimumSize = New System.Drawing.Size(20, 20)
+        Me.QuestionBrowser.Name = "WebBrowser5"
+        Me.QuestionBrowser.Size = New System.Drawing.Size(485, 111)
+        Me.QuestionBrowser.TabIndex = 9
+        Me.QuestionBrowser.TabStop = False
+        Me.QuestionBrowser.Url = New System.Uri("", System.UriKind.Relative)
         '
         'MainBrowser
         '
@@ -1697,10 +1697,10 @@ Partial Class AuctionForm
     Friend WithEvents ResultTextBox As System.Windows.Forms.TextBox
     Friend WithEvents RightSplitter As System.Windows.Forms.SplitContainer
     Friend WithEvents ContentSplitter As System.Windows.Forms.SplitContainer
-    Friend WithEvents DetailBrowser As System.Windows.Forms.WebBrowser
+    Friend WithEvents RatingBrowser As System.Windows.Forms.WebBrowser
     Friend WithEvents OuterSplitter As System.Windows.Forms.SplitContainer
-    Friend WithEvents ListBrowser As System.Windows.Forms.WebBrowser
-    Friend WithEvents SecondaryBrowser As System.Windows.Forms.WebBrowser
+    Friend WithEvents SellerAuctionsBrowser As System.Windows.Forms.WebBrowser
+    Friend WithEvents QuestionBrowser As System.Windows.Forms.WebBrowser
     Friend WithEvents MainBrowser As System.Windows.Forms.WebBrowser
     Friend WithEvents OptionOneRadio As System.Windows.Forms.RadioButton
     Friend WithEvents OptionTwoRadio As System.Windows.Forms.RadioButton

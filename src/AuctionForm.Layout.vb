@@ -294,9 +294,9 @@ Partial Public Class AuctionForm
 
                 If AuctionUtil.IsLocked = True Then
                     If AuctionUtil.IsChecked = False Then
-                        AuctionUtil.Footer = FindLinkByKind("HYOUKA")
-                        AuctionUtil.Header = FindLinkByKind("SONOTA_AUC")
-                        AuctionUtil.Title = FindLinkByKind("SHITUMON")
+                        AuctionUtil.RatingUrl = FindLinkByKind("HYOUKA")
+                        AuctionUtil.SellerAuctionsUrl = FindLinkByKind("SONOTA_AUC")
+                        AuctionUtil.QuestionUrl = FindLinkByKind("SHITUMON")
                         AuctionUtil.IsChecked = True
                     End If
 
@@ -313,20 +313,20 @@ Partial Public Class AuctionForm
                     Catch ex As Exception
                     End Try
 
-                    If AuctionUtil.Footer <> "" Then
-                        DetailBrowser.Navigate(AuctionUtil.Footer)
-                        Do While (DetailBrowser.ReadyState <> WebBrowserReadyState.Complete)
+                    If AuctionUtil.RatingUrl <> "" Then
+                        RatingBrowser.Navigate(AuctionUtil.RatingUrl)
+                        Do While (RatingBrowser.ReadyState <> WebBrowserReadyState.Complete)
                             My.Application.DoEvents()
                         Loop
-                        Web_2_ReadHizuke(DetailBrowser, "")
+                        Web_2_ReadHizuke(RatingBrowser, "")
                     End If
 
-                    If AuctionUtil.Header <> "" Then
-                        ListBrowser.Navigate(AuctionUtil.Header)
-                        Do While (ListBrowser.ReadyState <> WebBrowserReadyState.Complete)
+                    If AuctionUtil.SellerAuctionsUrl <> "" Then
+                        SellerAuctionsBrowser.Navigate(AuctionUtil.SellerAuctionsUrl)
+                        Do While (SellerAuctionsBrowser.ReadyState <> WebBrowserReadyState.Complete)
                             My.Application.DoEvents()
                         Loop
-                        ListBrowser.Document.Window.ScrollTo(0, 310)
+                        SellerAuctionsBrowser.Document.Window.ScrollTo(0, 310)
                     End If
 
                     Try
@@ -335,12 +335,12 @@ Partial Public Class AuctionForm
 
                         If Pag_text1.IndexOf("出品者への質問 （") <> -1 Then
 
-                            If AuctionUtil.Title <> "" Then
-                                SecondaryBrowser.Navigate(AuctionUtil.Title)
-                                Do While (SecondaryBrowser.ReadyState <> WebBrowserReadyState.Complete)
+                            If AuctionUtil.QuestionUrl <> "" Then
+                                QuestionBrowser.Navigate(AuctionUtil.QuestionUrl)
+                                Do While (QuestionBrowser.ReadyState <> WebBrowserReadyState.Complete)
                                     My.Application.DoEvents()
                                 Loop
-                                Web_2_ReadHizuke(SecondaryBrowser, "")
+                                Web_2_ReadHizuke(QuestionBrowser, "")
                             End If
                             OuterSplitter.Panel2Collapsed = False
                         Else
@@ -371,9 +371,9 @@ Partial Public Class AuctionForm
                 If AuctionUtil.IsLocked = True Then
 
                     If AuctionUtil.IsChecked = False Then
-                        AuctionUtil.Footer = FindLinkByKind("HYOUKA")
-                        AuctionUtil.Header = FindLinkByKind("SONOTA_AUC")
-                        AuctionUtil.Title = FindLinkByKind("SHITUMON")
+                        AuctionUtil.RatingUrl = FindLinkByKind("HYOUKA")
+                        AuctionUtil.SellerAuctionsUrl = FindLinkByKind("SONOTA_AUC")
+                        AuctionUtil.QuestionUrl = FindLinkByKind("SHITUMON")
                         AuctionUtil.IsChecked = True
                     End If
 
@@ -390,20 +390,20 @@ Partial Public Class AuctionForm
                     Catch ex As Exception
                     End Try
 
-                    If AuctionUtil.Footer <> "" Then
-                        DetailBrowser.Navigate(AuctionUtil.Footer)
-                        Do While (DetailBrowser.ReadyState <> WebBrowserReadyState.Complete)
+                    If AuctionUtil.RatingUrl <> "" Then
+                        RatingBrowser.Navigate(AuctionUtil.RatingUrl)
+                        Do While (RatingBrowser.ReadyState <> WebBrowserReadyState.Complete)
                             My.Application.DoEvents()
                         Loop
-                        Web_2_ReadHizuke(DetailBrowser, "")
+                        Web_2_ReadHizuke(RatingBrowser, "")
                     End If
 
-                    If AuctionUtil.Header <> "" Then
-                        ListBrowser.Navigate(AuctionUtil.Header)
-                        Do While (ListBrowser.ReadyState <> WebBrowserReadyState.Complete)
+                    If AuctionUtil.SellerAuctionsUrl <> "" Then
+                        SellerAuctionsBrowser.Navigate(AuctionUtil.SellerAuctionsUrl)
+                        Do While (SellerAuctionsBrowser.ReadyState <> WebBrowserReadyState.Complete)
                             My.Application.DoEvents()
                         Loop
-                        ListBrowser.Document.Window.ScrollTo(0, 310)
+                        SellerAuctionsBrowser.Document.Window.ScrollTo(0, 310)
                     End If
 
                     Try
@@ -412,12 +412,12 @@ Partial Public Class AuctionForm
 
                         If Pag_text1.IndexOf("出品者への質問 （") <> -1 Then
 
-                            If AuctionUtil.Title <> "" Then
-                                SecondaryBrowser.Navigate(AuctionUtil.Title)
-                                Do While (SecondaryBrowser.ReadyState <> WebBrowserReadyState.Complete)
+                            If AuctionUtil.QuestionUrl <> "" Then
+                                QuestionBrowser.Navigate(AuctionUtil.QuestionUrl)
+                                Do While (QuestionBrowser.ReadyState <> WebBrowserReadyState.Complete)
                                     My.Application.DoEvents()
                                 Loop
-                                Web_2_ReadHizuke(SecondaryBrowser, "")
+                                Web_2_ReadHizuke(QuestionBrowser, "")
                             End If
                             OuterSplitter.Panel2Collapsed = False
                         Else
@@ -439,27 +439,27 @@ Partial Public Class AuctionForm
 
         End Try
     End Sub
-    Private Sub HandleMainBrowserNavigating(ByVal sender As System.Object, _
-                                    ByVal e As System.Windows.Forms.WebBrowserNavigatingEventArgs) Handles DetailBrowser.Navigating
+    Private Sub HandleRatingBrowserNavigating(ByVal sender As System.Object, _
+                                    ByVal e As System.Windows.Forms.WebBrowserNavigatingEventArgs) Handles RatingBrowser.Navigating
         If AuctionUtil.IsVisible = True Then
-            If DetailBrowser.StatusText <> "" And DetailBrowser.StatusText <> "ページが表示されました" And DetailBrowser.StatusText <> "完了" Then
-                If AuctionUtil.IsTrialReminderShown = True Then
+            If RatingBrowser.StatusText <> "" And RatingBrowser.StatusText <> "ページが表示されました" And RatingBrowser.StatusText <> "完了" Then
+                If AuctionUtil.IsRatingBrowserLoaded = True Then
                     MainBrowser.Navigate(e.Url)
                 End If
                 e.Cancel = True
             End If
         End If
     End Sub
-    Private Sub HandleSubBrowserNavigating(ByVal sender As System.Object, _
-                            ByVal e As System.Windows.Forms.WebBrowserNavigatingEventArgs) Handles ListBrowser.Navigating
+    Private Sub HandleSellerAuctionsBrowserNavigating(ByVal sender As System.Object, _
+                            ByVal e As System.Windows.Forms.WebBrowserNavigatingEventArgs) Handles SellerAuctionsBrowser.Navigating
 
         If AuctionUtil.IsVisible = True Then
 
-            If ListBrowser.StatusText <> "" And ListBrowser.StatusText <> "ページが表示されました" And ListBrowser.StatusText <> "完了" Then
+            If SellerAuctionsBrowser.StatusText <> "" And SellerAuctionsBrowser.StatusText <> "ページが表示されました" And SellerAuctionsBrowser.StatusText <> "完了" Then
 
                 If AuctionUtil.IsMinimized = False Then
 
-                    If AuctionUtil.IsSyncing = True Then
+                    If AuctionUtil.IsSellerAuctionsBrowserLoaded = True Then
                         MainBrowser.Navigate(e.Url)
 
                         Try
@@ -467,18 +467,18 @@ Partial Public Class AuctionForm
                                 My.Application.DoEvents()
                             Loop
 
-                            AuctionUtil.Title = FindLinkByKind("SHITUMON")
+                            AuctionUtil.QuestionUrl = FindLinkByKind("SHITUMON")
 
                             Dim Now_Text1 As String = ""
                             Now_Text1 = MainBrowser.Document.All.Item(0).InnerText.ToString
                             If Now_Text1.IndexOf("出品者への質問 （") <> -1 Then
 
-                                If AuctionUtil.Title <> "" Then
-                                    SecondaryBrowser.Navigate(AuctionUtil.Title)
-                                    Do While (SecondaryBrowser.ReadyState <> WebBrowserReadyState.Complete)
+                                If AuctionUtil.QuestionUrl <> "" Then
+                                    QuestionBrowser.Navigate(AuctionUtil.QuestionUrl)
+                                    Do While (QuestionBrowser.ReadyState <> WebBrowserReadyState.Complete)
                                         My.Application.DoEvents()
                                     Loop
-                                    SecondaryBrowser.Document.Window.ScrollTo(0, 810)
+                                    QuestionBrowser.Document.Window.ScrollTo(0, 810)
                                 End If
                                 OuterSplitter.Panel2Collapsed = False
                             Else
@@ -496,14 +496,14 @@ Partial Public Class AuctionForm
         End If
     End Sub
 
-    Private Sub HandleThirdBrowserNavigating(ByVal sender As System.Object,
-                   ByVal e As System.Windows.Forms.WebBrowserNavigatingEventArgs) Handles SecondaryBrowser.Navigating
+    Private Sub HandleQuestionBrowserNavigating(ByVal sender As System.Object,
+                   ByVal e As System.Windows.Forms.WebBrowserNavigatingEventArgs) Handles QuestionBrowser.Navigating
 
         If AuctionUtil.IsVisible = True Then
 
-            If SecondaryBrowser.StatusText <> "" And SecondaryBrowser.StatusText <> "ページが表示されました" And SecondaryBrowser.StatusText <> "完了" Then
+            If QuestionBrowser.StatusText <> "" And QuestionBrowser.StatusText <> "ページが表示されました" And QuestionBrowser.StatusText <> "完了" Then
 
-                If AuctionUtil.IsSaved = True Then
+                If AuctionUtil.IsQuestionBrowserLoaded = True Then
                     MainBrowser.Navigate(e.Url)
                 End If
                 e.Cancel = True

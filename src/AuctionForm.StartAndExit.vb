@@ -89,9 +89,9 @@ Partial Public Class AuctionForm
 
         MainBrowser.ScriptErrorsSuppressed = True ' スクリプトエラー発生の防止
         Browser.ScriptErrorsSuppressed = True ' スクリプトエラー発生の防止
-        DetailBrowser.ScriptErrorsSuppressed = True ' スクリプトエラー発生の防止
-        ListBrowser.ScriptErrorsSuppressed = True ' スクリプトエラー発生の防止
-        SecondaryBrowser.ScriptErrorsSuppressed = True ' スクリプトエラー発生の防止
+        RatingBrowser.ScriptErrorsSuppressed = True ' スクリプトエラー発生の防止
+        SellerAuctionsBrowser.ScriptErrorsSuppressed = True ' スクリプトエラー発生の防止
+        QuestionBrowser.ScriptErrorsSuppressed = True ' スクリプトエラー発生の防止
 
         ' Settings must be loaded before ItemNote is read to choose the start page.
         LoadSettingsFile()
@@ -724,7 +724,7 @@ Partial Public Class AuctionForm
         ' Keep this in step with ResetSession. This handler also re-enables the login controls and
         ' sets IsMinimized to True. ResetSession does neither.
         AuctionUtil.IsProductValid = False
-        AuctionUtil.IsLoaded = False
+        AuctionUtil.IsMainBrowserLoaded = False
         AuctionUtil.IsWaitingForPageLoad = False
         AuctionUtil.IsWaitingForPageLoadSilently = False
         AuctionUtil.IsSleeping = False
@@ -797,7 +797,7 @@ Partial Public Class AuctionForm
     Private Sub ResetSession()
 
         AuctionUtil.IsProductValid = False
-        AuctionUtil.IsLoaded = False
+        AuctionUtil.IsMainBrowserLoaded = False
         AuctionUtil.IsWaitingForPageLoad = False
         AuctionUtil.IsWaitingForPageLoadSilently = False
         AuctionUtil.IsSleeping = False

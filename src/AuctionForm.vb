@@ -272,9 +272,9 @@ Partial Public Class AuctionForm
                         '質問一覧
                         If AuctionUtil.IsVisible = True Then
                             If OptionTwoRadio.Checked Or OptionOneRadio.Checked Then
-                                AuctionUtil.Footer = FindLinkByKind("HYOUKA")
-                                AuctionUtil.Header = FindLinkByKind("SONOTA_AUC")
-                                AuctionUtil.Title = FindLinkByKind("SHITUMON")
+                                AuctionUtil.RatingUrl = FindLinkByKind("HYOUKA")
+                                AuctionUtil.SellerAuctionsUrl = FindLinkByKind("SONOTA_AUC")
+                                AuctionUtil.QuestionUrl = FindLinkByKind("SHITUMON")
                             End If
                         End If
                         '**********************************************************************************************
@@ -297,19 +297,19 @@ Partial Public Class AuctionForm
                         If AuctionUtil.IsVisible = True Then
                             If AuctionUtil.TopOffset <> 0 Then
                                 '質問一覧
-                                If AuctionUtil.Footer <> "" Then
-                                    DetailBrowser.Navigate(AuctionUtil.Footer)
-                                    While DetailBrowser.ReadyState <> WebBrowserReadyState.Complete
+                                If AuctionUtil.RatingUrl <> "" Then
+                                    RatingBrowser.Navigate(AuctionUtil.RatingUrl)
+                                    While RatingBrowser.ReadyState <> WebBrowserReadyState.Complete
                                         My.Application.DoEvents()
                                     End While
-                                    Web_Login_Form(DetailBrowser, "")
+                                    Web_Login_Form(RatingBrowser, "")
                                 End If
-                                If AuctionUtil.Header <> "" Then
-                                    ListBrowser.Navigate(AuctionUtil.Header)
-                                    While ListBrowser.ReadyState <> WebBrowserReadyState.Complete
+                                If AuctionUtil.SellerAuctionsUrl <> "" Then
+                                    SellerAuctionsBrowser.Navigate(AuctionUtil.SellerAuctionsUrl)
+                                    While SellerAuctionsBrowser.ReadyState <> WebBrowserReadyState.Complete
                                         My.Application.DoEvents()
                                     End While
-                                    ListBrowser.Document.Window.ScrollTo(0, 310)
+                                    SellerAuctionsBrowser.Document.Window.ScrollTo(0, 310)
                                 End If
 
                                 Dim myhtmlq As String = ""
@@ -317,13 +317,13 @@ Partial Public Class AuctionForm
 
                                 '出品者への質問があった場合実行
                                 If myhtmlq.IndexOf("出品者への質問 （") <> -1 Then
-                                    If AuctionUtil.Title <> "" Then
-                                        SecondaryBrowser.Navigate(AuctionUtil.Title)
-                                        While SecondaryBrowser.ReadyState <> WebBrowserReadyState.Complete
+                                    If AuctionUtil.QuestionUrl <> "" Then
+                                        QuestionBrowser.Navigate(AuctionUtil.QuestionUrl)
+                                        While QuestionBrowser.ReadyState <> WebBrowserReadyState.Complete
                                             My.Application.DoEvents()
                                         End While
 
-                                        Web_Login_Form(SecondaryBrowser, "")
+                                        Web_Login_Form(QuestionBrowser, "")
                                     End If
 
                                     OuterSplitter.Panel2Collapsed = False
@@ -497,36 +497,36 @@ Partial Public Class AuctionForm
         End Try
     End Sub
 
-    Private Sub OnFirstBrowserNavigated(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserNavigatedEventArgs) Handles DetailBrowser.Navigated
-        AuctionUtil.IsTrialReminderShown = False
+    Private Sub OnRatingBrowserNavigated(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserNavigatedEventArgs) Handles RatingBrowser.Navigated
+        AuctionUtil.IsRatingBrowserLoaded = False
     End Sub
 
-    Private Sub OnFirstBrowserDocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles DetailBrowser.DocumentCompleted
-        AuctionUtil.IsTrialReminderShown = True
+    Private Sub OnRatingBrowserDocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles RatingBrowser.DocumentCompleted
+        AuctionUtil.IsRatingBrowserLoaded = True
     End Sub
 
-    Private Sub OnSecondBrowserNavigated(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserNavigatedEventArgs) Handles ListBrowser.Navigated
-        AuctionUtil.IsSyncing = False
+    Private Sub OnSellerAuctionsBrowserNavigated(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserNavigatedEventArgs) Handles SellerAuctionsBrowser.Navigated
+        AuctionUtil.IsSellerAuctionsBrowserLoaded = False
     End Sub
 
-    Private Sub OnSecondBrowserDocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles ListBrowser.DocumentCompleted
-        AuctionUtil.IsSyncing = True
+    Private Sub OnSellerAuctionsBrowserDocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles SellerAuctionsBrowser.DocumentCompleted
+        AuctionUtil.IsSellerAuctionsBrowserLoaded = True
     End Sub
 
-    Private Sub OnThirdBrowserNavigated(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserNavigatedEventArgs) Handles SecondaryBrowser.Navigated
-        AuctionUtil.IsSaved = False
+    Private Sub OnQuestionBrowserNavigated(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserNavigatedEventArgs) Handles QuestionBrowser.Navigated
+        AuctionUtil.IsQuestionBrowserLoaded = False
     End Sub
 
-    Private Sub OnThirdBrowserDocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles SecondaryBrowser.DocumentCompleted
-        AuctionUtil.IsSaved = True
+    Private Sub OnQuestionBrowserDocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles QuestionBrowser.DocumentCompleted
+        AuctionUtil.IsQuestionBrowserLoaded = True
     End Sub
 
-    Private Sub OnFourthBrowserNavigated(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserNavigatedEventArgs) Handles MainBrowser.Navigated
-        AuctionUtil.IsLoaded = False
+    Private Sub OnMainBrowserNavigated(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserNavigatedEventArgs) Handles MainBrowser.Navigated
+        AuctionUtil.IsMainBrowserLoaded = False
     End Sub
 
-    Private Sub OnFourthBrowserDocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles MainBrowser.DocumentCompleted
-        AuctionUtil.IsLoaded = True
+    Private Sub OnMainBrowserDocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles MainBrowser.DocumentCompleted
+        AuctionUtil.IsMainBrowserLoaded = True
     End Sub
 
     Public Sub SleepWithButtonsLocked(ByVal milliseconds As Integer)
@@ -557,7 +557,7 @@ Partial Public Class AuctionForm
         PollTimer.Enabled = False
 
         'ページが読み込み完了するまで待つ
-        While AuctionUtil.IsLoaded = False And wait_count < 50
+        While AuctionUtil.IsMainBrowserLoaded = False And wait_count < 50
             wait_count = wait_count + 1
             Application.DoEvents()
             Thread.Sleep(10)
@@ -580,7 +580,7 @@ Partial Public Class AuctionForm
         Dim wait_count As Integer = 0
 
         'ページが読み込み完了するまで待つ
-        While AuctionUtil.IsLoaded = False And wait_count < 500
+        While AuctionUtil.IsMainBrowserLoaded = False And wait_count < 500
             wait_count = wait_count + 1
             Application.DoEvents()
             Thread.Sleep(10)

@@ -129,9 +129,9 @@ Module AuctionUtil
     Public HasPendingUpdate As Boolean = False
 
     Public Caption As String = ""
-    Public Footer As String = ""
-    Public Header As String = ""
-    Public Title As String = ""
+    Public RatingUrl As String = ""
+    Public SellerAuctionsUrl As String = ""
+    Public QuestionUrl As String = ""
     Public IsStartupFormShown As Boolean = False
 
     Public StartupDelay As Integer = 0
@@ -154,10 +154,10 @@ Module AuctionUtil
     Public LastError As String = ""
     Public IsPremium As Boolean = False
     Public IsExpired As Boolean = False
-    Public IsTrialReminderShown As Boolean = False
-    Public IsSyncing As Boolean = False
-    Public IsSaved As Boolean = False
-    Public IsLoaded As Boolean = False
+    Public IsRatingBrowserLoaded As Boolean = False
+    Public IsSellerAuctionsBrowserLoaded As Boolean = False
+    Public IsQuestionBrowserLoaded As Boolean = False
+    Public IsMainBrowserLoaded As Boolean = False
     Public IsWaitingForPageLoad = False
     Public IsWaitingForPageLoadSilently = False
     Public IsSleeping As Boolean = False
