@@ -185,11 +185,11 @@ Partial Public Class AuctionForm
             AuctionUtil.IsAutoRefresh = True
             AuctionUtil.ErrorCode = 0
 
-            ' RetryCount is saved and restored around checking OptionThreeRadio so that whatever
+            ' SavedLayoutIndex is saved and restored around checking LayoutOneRadio so that whatever
             ' runs when that radio changes cannot leave it altered.
-            Dim stk As Integer = AuctionUtil.RetryCount
-            Me.OptionThreeRadio.Checked = True
-            AuctionUtil.RetryCount = stk
+            Dim stk As Integer = AuctionUtil.SavedLayoutIndex
+            Me.LayoutOneRadio.Checked = True
+            AuctionUtil.SavedLayoutIndex = stk
             If Me.AutoBidCheckBox.Checked = True Then
                 CheckStartingBid()
             End If
@@ -230,9 +230,9 @@ Partial Public Class AuctionForm
                     AuctionUtil.HasSavedLogin = False
                     AuctionUtil.IsResultSaved = False
 
-                    Me.OptionThreeRadio.Enabled = True
-                    Me.OptionTwoRadio.Enabled = True
-                    Me.OptionOneRadio.Enabled = True
+                    Me.LayoutOneRadio.Enabled = True
+                    Me.LayoutTwoRadio.Enabled = True
+                    Me.LayoutThreeRadio.Enabled = True
                     SubtitleLabel.Visible = False
                     ItemLabel.Visible = False
                     LogComboBox.Enabled = True

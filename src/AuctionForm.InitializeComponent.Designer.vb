@@ -75,9 +75,9 @@ Partial Class AuctionForm
         Me.SellerAuctionsBrowser = New System.Windows.Forms.WebBrowser()
         Me.QuestionBrowser = New System.Windows.Forms.WebBrowser()
         Me.MainBrowser = New System.Windows.Forms.WebBrowser()
-        Me.OptionOneRadio = New System.Windows.Forms.RadioButton()
-        Me.OptionTwoRadio = New System.Windows.Forms.RadioButton()
-        Me.OptionThreeRadio = New System.Windows.Forms.RadioButton()
+        Me.LayoutThreeRadio = New System.Windows.Forms.RadioButton()
+        Me.LayoutTwoRadio = New System.Windows.Forms.RadioButton()
+        Me.LayoutOneRadio = New System.Windows.Forms.RadioButton()
         Me.StopButton = New System.Windows.Forms.Button()
         Me.TrayIcon = New System.Windows.Forms.NotifyIcon(Me._components)
         Me.TrayContextMenu = New System.Windows.Forms.ContextMenuStrip(Me._components)
@@ -958,56 +958,56 @@ Partial Class AuctionForm
         Me.MainBrowser.TabStop = False
         Me.MainBrowser.Url = New System.Uri("", System.UriKind.Relative)
         '
-        'OptionOneRadio
+        'LayoutThreeRadio
         '
-        Me.OptionOneRadio.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.LayoutThreeRadio.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.OptionOneRadio.AutoSize = True
-        Me.OptionOneRadio.Font = New System.Drawing.Font("MS UI Gothic", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.OptionOneRadio.ForeColor = System.Drawing.Color.Indigo
-        Me.OptionOneRadio.Location = New System.Drawing.Point(353, 2)
-        Me.OptionOneRadio.Name = "Rad_3"
-        Me.OptionOneRadio.Size = New System.Drawing.Size(63, 17)
-        Me.OptionOneRadio.TabIndex = 76
-        Me.OptionOneRadio.TabStop = True
-        Me.OptionOneRadio.Text = "表示３"
-        Me.OptionOneRadio.UseVisualStyleBackColor = True
-        Me.OptionOneRadio.Visible = False
+        Me.LayoutThreeRadio.AutoSize = True
+        Me.LayoutThreeRadio.Font = New System.Drawing.Font("MS UI Gothic", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.LayoutThreeRadio.ForeColor = System.Drawing.Color.Indigo
+        Me.LayoutThreeRadio.Location = New System.Drawing.Point(353, 2)
+        Me.LayoutThreeRadio.Name = "Rad_3"
+        Me.LayoutThreeRadio.Size = New System.Drawing.Size(63, 17)
+        Me.LayoutThreeRadio.TabIndex = 76
+        Me.LayoutThreeRadio.TabStop = True
+        Me.LayoutThreeRadio.Text = "表示３"
+        Me.LayoutThreeRadio.UseVisualStyleBackColor = True
+        Me.LayoutThreeRadio.Visible = False
         '
-        'OptionTwoRadio
+        'LayoutTwoRadio
         '
-        Me.OptionTwoRadio.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.LayoutTwoRadio.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.OptionTwoRadio.AutoSize = True
-        Me.OptionTwoRadio.Font = New System.Drawing.Font("MS UI Gothic", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.OptionTwoRadio.ForeColor = System.Drawing.Color.Indigo
-        Me.OptionTwoRadio.Location = New System.Drawing.Point(288, 2)
-        Me.OptionTwoRadio.Name = "Rad_2"
-        Me.OptionTwoRadio.Size = New System.Drawing.Size(63, 17)
-        Me.OptionTwoRadio.TabIndex = 75
-        Me.OptionTwoRadio.Text = "表示２"
-        Me.OptionTwoRadio.UseVisualStyleBackColor = True
-        Me.OptionTwoRadio.Visible = False
+        Me.LayoutTwoRadio.AutoSize = True
+        Me.LayoutTwoRadio.Font = New System.Drawing.Font("MS UI Gothic", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.LayoutTwoRadio.ForeColor = System.Drawing.Color.Indigo
+        Me.LayoutTwoRadio.Location = New System.Drawing.Point(288, 2)
+        Me.LayoutTwoRadio.Name = "Rad_2"
+        Me.LayoutTwoRadio.Size = New System.Drawing.Size(63, 17)
+        Me.LayoutTwoRadio.TabIndex = 75
+        Me.LayoutTwoRadio.Text = "表示２"
+        Me.LayoutTwoRadio.UseVisualStyleBackColor = True
+        Me.LayoutTwoRadio.Visible = False
         '
-        'OptionThreeRadio
+        'LayoutOneRadio
         '
-        Me.OptionThreeRadio.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.LayoutOneRadio.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.OptionThreeRadio.AutoSize = True
-        Me.OptionThreeRadio.Checked = True
-        Me.OptionThreeRadio.Font = New System.Drawing.Font("MS UI Gothic", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.OptionThreeRadio.ForeColor = System.Drawing.Color.Indigo
-        Me.OptionThreeRadio.Location = New System.Drawing.Point(225, 2)
-        Me.OptionThreeRadio.Name = "Rad_1"
-        Me.OptionThreeRadio.Size = New System.Drawing.Size(63, 17)
-        Me.OptionThreeRadio.TabIndex = 74
-        Me.OptionThreeRadio.TabStop = True
-        Me.OptionThreeRadio.Text = "表示１"
-        Me.OptionThreeRadio.UseVisualStyleBackColor = True
-        Me.OptionThreeRadio.Visible = False
+        Me.LayoutOneRadio.AutoSize = True
+        Me.LayoutOneRadio.Checked = True
+        Me.LayoutOneRadio.Font = New System.Drawing.Font("MS UI Gothic", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.LayoutOneRadio.ForeColor = System.Drawing.Color.Indigo
+        Me.LayoutOneRadio.Location = New System.Drawing.Point(225, 2)
+        Me.LayoutOneRadio.Name = "Rad_1"
+        Me.LayoutOneRadio.Size = New System.Drawing.Size(63, 17)
+        Me.LayoutOneRadio.TabIndex = 74
+        Me.LayoutOneRadio.TabStop = True
+        Me.LayoutOneRadio.Text = "表示１"
+        Me.LayoutOneRadio.UseVisualStyleBackColor = True
+        Me.LayoutOneRadio.Visible = False
         '
         'StopButton
         '
@@ -1572,14 +1572,14 @@ Partial Class AuctionForm
         Me.BackColor = System.Drawing.Color.LightSteelBlue
         Me.ClientSize = New System.Drawing.Size(1287, 475)
         Me.Controls.Add(Me.RunButton)
-        Me.Controls.Add(Me.OptionOneRadio)
+        Me.Controls.Add(Me.LayoutThreeRadio)
         Me.Controls.Add(Me.PriceLabel)
         Me.Controls.Add(Me.NextButton)
         Me.Controls.Add(Me.TimeLabel)
-        Me.Controls.Add(Me.OptionTwoRadio)
+        Me.Controls.Add(Me.LayoutTwoRadio)
         Me.Controls.Add(Me.ConfirmButton)
         Me.Controls.Add(Me.CancelButton)
-        Me.Controls.Add(Me.OptionThreeRadio)
+        Me.Controls.Add(Me.LayoutOneRadio)
         Me.Controls.Add(Me.LeftSplitter)
         Me.Controls.Add(Me.SearchTextBox)
         Me.Controls.Add(Me.StatusLabel)
@@ -1702,9 +1702,9 @@ Partial Class AuctionForm
     Friend WithEvents SellerAuctionsBrowser As System.Windows.Forms.WebBrowser
     Friend WithEvents QuestionBrowser As System.Windows.Forms.WebBrowser
     Friend WithEvents MainBrowser As System.Windows.Forms.WebBrowser
-    Friend WithEvents OptionOneRadio As System.Windows.Forms.RadioButton
-    Friend WithEvents OptionTwoRadio As System.Windows.Forms.RadioButton
-    Friend WithEvents OptionThreeRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents LayoutThreeRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents LayoutTwoRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents LayoutOneRadio As System.Windows.Forms.RadioButton
     Friend WithEvents StopButton As System.Windows.Forms.Button
     Friend WithEvents TrayContextMenu As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents TrayMenuItem As System.Windows.Forms.ToolStripMenuItem

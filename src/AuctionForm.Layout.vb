@@ -134,7 +134,7 @@ Partial Public Class AuctionForm
 
                 Select Case AuctionUtil.ItemNames(5)
                     Case 0
-                        OptionThreeRadio.Checked = True
+                        LayoutOneRadio.Checked = True
                         MainSplitter.Panel1Collapsed = False
                         RightSplitter.Panel1Collapsed = True
                         ContentSplitter.Panel1Collapsed = True
@@ -143,23 +143,23 @@ Partial Public Class AuctionForm
                         ContentSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(3))
                         OuterSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(4))
                     Case 1
-                        OptionTwoRadio.Checked = True
+                        LayoutTwoRadio.Checked = True
                         MainSplitter.Panel1Collapsed = False
                         RightSplitter.Panel1Collapsed = False
                         ContentSplitter.Panel1Collapsed = False
-                        AuctionUtil.TopOffset = 1
-                        AuctionUtil.RetryCount = 1
+                        AuctionUtil.LayoutIndex = 1
+                        AuctionUtil.SavedLayoutIndex = 1
                         MainSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(0))
                         RightSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(2))
                         ContentSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(3))
                         OuterSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(4))
                     Case 2
-                        OptionOneRadio.Checked = True
+                        LayoutThreeRadio.Checked = True
                         MainSplitter.Panel1Collapsed = True
                         RightSplitter.Panel1Collapsed = False
                         ContentSplitter.Panel1Collapsed = False
-                        AuctionUtil.TopOffset = 2
-                        AuctionUtil.RetryCount = 2
+                        AuctionUtil.LayoutIndex = 2
+                        AuctionUtil.SavedLayoutIndex = 2
                         MainSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(0))
                         RightSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(2))
                         ContentSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(3))
@@ -264,13 +264,13 @@ Partial Public Class AuctionForm
 
     End Sub
     Private Sub ResetPanelLayout(ByVal sender As System.Object,
-                      ByVal e As System.EventArgs) Handles OptionThreeRadio.CheckedChanged
+                      ByVal e As System.EventArgs) Handles LayoutOneRadio.CheckedChanged
         Try
 
             If AuctionUtil.IsVisible = True Then
 
-                AuctionUtil.TopOffset = 0
-                AuctionUtil.RetryCount = 0
+                AuctionUtil.LayoutIndex = 0
+                AuctionUtil.SavedLayoutIndex = 0
 
                 If LeftSplitter.Panel1Collapsed = True Then
                     MainSplitter.Panel1Collapsed = True
@@ -287,8 +287,8 @@ Partial Public Class AuctionForm
         End Try
 
     End Sub
-    Private Sub SwitchToLayoutOne(ByVal sender As System.Object, _
-                                      ByVal e As System.EventArgs) Handles OptionTwoRadio.Click
+    Private Sub SwitchToLayoutTwo(ByVal sender As System.Object, _
+                                      ByVal e As System.EventArgs) Handles LayoutTwoRadio.Click
         Try
             If AuctionUtil.IsVisible = True Then
 
@@ -303,8 +303,8 @@ Partial Public Class AuctionForm
                     MainSplitter.Panel1Collapsed = False
                     RightSplitter.Panel1Collapsed = False
                     ContentSplitter.Panel1Collapsed = False
-                    AuctionUtil.TopOffset = 1
-                    AuctionUtil.RetryCount = 1
+                    AuctionUtil.LayoutIndex = 1
+                    AuctionUtil.SavedLayoutIndex = 1
 
                     Try
                         MainSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(0))
@@ -354,7 +354,7 @@ Partial Public Class AuctionForm
 
                 Else
                     MsgBox("開催中のオークション画面で選択できます")
-                    OptionThreeRadio.Checked = True
+                    LayoutOneRadio.Checked = True
 
                 End If
 
@@ -364,8 +364,8 @@ Partial Public Class AuctionForm
 
         End Try
     End Sub
-    Private Sub SwitchToLayoutTwo(ByVal sender As System.Object, _
-                                  ByVal e As System.EventArgs) Handles OptionOneRadio.Click
+    Private Sub SwitchToLayoutThree(ByVal sender As System.Object, _
+                                  ByVal e As System.EventArgs) Handles LayoutThreeRadio.Click
         Try
             If AuctionUtil.IsVisible = True Then
                 If AuctionUtil.IsLocked = True Then
@@ -380,8 +380,8 @@ Partial Public Class AuctionForm
                     MainSplitter.Panel1Collapsed = True
                     RightSplitter.Panel1Collapsed = False
                     ContentSplitter.Panel1Collapsed = False
-                    AuctionUtil.TopOffset = 2
-                    AuctionUtil.RetryCount = 2
+                    AuctionUtil.LayoutIndex = 2
+                    AuctionUtil.SavedLayoutIndex = 2
 
                     Try
                         MainSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(0))
@@ -429,7 +429,7 @@ Partial Public Class AuctionForm
 
                 Else
                     MsgBox("開催中のオークション画面で選択できます")
-                    OptionThreeRadio.Checked = True
+                    LayoutOneRadio.Checked = True
 
 
                 End If

@@ -110,9 +110,9 @@ Partial Public Class AuctionForm
 
         '表示部分制御
         If AuctionUtil.IsVisible = True Then
-            Me.OptionThreeRadio.Visible = True
-            Me.OptionTwoRadio.Visible = True
-            Me.OptionOneRadio.Visible = True
+            Me.LayoutOneRadio.Visible = True
+            Me.LayoutTwoRadio.Visible = True
+            Me.LayoutThreeRadio.Visible = True
         Else
             Me.MainSplitter.Panel1Collapsed = False
             Me.RightSplitter.Panel1Collapsed = True
@@ -528,7 +528,7 @@ Partial Public Class AuctionForm
             設定情報2(3) = Me.ContentSplitter.SplitterDistance.ToString
             設定情報2(4) = Me.OuterSplitter.SplitterDistance.ToString
 
-            設定情報2(10) = CStr(AuctionUtil.RetryCount)
+            設定情報2(10) = CStr(AuctionUtil.SavedLayoutIndex)
 
             '起動時の状態を記録
             WriteLog = New System.IO.StreamWriter(filepath, False, System.Text.Encoding.Default)
@@ -541,7 +541,7 @@ Partial Public Class AuctionForm
             ' one. Index 0 stays empty if no radio button is checked.
             WriteLog.Write(設定情報(0) & "*" & 設定情報(1) & "*" & 設定情報(2) & "*" & 設定情報(3) & "*" & 設定情報(4) & "*" & 設定情報(5) & "*" & 設定情報(6) & "*" & 設定情報(7) & "*" & vbCrLf)
             WriteLog.Write("[3]" & vbCrLf) 'レイアウト情報
-            ' RetryCount is kept at index 10 of the array but written as the sixth field.
+            ' SavedLayoutIndex is kept at index 10 of the array but written as the sixth field.
             WriteLog.Write(設定情報2(0) & "*" & 設定情報2(1) & "*" & 設定情報2(2) & "*" & 設定情報2(3) & "*" & 設定情報2(4) & "*" & 設定情報2(10) & "*" & vbCrLf)
 
         Catch ex As Exception
@@ -673,9 +673,9 @@ Partial Public Class AuctionForm
             Me.NoteTextBox.Enabled = True
             Me.SearchTextBox.Enabled = True
             AuctionUtil.IsNotifyEnabled = True
-            Me.OptionThreeRadio.Enabled = True
-            Me.OptionTwoRadio.Enabled = True
-            Me.OptionOneRadio.Enabled = True
+            Me.LayoutOneRadio.Enabled = True
+            Me.LayoutTwoRadio.Enabled = True
+            Me.LayoutThreeRadio.Enabled = True
             Me.MainBrowser.AllowNavigation = True
         Else
             Me.LeftButton.Enabled = False
@@ -687,9 +687,9 @@ Partial Public Class AuctionForm
             Me.NoteTextBox.Enabled = False
             Me.SearchTextBox.Enabled = False
             AuctionUtil.IsNotifyEnabled = False
-            Me.OptionThreeRadio.Enabled = False
-            Me.OptionTwoRadio.Enabled = False
-            Me.OptionOneRadio.Enabled = False
+            Me.LayoutOneRadio.Enabled = False
+            Me.LayoutTwoRadio.Enabled = False
+            Me.LayoutThreeRadio.Enabled = False
             Me.MainBrowser.AllowNavigation = False
         End If
     End Sub

@@ -94,8 +94,8 @@ Partial Public Class AuctionForm
             PriceLabel.Visible = False
             TimeLabel.Text = ""
 
-            ' Only this branch resets the selection to OptionOneRadio.
-            OptionOneRadio.Checked = True
+            ' Only this branch resets the selection to LayoutThreeRadio.
+            LayoutThreeRadio.Checked = True
         ElseIf MainSplitter.Panel1Collapsed = True And RightSplitter.Panel1Collapsed = True And LeftSplitter.Panel1Collapsed = True Then
             MainSplitter.Panel1Collapsed = False
             LeftSplitter.Panel1Collapsed = False

@@ -271,7 +271,7 @@ Partial Public Class AuctionForm
                         '質問欄の記述
                         '質問一覧
                         If AuctionUtil.IsVisible = True Then
-                            If OptionTwoRadio.Checked Or OptionOneRadio.Checked Then
+                            If LayoutTwoRadio.Checked Or LayoutThreeRadio.Checked Then
                                 AuctionUtil.RatingUrl = FindLinkByKind("HYOUKA")
                                 AuctionUtil.SellerAuctionsUrl = FindLinkByKind("SONOTA_AUC")
                                 AuctionUtil.QuestionUrl = FindLinkByKind("SHITUMON")
@@ -295,7 +295,7 @@ Partial Public Class AuctionForm
                         '**********************************************************************************************
                         '質問欄の記述
                         If AuctionUtil.IsVisible = True Then
-                            If AuctionUtil.TopOffset <> 0 Then
+                            If AuctionUtil.LayoutIndex <> 0 Then
                                 '質問一覧
                                 If AuctionUtil.RatingUrl <> "" Then
                                     RatingBrowser.Navigate(AuctionUtil.RatingUrl)

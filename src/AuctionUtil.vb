@@ -55,7 +55,7 @@ Module AuctionUtil
     Public ResponseText As String = ""
     Public RedirectUrl As String = ""
 
-    Public RetryCount As Integer = 1
+    Public SavedLayoutIndex As Integer = 1
     Public LinkSeparator As String = "/l;"
 
     Public ProductKey As String = ""
@@ -188,7 +188,7 @@ Module AuctionUtil
     Public IsHidden As Boolean = False
     Public IsMuted As Boolean = False
     Public LeftOffset As Integer = 0
-    Public TopOffset As Integer = 0
+    Public LayoutIndex As Integer = 0
 
     Public WindowWidth As Integer = 0
     Public WindowHeight As Integer = 0
