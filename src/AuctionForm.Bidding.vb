@@ -5,8 +5,6 @@ Imports System.Threading
 Partial Public Class AuctionForm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents AuctionTimer As System.Windows.Forms.Timer
-    Friend WithEvents WebBrowser4 As System.Windows.Forms.WebBrowser
 
 #Region " 入札処理の前段階 "
 

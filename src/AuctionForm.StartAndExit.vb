@@ -1,7 +1,6 @@
 Partial Public Class AuctionForm
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents Auction_Timer As System.Windows.Forms.Timer
 
     Private exitConfirmed As Boolean = False
 
