@@ -24,7 +24,7 @@ Partial Public Class AuctionForm
             Exit Sub
         End If
         ''テキストボックス未入力チェック
-        If NoteTextBox.Text = "" Or SearchTextBox.Text = "" Or AmountTextBox.Text = "" Then
+        If LoginIdTextBox.Text = "" Or PasswordTextBox.Text = "" Or AmountTextBox.Text = "" Then
             Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & "【セット出来ません必須項目】"
             Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & "・ログインＩＤ"
             Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & "・パスワード"
@@ -299,7 +299,7 @@ Partial Public Class AuctionForm
         Loop
         ' The user's login ID followed by " / 評価：" is taken to mean the user is already the top
         ' bidder; a page without it starts a bid round.
-        If targetPage.IndexOf(NoteTextBox.Text & " / 評価：") = -1 Then
+        If targetPage.IndexOf(LoginIdTextBox.Text & " / 評価：") = -1 Then
             ' IsSearchDone records that a bid round has started; the top-bidder message below is
             ' shown only when it is set, and is cleared there.
             AuctionUtil.IsSearchDone = True

@@ -9,23 +9,23 @@ Partial Class AuctionForm
         Me._components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(AuctionForm))
         Me.UpdateTimer = New System.Windows.Forms.Timer(Me._components)
-        Me.SearchTextBox = New System.Windows.Forms.TextBox()
-        Me.NoteTextBox = New System.Windows.Forms.TextBox()
-        Me.SubmitButton = New System.Windows.Forms.Button()
+        Me.PasswordTextBox = New System.Windows.Forms.TextBox()
+        Me.LoginIdTextBox = New System.Windows.Forms.TextBox()
+        Me.ClearLogButton = New System.Windows.Forms.Button()
         Me.MainMenu = New System.Windows.Forms.MenuStrip()
-        Me.FileMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SettingsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ReloadMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.RestartMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.StealthModeMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExitMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.MenuSeparator = New System.Windows.Forms.ToolStripSeparator()
-        Me.OpenMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ClearMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.LogMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.HomepageMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.UpdateCheckMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.HelpPageMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AboutMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HintToolTip = New System.Windows.Forms.ToolTip(Me._components)
-        Me.RunButton = New System.Windows.Forms.Button()
+        Me.PanelToggleButton = New System.Windows.Forms.Button()
         Me.ConfirmButton = New System.Windows.Forms.Button()
         Me.CancelButton = New System.Windows.Forms.Button()
         Me.NextButton = New System.Windows.Forms.Button()
@@ -42,12 +42,12 @@ Partial Class AuctionForm
         Me.IdSearchButton = New System.Windows.Forms.Button()
         Me.MyPageButton = New System.Windows.Forms.Button()
         Me.BackButton = New System.Windows.Forms.Button()
-        Me.ApplyButton = New System.Windows.Forms.Button()
+        Me.OpenBrowserButton = New System.Windows.Forms.Button()
         Me.SaveButton = New System.Windows.Forms.Button()
         Me.ExecuteButton = New System.Windows.Forms.Button()
         Me.RememberCheckBox = New System.Windows.Forms.CheckBox()
-        Me.RefreshButton = New System.Windows.Forms.Button()
-        Me.CloseButton = New System.Windows.Forms.Button()
+        Me.CalculatorButton = New System.Windows.Forms.Button()
+        Me.TradeContactButton = New System.Windows.Forms.Button()
         Me.ToolbarPanel = New System.Windows.Forms.Panel()
         Me.ErrorLabel = New System.Windows.Forms.Label()
         Me.GridPanel = New System.Windows.Forms.Panel()
@@ -56,7 +56,7 @@ Partial Class AuctionForm
         Me.AutoBidCheckBox = New System.Windows.Forms.CheckBox()
         Me.LogPanel = New System.Windows.Forms.Panel()
         Me.DetailPanel = New System.Windows.Forms.Panel()
-        Me.BuyButton = New System.Windows.Forms.Button()
+        Me.SendButton = New System.Windows.Forms.Button()
         Me.FooterPanel = New System.Windows.Forms.Panel()
         Me.BodyPanel = New System.Windows.Forms.Panel()
         Me.SidePanel = New System.Windows.Forms.Panel()
@@ -81,7 +81,7 @@ Partial Class AuctionForm
         Me.StopButton = New System.Windows.Forms.Button()
         Me.TrayIcon = New System.Windows.Forms.NotifyIcon(Me._components)
         Me.TrayContextMenu = New System.Windows.Forms.ContextMenuStrip(Me._components)
-        Me.TrayMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.TrayExitMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.StatusLabel = New System.Windows.Forms.Label()
         Me.PollTimer = New System.Windows.Forms.Timer(Me._components)
         Me.CountdownTimer = New System.Windows.Forms.Timer(Me._components)
@@ -157,52 +157,52 @@ Partial Class AuctionForm
         '
         Me.UpdateTimer.Enabled = True
         '
-        'SearchTextBox
+        'PasswordTextBox
         '
-        Me.SearchTextBox.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.SearchTextBox.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.SearchTextBox.Location = New System.Drawing.Point(678, 1)
-        Me.SearchTextBox.Name = "txtPassWord"
-        Me.SearchTextBox.Size = New System.Drawing.Size(91, 23)
-        Me.SearchTextBox.TabIndex = 17
-        Me.SearchTextBox.TabStop = False
-        Me.SearchTextBox.UseSystemPasswordChar = True
-        Me.SearchTextBox.Visible = False
+        Me.PasswordTextBox.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.PasswordTextBox.ImeMode = System.Windows.Forms.ImeMode.Off
+        Me.PasswordTextBox.Location = New System.Drawing.Point(678, 1)
+        Me.PasswordTextBox.Name = "txtPassWord"
+        Me.PasswordTextBox.Size = New System.Drawing.Size(91, 23)
+        Me.PasswordTextBox.TabIndex = 17
+        Me.PasswordTextBox.TabStop = False
+        Me.PasswordTextBox.UseSystemPasswordChar = True
+        Me.PasswordTextBox.Visible = False
         '
-        'NoteTextBox
+        'LoginIdTextBox
         '
-        Me.NoteTextBox.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.NoteTextBox.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.NoteTextBox.Location = New System.Drawing.Point(588, 1)
-        Me.NoteTextBox.Name = "txtLoginID"
-        Me.NoteTextBox.Size = New System.Drawing.Size(91, 23)
-        Me.NoteTextBox.TabIndex = 1
-        Me.NoteTextBox.TabStop = False
-        Me.NoteTextBox.UseSystemPasswordChar = True
-        Me.NoteTextBox.Visible = False
+        Me.LoginIdTextBox.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.LoginIdTextBox.ImeMode = System.Windows.Forms.ImeMode.Off
+        Me.LoginIdTextBox.Location = New System.Drawing.Point(588, 1)
+        Me.LoginIdTextBox.Name = "txtLoginID"
+        Me.LoginIdTextBox.Size = New System.Drawing.Size(91, 23)
+        Me.LoginIdTextBox.TabIndex = 1
+        Me.LoginIdTextBox.TabStop = False
+        Me.LoginIdTextBox.UseSystemPasswordChar = True
+        Me.LoginIdTextBox.Visible = False
         '
-        'SubmitButton
+        'ClearLogButton
         '
-        Me.SubmitButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.SubmitButton.BackColor = System.Drawing.Color.DimGray
-        Me.SubmitButton.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.SubmitButton.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.SubmitButton.ForeColor = System.Drawing.Color.Coral
-        Me.SubmitButton.Location = New System.Drawing.Point(186, 287)
-        Me.SubmitButton.Name = "LogClear"
-        Me.SubmitButton.Size = New System.Drawing.Size(46, 20)
-        Me.SubmitButton.TabIndex = 50
-        Me.SubmitButton.TabStop = False
-        Me.SubmitButton.Text = "クリア"
-        Me.HintToolTip.SetToolTip(Me.SubmitButton, "ログを消去します。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "自動入札実行結果が表示されている場合は、" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "ボタンを押す" & _
+        Me.ClearLogButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.ClearLogButton.BackColor = System.Drawing.Color.DimGray
+        Me.ClearLogButton.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.ClearLogButton.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.ClearLogButton.ForeColor = System.Drawing.Color.Coral
+        Me.ClearLogButton.Location = New System.Drawing.Point(186, 287)
+        Me.ClearLogButton.Name = "LogClear"
+        Me.ClearLogButton.Size = New System.Drawing.Size(46, 20)
+        Me.ClearLogButton.TabIndex = 50
+        Me.ClearLogButton.TabStop = False
+        Me.ClearLogButton.Text = "クリア"
+        Me.HintToolTip.SetToolTip(Me.ClearLogButton, "ログを消去します。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "自動入札実行結果が表示されている場合は、" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "ボタンを押す" & _
                 "ことにより他のメッセージを受け入れます。")
-        Me.SubmitButton.UseVisualStyleBackColor = False
+        Me.ClearLogButton.UseVisualStyleBackColor = False
         '
         'MainMenu
         '
         Me.MainMenu.AutoSize = False
         Me.MainMenu.BackColor = System.Drawing.Color.LightSteelBlue
-        Me.MainMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileMenuItem, Me.HelpMenuItem, Me.AboutMenuItem})
+        Me.MainMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolsMenuItem, Me.HelpMenuItem, Me.AboutMenuItem})
         Me.MainMenu.Location = New System.Drawing.Point(0, 0)
         Me.MainMenu.Name = "MenuStrip"
         Me.MainMenu.Padding = New System.Windows.Forms.Padding(0, 2, 0, 0)
@@ -210,13 +210,13 @@ Partial Class AuctionForm
         Me.MainMenu.TabIndex = 54
         Me.MainMenu.Text = "MenuStrip1"
         '
-        'FileMenuItem
+        'ToolsMenuItem
         '
-        Me.FileMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SettingsMenuItem, Me.ReloadMenuItem, Me.StealthModeMenuItem})
-        Me.FileMenuItem.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.FileMenuItem.Name = "ツールToolStripMenuItem"
-        Me.FileMenuItem.Size = New System.Drawing.Size(72, 19)
-        Me.FileMenuItem.Text = "ツール(&T)"
+        Me.ToolsMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SettingsMenuItem, Me.RestartMenuItem, Me.StealthModeMenuItem})
+        Me.ToolsMenuItem.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.ToolsMenuItem.Name = "ツールToolStripMenuItem"
+        Me.ToolsMenuItem.Size = New System.Drawing.Size(72, 19)
+        Me.ToolsMenuItem.Text = "ツール(&T)"
         '
         'SettingsMenuItem
         '
@@ -224,11 +224,11 @@ Partial Class AuctionForm
         Me.SettingsMenuItem.Size = New System.Drawing.Size(171, 22)
         Me.SettingsMenuItem.Text = "初期設定(&I)"
         '
-        'ReloadMenuItem
+        'RestartMenuItem
         '
-        Me.ReloadMenuItem.Name = "アプリ再起動ToolStripMenuItem"
-        Me.ReloadMenuItem.Size = New System.Drawing.Size(171, 22)
-        Me.ReloadMenuItem.Text = "アプリ再起動(&A)"
+        Me.RestartMenuItem.Name = "アプリ再起動ToolStripMenuItem"
+        Me.RestartMenuItem.Size = New System.Drawing.Size(171, 22)
+        Me.RestartMenuItem.Text = "アプリ再起動(&A)"
         '
         'StealthModeMenuItem
         '
@@ -238,7 +238,7 @@ Partial Class AuctionForm
         '
         'HelpMenuItem
         '
-        Me.HelpMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ExitMenuItem, Me.MenuSeparator, Me.OpenMenuItem, Me.ClearMenuItem, Me.LogMenuItem})
+        Me.HelpMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ExitMenuItem, Me.MenuSeparator, Me.HomepageMenuItem, Me.UpdateCheckMenuItem, Me.HelpPageMenuItem})
         Me.HelpMenuItem.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.HelpMenuItem.ForeColor = System.Drawing.Color.Black
         Me.HelpMenuItem.Name = "バージョン情報ToolStripMenuItem"
@@ -256,24 +256,24 @@ Partial Class AuctionForm
         Me.MenuSeparator.Name = "ToolStripSeparator1"
         Me.MenuSeparator.Size = New System.Drawing.Size(170, 6)
         '
-        'OpenMenuItem
+        'HomepageMenuItem
         '
-        Me.OpenMenuItem.Name = "ホームページToolStripMenuItem"
-        Me.OpenMenuItem.Size = New System.Drawing.Size(173, 22)
-        Me.OpenMenuItem.Text = "ホームページ(&M)"
+        Me.HomepageMenuItem.Name = "ホームページToolStripMenuItem"
+        Me.HomepageMenuItem.Size = New System.Drawing.Size(173, 22)
+        Me.HomepageMenuItem.Text = "ホームページ(&M)"
         '
-        'ClearMenuItem
+        'UpdateCheckMenuItem
         '
-        Me.ClearMenuItem.Name = "ソフト更新確認ToolStripMenuItem"
-        Me.ClearMenuItem.Size = New System.Drawing.Size(173, 22)
-        Me.ClearMenuItem.Text = "ソフト更新確認(&U)"
+        Me.UpdateCheckMenuItem.Name = "ソフト更新確認ToolStripMenuItem"
+        Me.UpdateCheckMenuItem.Size = New System.Drawing.Size(173, 22)
+        Me.UpdateCheckMenuItem.Text = "ソフト更新確認(&U)"
         '
-        'LogMenuItem
+        'HelpPageMenuItem
         '
-        Me.LogMenuItem.Name = "ヘルプHToolStripMenuItem"
-        Me.LogMenuItem.ShowShortcutKeys = False
-        Me.LogMenuItem.Size = New System.Drawing.Size(173, 22)
-        Me.LogMenuItem.Text = "ヘルプ(&H)"
+        Me.HelpPageMenuItem.Name = "ヘルプHToolStripMenuItem"
+        Me.HelpPageMenuItem.ShowShortcutKeys = False
+        Me.HelpPageMenuItem.Size = New System.Drawing.Size(173, 22)
+        Me.HelpPageMenuItem.Text = "ヘルプ(&H)"
         '
         'AboutMenuItem
         '
@@ -282,20 +282,20 @@ Partial Class AuctionForm
         Me.AboutMenuItem.Size = New System.Drawing.Size(61, 19)
         Me.AboutMenuItem.Text = "終了(&E)"
         '
-        'RunButton
+        'PanelToggleButton
         '
-        Me.RunButton.Anchor = System.Windows.Forms.AnchorStyles.Top
-        Me.RunButton.BackColor = System.Drawing.Color.Transparent
-        Me.RunButton.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.RunButton.ForeColor = System.Drawing.Color.MediumBlue
-        Me.RunButton.Location = New System.Drawing.Point(609, -1)
-        Me.RunButton.Name = "btnClose"
-        Me.RunButton.Size = New System.Drawing.Size(77, 22)
-        Me.RunButton.TabIndex = 67
-        Me.RunButton.TabStop = False
-        Me.RunButton.Text = "◇"
-        Me.HintToolTip.SetToolTip(Me.RunButton, "全画面表示にします")
-        Me.RunButton.UseVisualStyleBackColor = False
+        Me.PanelToggleButton.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.PanelToggleButton.BackColor = System.Drawing.Color.Transparent
+        Me.PanelToggleButton.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.PanelToggleButton.ForeColor = System.Drawing.Color.MediumBlue
+        Me.PanelToggleButton.Location = New System.Drawing.Point(609, -1)
+        Me.PanelToggleButton.Name = "btnClose"
+        Me.PanelToggleButton.Size = New System.Drawing.Size(77, 22)
+        Me.PanelToggleButton.TabIndex = 67
+        Me.PanelToggleButton.TabStop = False
+        Me.PanelToggleButton.Text = "◇"
+        Me.HintToolTip.SetToolTip(Me.PanelToggleButton, "全画面表示にします")
+        Me.PanelToggleButton.UseVisualStyleBackColor = False
         '
         'ConfirmButton
         '
@@ -530,18 +530,18 @@ Partial Class AuctionForm
         Me.HintToolTip.SetToolTip(Me.BackButton, "dallanorを初期化します")
         Me.BackButton.UseVisualStyleBackColor = False
         '
-        'ApplyButton
+        'OpenBrowserButton
         '
-        Me.ApplyButton.BackColor = System.Drawing.Color.Transparent
-        Me.ApplyButton.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.ApplyButton.Location = New System.Drawing.Point(908, 80)
-        Me.ApplyButton.Name = "BtnTimerStop"
-        Me.ApplyButton.Size = New System.Drawing.Size(113, 24)
-        Me.ApplyButton.TabIndex = 14
-        Me.ApplyButton.TabStop = False
-        Me.ApplyButton.Text = "ブラウザで見る"
-        Me.HintToolTip.SetToolTip(Me.ApplyButton, "現在表示しているページをブラウザで開きます")
-        Me.ApplyButton.UseVisualStyleBackColor = False
+        Me.OpenBrowserButton.BackColor = System.Drawing.Color.Transparent
+        Me.OpenBrowserButton.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.OpenBrowserButton.Location = New System.Drawing.Point(908, 80)
+        Me.OpenBrowserButton.Name = "BtnTimerStop"
+        Me.OpenBrowserButton.Size = New System.Drawing.Size(113, 24)
+        Me.OpenBrowserButton.TabIndex = 14
+        Me.OpenBrowserButton.TabStop = False
+        Me.OpenBrowserButton.Text = "ブラウザで見る"
+        Me.HintToolTip.SetToolTip(Me.OpenBrowserButton, "現在表示しているページをブラウザで開きます")
+        Me.OpenBrowserButton.UseVisualStyleBackColor = False
         '
         'SaveButton
         '
@@ -584,32 +584,32 @@ Partial Class AuctionForm
                 "ありの商品は、５分延長します。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "何度でも、MAX価格に達するまで、自動入札時刻に入札を繰り返します。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10))
         Me.RememberCheckBox.UseVisualStyleBackColor = True
         '
-        'RefreshButton
+        'CalculatorButton
         '
-        Me.RefreshButton.BackColor = System.Drawing.Color.BurlyWood
-        Me.RefreshButton.Font = New System.Drawing.Font("ＭＳ ゴシック", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.RefreshButton.Location = New System.Drawing.Point(0, 61)
-        Me.RefreshButton.Name = "Btn電卓"
-        Me.RefreshButton.Size = New System.Drawing.Size(28, 26)
-        Me.RefreshButton.TabIndex = 68
-        Me.RefreshButton.TabStop = False
-        Me.RefreshButton.Text = "‰"
-        Me.HintToolTip.SetToolTip(Me.RefreshButton, "電卓を起動します")
-        Me.RefreshButton.UseVisualStyleBackColor = False
+        Me.CalculatorButton.BackColor = System.Drawing.Color.BurlyWood
+        Me.CalculatorButton.Font = New System.Drawing.Font("ＭＳ ゴシック", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.CalculatorButton.Location = New System.Drawing.Point(0, 61)
+        Me.CalculatorButton.Name = "Btn電卓"
+        Me.CalculatorButton.Size = New System.Drawing.Size(28, 26)
+        Me.CalculatorButton.TabIndex = 68
+        Me.CalculatorButton.TabStop = False
+        Me.CalculatorButton.Text = "‰"
+        Me.HintToolTip.SetToolTip(Me.CalculatorButton, "電卓を起動します")
+        Me.CalculatorButton.UseVisualStyleBackColor = False
         '
-        'CloseButton
+        'TradeContactButton
         '
-        Me.CloseButton.BackColor = System.Drawing.Color.Transparent
-        Me.CloseButton.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.CloseButton.ForeColor = System.Drawing.Color.MidnightBlue
-        Me.CloseButton.Location = New System.Drawing.Point(908, 2)
-        Me.CloseButton.Name = "btn取引連絡補助"
-        Me.CloseButton.Size = New System.Drawing.Size(113, 38)
-        Me.CloseButton.TabIndex = 66
-        Me.CloseButton.TabStop = False
-        Me.CloseButton.Text = "取引連絡補助"
-        Me.HintToolTip.SetToolTip(Me.CloseButton, "取引連絡補助画面を開きます")
-        Me.CloseButton.UseVisualStyleBackColor = False
+        Me.TradeContactButton.BackColor = System.Drawing.Color.Transparent
+        Me.TradeContactButton.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.TradeContactButton.ForeColor = System.Drawing.Color.MidnightBlue
+        Me.TradeContactButton.Location = New System.Drawing.Point(908, 2)
+        Me.TradeContactButton.Name = "btn取引連絡補助"
+        Me.TradeContactButton.Size = New System.Drawing.Size(113, 38)
+        Me.TradeContactButton.TabIndex = 66
+        Me.TradeContactButton.TabStop = False
+        Me.TradeContactButton.Text = "取引連絡補助"
+        Me.HintToolTip.SetToolTip(Me.TradeContactButton, "取引連絡補助画面を開きます")
+        Me.TradeContactButton.UseVisualStyleBackColor = False
         '
         'ToolbarPanel
         '
@@ -691,25 +691,25 @@ Partial Class AuctionForm
         '
         Me.DetailPanel.BackColor = System.Drawing.Color.DarkSalmon
         Me.DetailPanel.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.DetailPanel.Controls.Add(Me.BuyButton)
+        Me.DetailPanel.Controls.Add(Me.SendButton)
         Me.DetailPanel.Location = New System.Drawing.Point(408, 3)
         Me.DetailPanel.Name = "Panel9"
         Me.DetailPanel.Size = New System.Drawing.Size(129, 53)
         Me.DetailPanel.TabIndex = 53
         Me.HintToolTip.SetToolTip(Me.DetailPanel, "チェックを入れておくと、ログをメールを送信します。（ツールから初期設定必要）")
         '
-        'BuyButton
+        'SendButton
         '
-        Me.BuyButton.BackColor = System.Drawing.Color.Transparent
-        Me.BuyButton.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.BuyButton.Location = New System.Drawing.Point(86, -1)
-        Me.BuyButton.Name = "btn送信"
-        Me.BuyButton.Size = New System.Drawing.Size(39, 19)
-        Me.BuyButton.TabIndex = 0
-        Me.BuyButton.TabStop = False
-        Me.BuyButton.Text = "送信"
-        Me.HintToolTip.SetToolTip(Me.BuyButton, "ログを送信します")
-        Me.BuyButton.UseVisualStyleBackColor = False
+        Me.SendButton.BackColor = System.Drawing.Color.Transparent
+        Me.SendButton.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.SendButton.Location = New System.Drawing.Point(86, -1)
+        Me.SendButton.Name = "btn送信"
+        Me.SendButton.Size = New System.Drawing.Size(39, 19)
+        Me.SendButton.TabIndex = 0
+        Me.SendButton.TabStop = False
+        Me.SendButton.Text = "送信"
+        Me.HintToolTip.SetToolTip(Me.SendButton, "ログを送信します")
+        Me.SendButton.UseVisualStyleBackColor = False
         '
         'FooterPanel
         '
@@ -826,7 +826,7 @@ Partial Class AuctionForm
         'MainSplitter.Panel1
         '
         Me.MainSplitter.Panel1.BackColor = System.Drawing.Color.DimGray
-        Me.MainSplitter.Panel1.Controls.Add(Me.SubmitButton)
+        Me.MainSplitter.Panel1.Controls.Add(Me.ClearLogButton)
         Me.MainSplitter.Panel1.Controls.Add(Me.LogComboBox)
         Me.MainSplitter.Panel1.Controls.Add(Me.ResultTextBox)
         Me.MainSplitter.Panel1.Cursor = System.Windows.Forms.Cursors.NoMoveHoriz
@@ -1029,15 +1029,15 @@ Partial Class AuctionForm
         '
         'TrayContextMenu
         '
-        Me.TrayContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TrayMenuItem})
+        Me.TrayContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TrayExitMenuItem})
         Me.TrayContextMenu.Name = "ContextMenuStrip1"
         Me.TrayContextMenu.Size = New System.Drawing.Size(101, 26)
         '
-        'TrayMenuItem
+        'TrayExitMenuItem
         '
-        Me.TrayMenuItem.Name = "MenuItem1"
-        Me.TrayMenuItem.Size = New System.Drawing.Size(100, 22)
-        Me.TrayMenuItem.Text = "終了"
+        Me.TrayExitMenuItem.Name = "MenuItem1"
+        Me.TrayExitMenuItem.Size = New System.Drawing.Size(100, 22)
+        Me.TrayExitMenuItem.Text = "終了"
         '
         'StatusLabel
         '
@@ -1097,10 +1097,10 @@ Partial Class AuctionForm
         Me.HeaderPanel.Controls.Add(Me.ItemLabel)
         Me.HeaderPanel.Controls.Add(Me.ToolbarPanel)
         Me.HeaderPanel.Controls.Add(Me.CountLabel)
-        Me.HeaderPanel.Controls.Add(Me.CloseButton)
+        Me.HeaderPanel.Controls.Add(Me.TradeContactButton)
         Me.HeaderPanel.Controls.Add(Me.OptionFourRadio)
         Me.HeaderPanel.Controls.Add(Me.StatusPanel)
-        Me.HeaderPanel.Controls.Add(Me.ApplyButton)
+        Me.HeaderPanel.Controls.Add(Me.OpenBrowserButton)
         Me.HeaderPanel.Controls.Add(Me.BackButton)
         Me.HeaderPanel.Controls.Add(Me.OptionFiveRadio)
         Me.HeaderPanel.Controls.Add(Me.MyPageButton)
@@ -1217,7 +1217,7 @@ Partial Class AuctionForm
         Me.StatusPanel.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
         Me.StatusPanel.Controls.Add(Me.TwelfthLabel)
         Me.StatusPanel.Controls.Add(Me.BoostCheckBox)
-        Me.StatusPanel.Controls.Add(Me.RefreshButton)
+        Me.StatusPanel.Controls.Add(Me.CalculatorButton)
         Me.StatusPanel.Controls.Add(Me.QuantityComboBox)
         Me.StatusPanel.Controls.Add(Me.HelpLabel)
         Me.StatusPanel.Controls.Add(Me.AmountTextBox)
@@ -1571,7 +1571,7 @@ Partial Class AuctionForm
         Me.AutoScroll = True
         Me.BackColor = System.Drawing.Color.LightSteelBlue
         Me.ClientSize = New System.Drawing.Size(1287, 475)
-        Me.Controls.Add(Me.RunButton)
+        Me.Controls.Add(Me.PanelToggleButton)
         Me.Controls.Add(Me.LayoutThreeRadio)
         Me.Controls.Add(Me.PriceLabel)
         Me.Controls.Add(Me.NextButton)
@@ -1581,11 +1581,11 @@ Partial Class AuctionForm
         Me.Controls.Add(Me.CancelButton)
         Me.Controls.Add(Me.LayoutOneRadio)
         Me.Controls.Add(Me.LeftSplitter)
-        Me.Controls.Add(Me.SearchTextBox)
+        Me.Controls.Add(Me.PasswordTextBox)
         Me.Controls.Add(Me.StatusLabel)
         Me.Controls.Add(Me.Browser)
         Me.Controls.Add(Me.MainMenu)
-        Me.Controls.Add(Me.NoteTextBox)
+        Me.Controls.Add(Me.LoginIdTextBox)
         Me.Controls.Add(Me.UserTextBox)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MainMenuStrip = Me.MainMenu
@@ -1637,23 +1637,23 @@ Partial Class AuctionForm
     End Sub
 
     Friend WithEvents UpdateTimer As System.Windows.Forms.Timer
-    Friend WithEvents SearchTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents NoteTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents SubmitButton As System.Windows.Forms.Button
+    Friend WithEvents PasswordTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents LoginIdTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents ClearLogButton As System.Windows.Forms.Button
     Friend WithEvents MainMenu As System.Windows.Forms.MenuStrip
-    Friend WithEvents FileMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolsMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SettingsMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ReloadMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RestartMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents StealthModeMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents HelpMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ExitMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MenuSeparator As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents OpenMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ClearMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents LogMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HomepageMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UpdateCheckMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpPageMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AboutMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents HintToolTip As System.Windows.Forms.ToolTip
-    Friend WithEvents RunButton As System.Windows.Forms.Button
+    Friend WithEvents PanelToggleButton As System.Windows.Forms.Button
     Friend WithEvents ConfirmButton As System.Windows.Forms.Button
     Friend WithEvents CancelButton As System.Windows.Forms.Button
     Friend WithEvents NextButton As System.Windows.Forms.Button
@@ -1670,12 +1670,12 @@ Partial Class AuctionForm
     Friend WithEvents IdSearchButton As System.Windows.Forms.Button
     Friend WithEvents MyPageButton As System.Windows.Forms.Button
     Friend WithEvents BackButton As System.Windows.Forms.Button
-    Friend WithEvents ApplyButton As System.Windows.Forms.Button
+    Friend WithEvents OpenBrowserButton As System.Windows.Forms.Button
     Friend WithEvents SaveButton As System.Windows.Forms.Button
     Friend WithEvents ExecuteButton As System.Windows.Forms.Button
     Friend WithEvents RememberCheckBox As System.Windows.Forms.CheckBox
-    Friend WithEvents RefreshButton As System.Windows.Forms.Button
-    Friend WithEvents CloseButton As System.Windows.Forms.Button
+    Friend WithEvents CalculatorButton As System.Windows.Forms.Button
+    Friend WithEvents TradeContactButton As System.Windows.Forms.Button
     Friend WithEvents ToolbarPanel As System.Windows.Forms.Panel
     Friend WithEvents ErrorLabel As System.Windows.Forms.Label
     Friend WithEvents GridPanel As System.Windows.Forms.Panel
@@ -1684,7 +1684,7 @@ Partial Class AuctionForm
     Friend WithEvents AutoBidCheckBox As System.Windows.Forms.CheckBox
     Friend WithEvents LogPanel As System.Windows.Forms.Panel
     Friend WithEvents DetailPanel As System.Windows.Forms.Panel
-    Friend WithEvents BuyButton As System.Windows.Forms.Button
+    Friend WithEvents SendButton As System.Windows.Forms.Button
     Friend WithEvents FooterPanel As System.Windows.Forms.Panel
     Friend WithEvents BodyPanel As System.Windows.Forms.Panel
     Friend WithEvents SidePanel As System.Windows.Forms.Panel
@@ -1707,7 +1707,7 @@ Partial Class AuctionForm
     Friend WithEvents LayoutOneRadio As System.Windows.Forms.RadioButton
     Friend WithEvents StopButton As System.Windows.Forms.Button
     Friend WithEvents TrayContextMenu As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents TrayMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TrayExitMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents StatusLabel As System.Windows.Forms.Label
     Friend WithEvents PollTimer As System.Windows.Forms.Timer
     Friend WithEvents CountdownTimer As System.Windows.Forms.Timer

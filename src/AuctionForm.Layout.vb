@@ -633,7 +633,7 @@ Partial Public Class AuctionForm
     End Sub
 
     Private Sub EnterStealthMode(ByVal sender As System.Object, _
-                  ByVal e As System.EventArgs) Handles StealthBidMenuItem.Click
+                  ByVal e As System.EventArgs) Handles StealthModeMenuItem.Click
 
         If AuctionUtil.IsDefaultEnabled = True Then
             AuctionUtil.ShowStartupForm()

@@ -561,13 +561,13 @@ Partial Public Class AuctionForm
                             If Trim(AuctionUtil.SearchKeyword) <> "" Then
                                 DummyIdTextBox.Text = "＊＊＊＊＊"
                             End If
-                            NoteTextBox.Text = AuctionUtil.SearchKeyword
+                            LoginIdTextBox.Text = AuctionUtil.SearchKeyword
                         Case "[2]"
                             AuctionUtil.ItemPrice = Info_moji.TransformValue(reader.ReadLine, 1)
                             If Trim(AuctionUtil.ItemPrice) <> "" Then
                                 DummyPassTextBox.Text = "＊＊＊＊＊"
                             End If
-                            SearchTextBox.Text = AuctionUtil.ItemPrice
+                            PasswordTextBox.Text = AuctionUtil.ItemPrice
                         Case "[3]"
                             AuctionUtil.ItemDescription = Info_moji.TransformValue(reader.ReadLine, 1)
                         Case "[4]"
@@ -652,8 +652,8 @@ Partial Public Class AuctionForm
                 OptionFourRadio.Text = AuctionUtil.ItemSeller + "送信"
 
                 If flag_moji_54 = False Then
-                    NoteTextBox.Text = "改竄はやめようね^^"
-                    SearchTextBox.Text = "******"
+                    LoginIdTextBox.Text = "改竄はやめようね^^"
+                    PasswordTextBox.Text = "******"
                     ClearSessionValues()
                     MsgBox("設定ファイルが壊れています！再度初期設定を行ってください")
                     Exit Sub
@@ -686,8 +686,8 @@ Partial Public Class AuctionForm
                 ' Unlike the missing-[18] case, this path does not return. It resets ItemIndex to
                 ' the computed sum and goes on to the upgrade check.
                 If AuctionUtil.ItemIndex <> Indexkazu Then
-                    NoteTextBox.Text = "改竄はやめようね^^"
-                    SearchTextBox.Text = "******"
+                    LoginIdTextBox.Text = "改竄はやめようね^^"
+                    PasswordTextBox.Text = "******"
                     ClearSessionValues()
                     MsgBox("設定ファイルが壊れています！再度初期設定を行ってください")
                     AuctionUtil.ItemIndex = Indexkazu
@@ -721,8 +721,8 @@ Partial Public Class AuctionForm
             Catch ex As System.Exception
                 ResultTextBox.Text = ResultTextBox.Text + vbCrLf + "保存情報、読み込み失敗"
                 ClearSessionValues()
-                NoteTextBox.Text = "改竄はやめようね^^"
-                SearchTextBox.Text = "******"
+                LoginIdTextBox.Text = "改竄はやめようね^^"
+                PasswordTextBox.Text = "******"
                 MsgBox("設定ファイルが壊れています！再度初期設定を行ってください")
 
                 Exit Sub

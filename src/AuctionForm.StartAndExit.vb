@@ -5,7 +5,7 @@ Partial Public Class AuctionForm
     Private exitConfirmed As Boolean = False
 
     '認証後に設定画面を表示
-    Private Sub OnAuthButtonClick(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles AuthMenuItem.Click
+    Private Sub OnSettingsMenuClick(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles SettingsMenuItem.Click
         Dim dialog As Object = New BidDialog
         'セッションチェック
         If AuctionUtil.ItemOwner <> "" And AuctionUtil.IsLoggedIn Then
@@ -627,7 +627,7 @@ Partial Public Class AuctionForm
     End Sub
 
     '設定画面を非表示で開く
-    Private Sub OnOpenWindowClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OpenWindowButton.Click
+    Private Sub OnFavoriteClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FavoriteButton.Click
 
         ' The form is shown at zero opacity so SaveSettings can use its controls without being
         ' seen. Show raises its Load first, so the text set below is not replaced by Load.
@@ -669,8 +669,8 @@ Partial Public Class AuctionForm
             Me.PageMoveButton.Enabled = True
             Me.LoginButton.Enabled = True
             Me.MyPageButton.Enabled = True
-            Me.NoteTextBox.Enabled = True
-            Me.SearchTextBox.Enabled = True
+            Me.LoginIdTextBox.Enabled = True
+            Me.PasswordTextBox.Enabled = True
             AuctionUtil.IsNotifyEnabled = True
             Me.LayoutOneRadio.Enabled = True
             Me.LayoutTwoRadio.Enabled = True
@@ -683,8 +683,8 @@ Partial Public Class AuctionForm
             Me.PageMoveButton.Enabled = False
             Me.LoginButton.Enabled = False
             Me.MyPageButton.Enabled = False
-            Me.NoteTextBox.Enabled = False
-            Me.SearchTextBox.Enabled = False
+            Me.LoginIdTextBox.Enabled = False
+            Me.PasswordTextBox.Enabled = False
             AuctionUtil.IsNotifyEnabled = False
             Me.LayoutOneRadio.Enabled = False
             Me.LayoutTwoRadio.Enabled = False

@@ -29,14 +29,14 @@ Partial Public Class AuctionForm
         End If
     End Sub
 
-    Private Sub TogglePanels(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RunButton.Click
+    Private Sub TogglePanels(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PanelToggleButton.Click
         ' The first matching branch wins. RightSplitter is only read, never set. The first three
         ' branches show the bid controls ("◆"), and the last three hide them ("◇"). When only
         ' LeftSplitter is expanded, nothing happens.
         If MainSplitter.Panel1Collapsed = False And RightSplitter.Panel1Collapsed = False And LeftSplitter.Panel1Collapsed = False Then
             MainSplitter.Panel1Collapsed = False
             LeftSplitter.Panel1Collapsed = True
-            RunButton.Text = "◆"
+            PanelToggleButton.Text = "◆"
             ConfirmButton.Visible = True
             CancelButton.Visible = True
             NextButton.Visible = True
@@ -50,7 +50,7 @@ Partial Public Class AuctionForm
         ElseIf MainSplitter.Panel1Collapsed = True And RightSplitter.Panel1Collapsed = False And LeftSplitter.Panel1Collapsed = False Then
             MainSplitter.Panel1Collapsed = True
             LeftSplitter.Panel1Collapsed = True
-            RunButton.Text = "◆"
+            PanelToggleButton.Text = "◆"
             ConfirmButton.Visible = True
             CancelButton.Visible = True
             NextButton.Visible = True
@@ -64,7 +64,7 @@ Partial Public Class AuctionForm
         ElseIf MainSplitter.Panel1Collapsed = False And LeftSplitter.Panel1Collapsed = False Then
             MainSplitter.Panel1Collapsed = True
             LeftSplitter.Panel1Collapsed = True
-            RunButton.Text = "◆"
+            PanelToggleButton.Text = "◆"
             ConfirmButton.Visible = True
             CancelButton.Visible = True
             NextButton.Visible = True
@@ -78,7 +78,7 @@ Partial Public Class AuctionForm
         ElseIf MainSplitter.Panel1Collapsed = False And RightSplitter.Panel1Collapsed = False And LeftSplitter.Panel1Collapsed = True Then
             MainSplitter.Panel1Collapsed = False
             LeftSplitter.Panel1Collapsed = False
-            RunButton.Text = "◇"
+            PanelToggleButton.Text = "◇"
             ConfirmButton.Visible = False
             CancelButton.Visible = False
             NextButton.Visible = False
@@ -87,7 +87,7 @@ Partial Public Class AuctionForm
         ElseIf MainSplitter.Panel1Collapsed = True And RightSplitter.Panel1Collapsed = False And LeftSplitter.Panel1Collapsed = True Then
             MainSplitter.Panel1Collapsed = True
             LeftSplitter.Panel1Collapsed = False
-            RunButton.Text = "◇"
+            PanelToggleButton.Text = "◇"
             ConfirmButton.Visible = False
             CancelButton.Visible = False
             NextButton.Visible = False
@@ -99,7 +99,7 @@ Partial Public Class AuctionForm
         ElseIf MainSplitter.Panel1Collapsed = True And RightSplitter.Panel1Collapsed = True And LeftSplitter.Panel1Collapsed = True Then
             MainSplitter.Panel1Collapsed = False
             LeftSplitter.Panel1Collapsed = False
-            RunButton.Text = "◇"
+            PanelToggleButton.Text = "◇"
             ConfirmButton.Visible = False
             CancelButton.Visible = False
             NextButton.Visible = False
@@ -422,14 +422,14 @@ Partial Public Class AuctionForm
     End Sub
 
     Private Sub CopyFirstText(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DummyIdTextBox.TextChanged
-        NoteTextBox.Text = DummyIdTextBox.Text
+        LoginIdTextBox.Text = DummyIdTextBox.Text
     End Sub
 
     ''' <summary>
     ''' Also handles DummyIdTextBox, so editing the ID copies the password text as well.
     ''' </summary>
     Private Sub CopySecondText(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DummyPassTextBox.TextChanged, DummyIdTextBox.TextChanged
-        SearchTextBox.Text = DummyPassTextBox.Text
+        PasswordTextBox.Text = DummyPassTextBox.Text
     End Sub
 
     Private Sub WarnNoExtension(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoBidCheckBox.CheckedChanged
@@ -567,7 +567,7 @@ Partial Public Class AuctionForm
     End Sub
 
 
-    Private Sub CheckForUpdate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpdateCheckButton.Click
+    Private Sub CheckForUpdate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpdateCheckMenuItem.Click
         ' When IsDefaultEnabled is set, the startup form is shown instead of running the check.
         If AuctionUtil.IsDefaultEnabled Then
             AuctionUtil.ShowStartupForm()
@@ -760,7 +760,7 @@ Partial Public Class AuctionForm
 
     End Sub
 
-    Private Sub OpenHelp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpButton.Click
+    Private Sub OpenHelp(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpPageMenuItem.Click
         Try
             ' A failure to start the help page is reported as a missing connection.
             Process.Start("http://downloads.example/Gekisatu_help.html")

@@ -91,7 +91,7 @@ Partial Public Class AuctionForm
                         End While
                         '*******************************************************************************************
 
-                        If html.IndexOf(NoteTextBox.Text + " / 評価：") <> -1 Then
+                        If html.IndexOf(LoginIdTextBox.Text + " / 評価：") <> -1 Then
                             ResultTextBox.Text = ResultTextBox.Text & vbNewLine & vbNewLine & GetTimestamp() & "【あなたが落札しました！】"
                         Else
                             ResultTextBox.Text = ResultTextBox.Text & vbNewLine & vbNewLine & GetTimestamp() & "【落札できませんでした】"
@@ -591,7 +591,7 @@ Partial Public Class AuctionForm
 
     '********************************************************************************************************
     '商品検索
-    Private Sub SubmitAuctionSearch(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchSubmitButton.Click
+    Private Sub SubmitAuctionSearch(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IdSearchButton.Click
 
         MainBrowser.Navigate("http://auctions.yahoo.co.jp/jp/show/searchoptions?catid=0")
 
@@ -608,7 +608,7 @@ Partial Public Class AuctionForm
     End Sub
 
     '商品検索ジャンプ
-    Private Sub NavigateToEnteredUrl(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JumpButton.Click
+    Private Sub NavigateToEnteredUrl(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PageMoveButton.Click
         MainBrowser.Navigate(UrlTextBox.Text)
     End Sub
 
@@ -667,9 +667,9 @@ Partial Public Class AuctionForm
             End While
 
             Dim item As HtmlElementCollection = Browser.Document.All.GetElementsByName("login")
-            item(0).SetAttribute("VALUE", NoteTextBox.Text)
+            item(0).SetAttribute("VALUE", LoginIdTextBox.Text)
             item = Browser.Document.All.GetElementsByName("passwd")
-            item(0).SetAttribute("VALUE", SearchTextBox.Text)
+            item(0).SetAttribute("VALUE", PasswordTextBox.Text)
             item = Browser.Document.All.GetElementsByName(".persistent")
             item(0).SetAttribute("checked", "true")
             Browser.Document.Forms(0).InvokeMember("submit")

@@ -338,12 +338,12 @@ Module AuctionUtil
 
             While Not gotText
                 Try
-                    pageText = My.Forms.MainForm.AuctionBrowser.Document.All(0).InnerText.ToString()
+                    pageText = My.Forms.AuctionForm.MainBrowser.Document.All(0).InnerText.ToString()
 
                     gotText = True
 
                 Catch ex As Exception
-                    If Not My.Forms.MainForm.AuctionBrowser.IsBusy Then
+                    If Not My.Forms.AuctionForm.MainBrowser.IsBusy Then
                         Exit While
                     End If
                     System.Threading.Thread.Sleep(100)
@@ -353,8 +353,8 @@ Module AuctionUtil
 
             If pageText.IndexOf("ゲスト" + " さん") <> -1 Then
                 AutoLogin()
-                My.Forms.MainForm.WaitMilliseconds(1500)
-                My.Forms.MainForm.AuctionBrowser.Refresh()
+                My.Forms.AuctionForm.SleepWithButtonsLocked(1500)
+                My.Forms.AuctionForm.MainBrowser.Refresh()
             End If
         Catch ex As Exception
 
@@ -366,31 +366,31 @@ Module AuctionUtil
         Try
 
             userName = AuctionUtil.LoginUserName
-            My.Forms.MainForm.LoginBrowser.Navigate("http://login.yahoo.co.jp/config/login?.lg=jp&.intl=jp&logout=1&.src=auc&.done=http://auctions.yahoo.co.jp/jp")
-            While My.Forms.MainForm.LoginBrowser.ReadyState <> WebBrowserReadyState.Complete
+            My.Forms.AuctionForm.Browser.Navigate("http://login.yahoo.co.jp/config/login?.lg=jp&.intl=jp&logout=1&.src=auc&.done=http://auctions.yahoo.co.jp/jp")
+            While My.Forms.AuctionForm.Browser.ReadyState <> WebBrowserReadyState.Complete
                 My.Application.DoEvents()
             End While
 
-            My.Forms.MainForm.LoginBrowser.Navigate("https://login.yahoo.co.jp/config/login?.lg=jp&.intl=jp&.src=auc&.done=http://auctions.yahoo.co.jp/jp")
-            While My.Forms.MainForm.LoginBrowser.ReadyState <> WebBrowserReadyState.Complete
+            My.Forms.AuctionForm.Browser.Navigate("https://login.yahoo.co.jp/config/login?.lg=jp&.intl=jp&.src=auc&.done=http://auctions.yahoo.co.jp/jp")
+            While My.Forms.AuctionForm.Browser.ReadyState <> WebBrowserReadyState.Complete
                 My.Application.DoEvents()
             End While
 
 
-            Dim eLoginID As HtmlElementCollection = My.Forms.MainForm.LoginBrowser.Document.All.GetElementsByName("login")
+            Dim eLoginID As HtmlElementCollection = My.Forms.AuctionForm.Browser.Document.All.GetElementsByName("login")
 
-            eLoginID(0).SetAttribute("VALUE", My.Forms.MainForm.LoginIdTextBox.Text) '←ここにログインID「hogehoge」 
-            eLoginID = My.Forms.MainForm.LoginBrowser.Document.All.GetElementsByName("passwd")
+            eLoginID(0).SetAttribute("VALUE", My.Forms.AuctionForm.LoginIdTextBox.Text) '←ここにログインID「hogehoge」 
+            eLoginID = My.Forms.AuctionForm.Browser.Document.All.GetElementsByName("passwd")
 
-            eLoginID(0).SetAttribute("VALUE", My.Forms.MainForm.PasswordTextBox.Text) '←ここにパスワード「foofoo」 
-            eLoginID = My.Forms.MainForm.LoginBrowser.Document.All.GetElementsByName(".persistent")
+            eLoginID(0).SetAttribute("VALUE", My.Forms.AuctionForm.PasswordTextBox.Text) '←ここにパスワード「foofoo」 
+            eLoginID = My.Forms.AuctionForm.Browser.Document.All.GetElementsByName(".persistent")
 
 
             eLoginID(0).SetAttribute("checked", "true")
 
-            My.Forms.MainForm.LoginBrowser.Document.Forms(0).InvokeMember("submit")
+            My.Forms.AuctionForm.Browser.Document.Forms(0).InvokeMember("submit")
 
-            My.Forms.MainForm.LogTextBox.Text = String.Concat(My.Forms.MainForm.LogTextBox.Text + vbNewLine, vbNewLine) & My.Forms.MainForm.GetTimeText() & "準備ログイン完了"
+            My.Forms.AuctionForm.ResultTextBox.Text = String.Concat(My.Forms.AuctionForm.ResultTextBox.Text + vbNewLine, vbNewLine) & My.Forms.AuctionForm.GetTimestamp() & "準備ログイン完了"
         Catch e As Exception
 
         End Try
