@@ -143,7 +143,7 @@ Partial Public Class AuctionForm
                     Me.ResultTextBox.Text = Me.ResultTextBox.Text & _
                     "開始日時： " & Format(Date.Now, "MM/dd") & vbCrLf & _
                     "予約価格： " & AmountTextBox.Text & "円" & vbCrLf & _
-                    "予約秒数： " & QuantityComboBox.Text & "秒前" & vbCrLf & vbCrLf & _
+                    "予約秒数： " & BidSecondsComboBox.Text & "秒前" & vbCrLf & vbCrLf & _
                     "商品 : " & MainBrowser.Document.All(1).OuterText.ToString.Replace("- Yahoo!オークション", "") & vbCrLf
                     FaStart_Auction = True
                     AuctionUtil.SearchPage = 0
@@ -168,7 +168,7 @@ Partial Public Class AuctionForm
             Me.UpdateTimer.Enabled = True
             Me.ExecuteButton.Enabled = True
 
-            Me.QuantityComboBox.Enabled = False
+            Me.BidSecondsComboBox.Enabled = False
             Me.AmountTextBox.Enabled = False
             AuctionUtil.IsResultSaved = True
 
@@ -188,7 +188,7 @@ Partial Public Class AuctionForm
             Dim stk As Integer = AuctionUtil.SavedLayoutIndex
             Me.LayoutOneRadio.Checked = True
             AuctionUtil.SavedLayoutIndex = stk
-            If Me.AutoBidCheckBox.Checked = True Then
+            If Me.PhoneWatchCheckBox.Checked = True Then
                 CheckStartingBid()
             End If
             If AuctionUtil.IsVisible = False Then
@@ -220,7 +220,7 @@ Partial Public Class AuctionForm
                     ResultTextBox.Text = ResultTextBox.Text & vbCrLf & GetTimestamp() & "【入札_解除 完了！】"
 
                     Me.ExecuteButton.Enabled = False
-                    Me.QuantityComboBox.Enabled = True
+                    Me.BidSecondsComboBox.Enabled = True
                     Me.AmountTextBox.Enabled = True
 
                     AuctionUtil.IsShareware = False
@@ -391,7 +391,7 @@ Partial Public Class AuctionForm
                     MainBrowser.Document.Forms(2).InvokeMember("submit")
                 End If
 
-                If Me.RememberCheckBox.Checked = False Then
+                If Me.DelayedBidCheckBox.Checked = False Then
                     Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & vbCrLf & GetTimestamp() & "自動入札開始！" & vbCrLf
                 Else
                     Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & vbCrLf & GetTimestamp() & "焦らし入札開始"
@@ -417,7 +417,7 @@ Partial Public Class AuctionForm
                             MainBrowser.Document.Forms(0).InvokeMember("submit")
                             false_gakuri = True
                             AuctionUtil.SearchPage = 0
-                            If Me.RememberCheckBox.Checked = True Then
+                            If Me.DelayedBidCheckBox.Checked = True Then
                                 Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & GetTimestamp() & Price & "円で入札しました"
                                 Continue Do
                             End If
@@ -615,10 +615,10 @@ Partial Public Class AuctionForm
             End If
 
 
-            ' With RememberCheckBox checked there is no immediate rebid: after a two-second pause,
+            ' With DelayedBidCheckBox checked there is no immediate rebid: after a two-second pause,
             ' which blocks the UI thread, the page is reloaded and bidding is left to the timers,
             ' or to HandleAutoBid(-1) once the current price reaches the maximum.
-            If Me.RememberCheckBox.Checked = True Then
+            If Me.DelayedBidCheckBox.Checked = True Then
                 AuctionUtil.IsPremium = False
 
                 AuctionUtil.ResultCount = 0
@@ -794,7 +794,7 @@ Partial Public Class AuctionForm
 
 
     ''' <summary>
-    ''' The body is the whole result log as it stood on entry. OptionFiveRadio and OptionFourRadio
+    ''' The body is the whole result log as it stood on entry. MailTwoRadio and MailOneRadio
     ''' pick different stored address sets, and the third recipient of the chosen set must not be
     ''' empty.
     ''' </summary>
@@ -808,14 +808,14 @@ Partial Public Class AuctionForm
         Dim ToAddress03 As String = ""
         Dim PassWord As String = AuctionUtil.ItemStatus
 
-        If Me.OptionFiveRadio.Checked = True Then
+        If Me.MailTwoRadio.Checked = True Then
             SendAddress02 = AuctionUtil.ItemCondition
             ToAddress01 = AuctionUtil.ItemShipping
             ToAddress02 = AuctionUtil.ItemLocation
             ToAddress03 = AuctionUtil.ItemImageUrl
         End If
 
-        If Me.OptionFourRadio.Checked = True Then
+        If Me.MailOneRadio.Checked = True Then
             SendAddress02 = AuctionUtil.ItemEndTime
             ToAddress01 = AuctionUtil.ItemBidCount
             ToAddress02 = AuctionUtil.ItemStartPrice
@@ -826,14 +826,14 @@ Partial Public Class AuctionForm
             Exit Sub
         End If
 
-        If Me.OptionFourRadio.Checked = True Then
+        If Me.MailOneRadio.Checked = True Then
             If AuctionUtil.ItemBuyNowPrice = "" Then
                 Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & vbCrLf & GetTimestamp() & "メール送信失敗、アドレス設定確認"
                 Exit Sub
             End If
         End If
 
-        If Me.OptionFiveRadio.Checked = True Then
+        If Me.MailTwoRadio.Checked = True Then
             If AuctionUtil.ItemImageUrl = "" Then
                 Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & vbCrLf & GetTimestamp() & "メール送信失敗、アドレス設定確認"
                 Exit Sub

@@ -45,15 +45,15 @@ Partial Class AuctionForm
         Me.OpenBrowserButton = New System.Windows.Forms.Button()
         Me.SaveButton = New System.Windows.Forms.Button()
         Me.ExecuteButton = New System.Windows.Forms.Button()
-        Me.RememberCheckBox = New System.Windows.Forms.CheckBox()
+        Me.DelayedBidCheckBox = New System.Windows.Forms.CheckBox()
         Me.CalculatorButton = New System.Windows.Forms.Button()
         Me.TradeContactButton = New System.Windows.Forms.Button()
         Me.ToolbarPanel = New System.Windows.Forms.Panel()
-        Me.ErrorLabel = New System.Windows.Forms.Label()
+        Me.PhoneWatchLabel = New System.Windows.Forms.Label()
         Me.GridPanel = New System.Windows.Forms.Panel()
         Me.FilterPanel = New System.Windows.Forms.Panel()
         Me.PriceTextBox = New System.Windows.Forms.TextBox()
-        Me.AutoBidCheckBox = New System.Windows.Forms.CheckBox()
+        Me.PhoneWatchCheckBox = New System.Windows.Forms.CheckBox()
         Me.LogPanel = New System.Windows.Forms.Panel()
         Me.DetailPanel = New System.Windows.Forms.Panel()
         Me.SendButton = New System.Windows.Forms.Button()
@@ -93,17 +93,17 @@ Partial Class AuctionForm
         Me.SubtitleLabel = New System.Windows.Forms.Label()
         Me.ItemLabel = New System.Windows.Forms.Label()
         Me.CountLabel = New System.Windows.Forms.Label()
-        Me.OptionFourRadio = New System.Windows.Forms.RadioButton()
+        Me.MailOneRadio = New System.Windows.Forms.RadioButton()
         Me.StatusPanel = New System.Windows.Forms.Panel()
         Me.TwelfthLabel = New System.Windows.Forms.Label()
-        Me.QuantityComboBox = New System.Windows.Forms.ComboBox()
-        Me.HelpLabel = New System.Windows.Forms.Label()
+        Me.BidSecondsComboBox = New System.Windows.Forms.ComboBox()
+        Me.DelayedBidLabel = New System.Windows.Forms.Label()
         Me.AmountTextBox = New System.Windows.Forms.TextBox()
-        Me.NoticeLabel = New System.Windows.Forms.Label()
-        Me.WarningLabel = New System.Windows.Forms.Label()
-        Me.ExpiryLabel = New System.Windows.Forms.Label()
-        Me.SellerLabel = New System.Windows.Forms.Label()
-        Me.OptionFiveRadio = New System.Windows.Forms.RadioButton()
+        Me.MaxAmountLabel = New System.Windows.Forms.Label()
+        Me.BidSecondsLabel = New System.Windows.Forms.Label()
+        Me.YenLabel = New System.Windows.Forms.Label()
+        Me.SecondsLabel = New System.Windows.Forms.Label()
+        Me.MailTwoRadio = New System.Windows.Forms.RadioButton()
         Me.TitleLabel2 = New System.Windows.Forms.Label()
         Me.BottomPanel = New System.Windows.Forms.Panel()
         Me.EleventhLabel = New System.Windows.Forms.Label()
@@ -572,17 +572,17 @@ Partial Class AuctionForm
         Me.HintToolTip.SetToolTip(Me.ExecuteButton, "自動入札時刻まで待たずに、今すぐ入札をします。この操作をした後も、" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "自動入札時刻が来れば、入札を開始します。")
         Me.ExecuteButton.UseVisualStyleBackColor = False
         '
-        'RememberCheckBox
+        'DelayedBidCheckBox
         '
-        Me.RememberCheckBox.AutoSize = True
-        Me.RememberCheckBox.Location = New System.Drawing.Point(200, 55)
-        Me.RememberCheckBox.Name = "chk焦らし入札"
-        Me.RememberCheckBox.Size = New System.Drawing.Size(15, 14)
-        Me.RememberCheckBox.TabIndex = 56
-        Me.RememberCheckBox.TabStop = False
-        Me.HintToolTip.SetToolTip(Me.RememberCheckBox, "MAX価格に達していない場合、自動入札時刻に「一度」入札します。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "これにより、「自動延長」が" & _
+        Me.DelayedBidCheckBox.AutoSize = True
+        Me.DelayedBidCheckBox.Location = New System.Drawing.Point(200, 55)
+        Me.DelayedBidCheckBox.Name = "chk焦らし入札"
+        Me.DelayedBidCheckBox.Size = New System.Drawing.Size(15, 14)
+        Me.DelayedBidCheckBox.TabIndex = 56
+        Me.DelayedBidCheckBox.TabStop = False
+        Me.HintToolTip.SetToolTip(Me.DelayedBidCheckBox, "MAX価格に達していない場合、自動入札時刻に「一度」入札します。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "これにより、「自動延長」が" & _
                 "ありの商品は、５分延長します。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "何度でも、MAX価格に達するまで、自動入札時刻に入札を繰り返します。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10))
-        Me.RememberCheckBox.UseVisualStyleBackColor = True
+        Me.DelayedBidCheckBox.UseVisualStyleBackColor = True
         '
         'CalculatorButton
         '
@@ -615,9 +615,9 @@ Partial Class AuctionForm
         '
         Me.ToolbarPanel.BackColor = System.Drawing.Color.IndianRed
         Me.ToolbarPanel.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.ToolbarPanel.Controls.Add(Me.ErrorLabel)
+        Me.ToolbarPanel.Controls.Add(Me.PhoneWatchLabel)
         Me.ToolbarPanel.Controls.Add(Me.GridPanel)
-        Me.ToolbarPanel.Controls.Add(Me.AutoBidCheckBox)
+        Me.ToolbarPanel.Controls.Add(Me.PhoneWatchCheckBox)
         Me.ToolbarPanel.Controls.Add(Me.LogPanel)
         Me.ToolbarPanel.Location = New System.Drawing.Point(408, 56)
         Me.ToolbarPanel.Name = "Panel3"
@@ -625,17 +625,17 @@ Partial Class AuctionForm
         Me.ToolbarPanel.TabIndex = 46
         Me.HintToolTip.SetToolTip(Me.ToolbarPanel, "現在の価格が更新されれば、携帯へ連絡します")
         '
-        'ErrorLabel
+        'PhoneWatchLabel
         '
-        Me.ErrorLabel.AutoSize = True
-        Me.ErrorLabel.BackColor = System.Drawing.Color.IndianRed
-        Me.ErrorLabel.Font = New System.Drawing.Font("MS UI Gothic", 9.0!)
-        Me.ErrorLabel.ForeColor = System.Drawing.Color.Pink
-        Me.ErrorLabel.Location = New System.Drawing.Point(1, 1)
-        Me.ErrorLabel.Name = "Label8"
-        Me.ErrorLabel.Size = New System.Drawing.Size(99, 12)
-        Me.ErrorLabel.TabIndex = 59
-        Me.ErrorLabel.Text = "携帯で監視・・・・・>"
+        Me.PhoneWatchLabel.AutoSize = True
+        Me.PhoneWatchLabel.BackColor = System.Drawing.Color.IndianRed
+        Me.PhoneWatchLabel.Font = New System.Drawing.Font("MS UI Gothic", 9.0!)
+        Me.PhoneWatchLabel.ForeColor = System.Drawing.Color.Pink
+        Me.PhoneWatchLabel.Location = New System.Drawing.Point(1, 1)
+        Me.PhoneWatchLabel.Name = "Label8"
+        Me.PhoneWatchLabel.Size = New System.Drawing.Size(99, 12)
+        Me.PhoneWatchLabel.TabIndex = 59
+        Me.PhoneWatchLabel.Text = "携帯で監視・・・・・>"
         '
         'GridPanel
         '
@@ -667,17 +667,17 @@ Partial Class AuctionForm
         Me.PriceTextBox.Text = "PLACEHOLDER"
         Me.PriceTextBox.UseSystemPasswordChar = True
         '
-        'AutoBidCheckBox
+        'PhoneWatchCheckBox
         '
-        Me.AutoBidCheckBox.AutoSize = True
-        Me.AutoBidCheckBox.Enabled = False
-        Me.AutoBidCheckBox.Location = New System.Drawing.Point(104, 0)
-        Me.AutoBidCheckBox.Name = "ChkKEIKA"
-        Me.AutoBidCheckBox.Size = New System.Drawing.Size(15, 14)
-        Me.AutoBidCheckBox.TabIndex = 58
-        Me.AutoBidCheckBox.TabStop = False
-        Me.HintToolTip.SetToolTip(Me.AutoBidCheckBox, "現在のMAX価格が更新されれば、携帯へ連絡します")
-        Me.AutoBidCheckBox.UseVisualStyleBackColor = True
+        Me.PhoneWatchCheckBox.AutoSize = True
+        Me.PhoneWatchCheckBox.Enabled = False
+        Me.PhoneWatchCheckBox.Location = New System.Drawing.Point(104, 0)
+        Me.PhoneWatchCheckBox.Name = "ChkKEIKA"
+        Me.PhoneWatchCheckBox.Size = New System.Drawing.Size(15, 14)
+        Me.PhoneWatchCheckBox.TabIndex = 58
+        Me.PhoneWatchCheckBox.TabStop = False
+        Me.HintToolTip.SetToolTip(Me.PhoneWatchCheckBox, "現在のMAX価格が更新されれば、携帯へ連絡します")
+        Me.PhoneWatchCheckBox.UseVisualStyleBackColor = True
         '
         'LogPanel
         '
@@ -1098,11 +1098,11 @@ Partial Class AuctionForm
         Me.HeaderPanel.Controls.Add(Me.ToolbarPanel)
         Me.HeaderPanel.Controls.Add(Me.CountLabel)
         Me.HeaderPanel.Controls.Add(Me.TradeContactButton)
-        Me.HeaderPanel.Controls.Add(Me.OptionFourRadio)
+        Me.HeaderPanel.Controls.Add(Me.MailOneRadio)
         Me.HeaderPanel.Controls.Add(Me.StatusPanel)
         Me.HeaderPanel.Controls.Add(Me.OpenBrowserButton)
         Me.HeaderPanel.Controls.Add(Me.BackButton)
-        Me.HeaderPanel.Controls.Add(Me.OptionFiveRadio)
+        Me.HeaderPanel.Controls.Add(Me.MailTwoRadio)
         Me.HeaderPanel.Controls.Add(Me.MyPageButton)
         Me.HeaderPanel.Controls.Add(Me.TitleLabel2)
         Me.HeaderPanel.Controls.Add(Me.BottomPanel)
@@ -1199,17 +1199,17 @@ Partial Class AuctionForm
         Me.CountLabel.Size = New System.Drawing.Size(0, 12)
         Me.CountLabel.TabIndex = 35
         '
-        'OptionFourRadio
+        'MailOneRadio
         '
-        Me.OptionFourRadio.AutoSize = True
-        Me.OptionFourRadio.BackColor = System.Drawing.Color.DarkSalmon
-        Me.OptionFourRadio.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.OptionFourRadio.Location = New System.Drawing.Point(411, 21)
-        Me.OptionFourRadio.Name = "Rbn1"
-        Me.OptionFourRadio.Size = New System.Drawing.Size(59, 16)
-        Me.OptionFourRadio.TabIndex = 47
-        Me.OptionFourRadio.Text = "Mail_1"
-        Me.OptionFourRadio.UseVisualStyleBackColor = False
+        Me.MailOneRadio.AutoSize = True
+        Me.MailOneRadio.BackColor = System.Drawing.Color.DarkSalmon
+        Me.MailOneRadio.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.MailOneRadio.Location = New System.Drawing.Point(411, 21)
+        Me.MailOneRadio.Name = "Rbn1"
+        Me.MailOneRadio.Size = New System.Drawing.Size(59, 16)
+        Me.MailOneRadio.TabIndex = 47
+        Me.MailOneRadio.Text = "Mail_1"
+        Me.MailOneRadio.UseVisualStyleBackColor = False
         '
         'StatusPanel
         '
@@ -1218,16 +1218,16 @@ Partial Class AuctionForm
         Me.StatusPanel.Controls.Add(Me.TwelfthLabel)
         Me.StatusPanel.Controls.Add(Me.BoostCheckBox)
         Me.StatusPanel.Controls.Add(Me.CalculatorButton)
-        Me.StatusPanel.Controls.Add(Me.QuantityComboBox)
-        Me.StatusPanel.Controls.Add(Me.HelpLabel)
+        Me.StatusPanel.Controls.Add(Me.BidSecondsComboBox)
+        Me.StatusPanel.Controls.Add(Me.DelayedBidLabel)
         Me.StatusPanel.Controls.Add(Me.AmountTextBox)
-        Me.StatusPanel.Controls.Add(Me.RememberCheckBox)
+        Me.StatusPanel.Controls.Add(Me.DelayedBidCheckBox)
         Me.StatusPanel.Controls.Add(Me.ExecuteButton)
         Me.StatusPanel.Controls.Add(Me.SaveButton)
-        Me.StatusPanel.Controls.Add(Me.NoticeLabel)
-        Me.StatusPanel.Controls.Add(Me.WarningLabel)
-        Me.StatusPanel.Controls.Add(Me.ExpiryLabel)
-        Me.StatusPanel.Controls.Add(Me.SellerLabel)
+        Me.StatusPanel.Controls.Add(Me.MaxAmountLabel)
+        Me.StatusPanel.Controls.Add(Me.BidSecondsLabel)
+        Me.StatusPanel.Controls.Add(Me.YenLabel)
+        Me.StatusPanel.Controls.Add(Me.SecondsLabel)
         Me.StatusPanel.Location = New System.Drawing.Point(537, 3)
         Me.StatusPanel.Name = "Panel2"
         Me.StatusPanel.Size = New System.Drawing.Size(370, 91)
@@ -1245,35 +1245,35 @@ Partial Class AuctionForm
         Me.TwelfthLabel.TabIndex = 73
         Me.TwelfthLabel.Text = "Boost入札・・・・・・・・>"
         '
-        'QuantityComboBox
+        'BidSecondsComboBox
         '
-        Me.QuantityComboBox.BackColor = System.Drawing.Color.LavenderBlush
-        Me.QuantityComboBox.Cursor = System.Windows.Forms.Cursors.IBeam
-        Me.QuantityComboBox.Font = New System.Drawing.Font("MS UI Gothic", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.QuantityComboBox.ForeColor = System.Drawing.Color.Black
-        Me.QuantityComboBox.FormattingEnabled = True
-        Me.QuantityComboBox.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.QuantityComboBox.IntegralHeight = False
-        Me.QuantityComboBox.ItemHeight = 19
-        Me.QuantityComboBox.Items.AddRange(New Object() {"5", "10", "15", "20", "25", "30", "45", "60", "120", "180", "240", "295"})
-        Me.QuantityComboBox.Location = New System.Drawing.Point(123, 27)
-        Me.QuantityComboBox.Name = "txtNyuusatuTime"
-        Me.QuantityComboBox.RightToLeft = System.Windows.Forms.RightToLeft.Yes
-        Me.QuantityComboBox.Size = New System.Drawing.Size(90, 27)
-        Me.QuantityComboBox.TabIndex = 1
-        Me.QuantityComboBox.Text = "60"
+        Me.BidSecondsComboBox.BackColor = System.Drawing.Color.LavenderBlush
+        Me.BidSecondsComboBox.Cursor = System.Windows.Forms.Cursors.IBeam
+        Me.BidSecondsComboBox.Font = New System.Drawing.Font("MS UI Gothic", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.BidSecondsComboBox.ForeColor = System.Drawing.Color.Black
+        Me.BidSecondsComboBox.FormattingEnabled = True
+        Me.BidSecondsComboBox.ImeMode = System.Windows.Forms.ImeMode.Off
+        Me.BidSecondsComboBox.IntegralHeight = False
+        Me.BidSecondsComboBox.ItemHeight = 19
+        Me.BidSecondsComboBox.Items.AddRange(New Object() {"5", "10", "15", "20", "25", "30", "45", "60", "120", "180", "240", "295"})
+        Me.BidSecondsComboBox.Location = New System.Drawing.Point(123, 27)
+        Me.BidSecondsComboBox.Name = "txtNyuusatuTime"
+        Me.BidSecondsComboBox.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me.BidSecondsComboBox.Size = New System.Drawing.Size(90, 27)
+        Me.BidSecondsComboBox.TabIndex = 1
+        Me.BidSecondsComboBox.Text = "60"
         '
-        'HelpLabel
+        'DelayedBidLabel
         '
-        Me.HelpLabel.AutoSize = True
-        Me.HelpLabel.BackColor = System.Drawing.Color.SandyBrown
-        Me.HelpLabel.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.HelpLabel.ForeColor = System.Drawing.Color.DarkMagenta
-        Me.HelpLabel.Location = New System.Drawing.Point(53, 56)
-        Me.HelpLabel.Name = "Label2"
-        Me.HelpLabel.Size = New System.Drawing.Size(146, 12)
-        Me.HelpLabel.TabIndex = 57
-        Me.HelpLabel.Text = "時間延長入札・・・・・・・・>"
+        Me.DelayedBidLabel.AutoSize = True
+        Me.DelayedBidLabel.BackColor = System.Drawing.Color.SandyBrown
+        Me.DelayedBidLabel.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.DelayedBidLabel.ForeColor = System.Drawing.Color.DarkMagenta
+        Me.DelayedBidLabel.Location = New System.Drawing.Point(53, 56)
+        Me.DelayedBidLabel.Name = "Label2"
+        Me.DelayedBidLabel.Size = New System.Drawing.Size(146, 12)
+        Me.DelayedBidLabel.TabIndex = 57
+        Me.DelayedBidLabel.Text = "時間延長入札・・・・・・・・>"
         '
         'AmountTextBox
         '
@@ -1290,62 +1290,62 @@ Partial Class AuctionForm
         Me.AmountTextBox.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.AmountTextBox.WordWrap = False
         '
-        'NoticeLabel
+        'MaxAmountLabel
         '
-        Me.NoticeLabel.AutoSize = True
-        Me.NoticeLabel.BackColor = System.Drawing.Color.SandyBrown
-        Me.NoticeLabel.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.NoticeLabel.Location = New System.Drawing.Point(36, 8)
-        Me.NoticeLabel.Name = "Label5"
-        Me.NoticeLabel.Size = New System.Drawing.Size(84, 12)
-        Me.NoticeLabel.TabIndex = 25
-        Me.NoticeLabel.Text = "自動MAX金額"
+        Me.MaxAmountLabel.AutoSize = True
+        Me.MaxAmountLabel.BackColor = System.Drawing.Color.SandyBrown
+        Me.MaxAmountLabel.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.MaxAmountLabel.Location = New System.Drawing.Point(36, 8)
+        Me.MaxAmountLabel.Name = "Label5"
+        Me.MaxAmountLabel.Size = New System.Drawing.Size(84, 12)
+        Me.MaxAmountLabel.TabIndex = 25
+        Me.MaxAmountLabel.Text = "自動MAX金額"
         '
-        'WarningLabel
+        'BidSecondsLabel
         '
-        Me.WarningLabel.AutoSize = True
-        Me.WarningLabel.BackColor = System.Drawing.Color.SandyBrown
-        Me.WarningLabel.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.WarningLabel.Location = New System.Drawing.Point(55, 34)
-        Me.WarningLabel.Name = "Label6"
-        Me.WarningLabel.Size = New System.Drawing.Size(65, 12)
-        Me.WarningLabel.TabIndex = 28
-        Me.WarningLabel.Text = "入札開始秒"
+        Me.BidSecondsLabel.AutoSize = True
+        Me.BidSecondsLabel.BackColor = System.Drawing.Color.SandyBrown
+        Me.BidSecondsLabel.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.BidSecondsLabel.Location = New System.Drawing.Point(55, 34)
+        Me.BidSecondsLabel.Name = "Label6"
+        Me.BidSecondsLabel.Size = New System.Drawing.Size(65, 12)
+        Me.BidSecondsLabel.TabIndex = 28
+        Me.BidSecondsLabel.Text = "入札開始秒"
         '
-        'ExpiryLabel
+        'YenLabel
         '
-        Me.ExpiryLabel.AutoSize = True
-        Me.ExpiryLabel.BackColor = System.Drawing.Color.SandyBrown
-        Me.ExpiryLabel.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.ExpiryLabel.ForeColor = System.Drawing.Color.Maroon
-        Me.ExpiryLabel.Location = New System.Drawing.Point(215, 9)
-        Me.ExpiryLabel.Name = "Label7"
-        Me.ExpiryLabel.Size = New System.Drawing.Size(18, 12)
-        Me.ExpiryLabel.TabIndex = 30
-        Me.ExpiryLabel.Text = "円"
+        Me.YenLabel.AutoSize = True
+        Me.YenLabel.BackColor = System.Drawing.Color.SandyBrown
+        Me.YenLabel.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.YenLabel.ForeColor = System.Drawing.Color.Maroon
+        Me.YenLabel.Location = New System.Drawing.Point(215, 9)
+        Me.YenLabel.Name = "Label7"
+        Me.YenLabel.Size = New System.Drawing.Size(18, 12)
+        Me.YenLabel.TabIndex = 30
+        Me.YenLabel.Text = "円"
         '
-        'SellerLabel
+        'SecondsLabel
         '
-        Me.SellerLabel.AutoSize = True
-        Me.SellerLabel.BackColor = System.Drawing.Color.SandyBrown
-        Me.SellerLabel.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.SellerLabel.Location = New System.Drawing.Point(212, 34)
-        Me.SellerLabel.Name = "Label9"
-        Me.SellerLabel.Size = New System.Drawing.Size(24, 15)
-        Me.SellerLabel.TabIndex = 34
-        Me.SellerLabel.Text = "秒"
+        Me.SecondsLabel.AutoSize = True
+        Me.SecondsLabel.BackColor = System.Drawing.Color.SandyBrown
+        Me.SecondsLabel.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.SecondsLabel.Location = New System.Drawing.Point(212, 34)
+        Me.SecondsLabel.Name = "Label9"
+        Me.SecondsLabel.Size = New System.Drawing.Size(24, 15)
+        Me.SecondsLabel.TabIndex = 34
+        Me.SecondsLabel.Text = "秒"
         '
-        'OptionFiveRadio
+        'MailTwoRadio
         '
-        Me.OptionFiveRadio.AutoSize = True
-        Me.OptionFiveRadio.BackColor = System.Drawing.Color.DarkSalmon
-        Me.OptionFiveRadio.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.OptionFiveRadio.Location = New System.Drawing.Point(411, 37)
-        Me.OptionFiveRadio.Name = "Rbn2"
-        Me.OptionFiveRadio.Size = New System.Drawing.Size(59, 16)
-        Me.OptionFiveRadio.TabIndex = 48
-        Me.OptionFiveRadio.Text = "Mail_2"
-        Me.OptionFiveRadio.UseVisualStyleBackColor = False
+        Me.MailTwoRadio.AutoSize = True
+        Me.MailTwoRadio.BackColor = System.Drawing.Color.DarkSalmon
+        Me.MailTwoRadio.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.MailTwoRadio.Location = New System.Drawing.Point(411, 37)
+        Me.MailTwoRadio.Name = "Rbn2"
+        Me.MailTwoRadio.Size = New System.Drawing.Size(59, 16)
+        Me.MailTwoRadio.TabIndex = 48
+        Me.MailTwoRadio.Text = "Mail_2"
+        Me.MailTwoRadio.UseVisualStyleBackColor = False
         '
         'TitleLabel2
         '
@@ -1673,15 +1673,15 @@ Partial Class AuctionForm
     Friend WithEvents OpenBrowserButton As System.Windows.Forms.Button
     Friend WithEvents SaveButton As System.Windows.Forms.Button
     Friend WithEvents ExecuteButton As System.Windows.Forms.Button
-    Friend WithEvents RememberCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents DelayedBidCheckBox As System.Windows.Forms.CheckBox
     Friend WithEvents CalculatorButton As System.Windows.Forms.Button
     Friend WithEvents TradeContactButton As System.Windows.Forms.Button
     Friend WithEvents ToolbarPanel As System.Windows.Forms.Panel
-    Friend WithEvents ErrorLabel As System.Windows.Forms.Label
+    Friend WithEvents PhoneWatchLabel As System.Windows.Forms.Label
     Friend WithEvents GridPanel As System.Windows.Forms.Panel
     Friend WithEvents FilterPanel As System.Windows.Forms.Panel
     Friend WithEvents PriceTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents AutoBidCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents PhoneWatchCheckBox As System.Windows.Forms.CheckBox
     Friend WithEvents LogPanel As System.Windows.Forms.Panel
     Friend WithEvents DetailPanel As System.Windows.Forms.Panel
     Friend WithEvents SendButton As System.Windows.Forms.Button
@@ -1719,17 +1719,17 @@ Partial Class AuctionForm
     Friend WithEvents SubtitleLabel As System.Windows.Forms.Label
     Friend WithEvents ItemLabel As System.Windows.Forms.Label
     Friend WithEvents CountLabel As System.Windows.Forms.Label
-    Friend WithEvents OptionFourRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents MailOneRadio As System.Windows.Forms.RadioButton
     Friend WithEvents StatusPanel As System.Windows.Forms.Panel
     Friend WithEvents TwelfthLabel As System.Windows.Forms.Label
-    Friend WithEvents QuantityComboBox As System.Windows.Forms.ComboBox
-    Friend WithEvents HelpLabel As System.Windows.Forms.Label
+    Friend WithEvents BidSecondsComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents DelayedBidLabel As System.Windows.Forms.Label
     Friend WithEvents AmountTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents NoticeLabel As System.Windows.Forms.Label
-    Friend WithEvents WarningLabel As System.Windows.Forms.Label
-    Friend WithEvents ExpiryLabel As System.Windows.Forms.Label
-    Friend WithEvents SellerLabel As System.Windows.Forms.Label
-    Friend WithEvents OptionFiveRadio As System.Windows.Forms.RadioButton
+    Friend WithEvents MaxAmountLabel As System.Windows.Forms.Label
+    Friend WithEvents BidSecondsLabel As System.Windows.Forms.Label
+    Friend WithEvents YenLabel As System.Windows.Forms.Label
+    Friend WithEvents SecondsLabel As System.Windows.Forms.Label
+    Friend WithEvents MailTwoRadio As System.Windows.Forms.RadioButton
     Friend WithEvents TitleLabel2 As System.Windows.Forms.Label
     Friend WithEvents BottomPanel As System.Windows.Forms.Panel
     Friend WithEvents EleventhLabel As System.Windows.Forms.Label

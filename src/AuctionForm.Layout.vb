@@ -72,15 +72,15 @@ Partial Public Class AuctionForm
             If AuctionUtil.ItemUrls(0) = "1" Then
                 OffRadioButton.Checked = True
             ElseIf AuctionUtil.ItemUrls(0) = "2" Then
-                OptionFourRadio.Checked = True
+                MailOneRadio.Checked = True
             ElseIf AuctionUtil.ItemUrls(0) = "3" Then
-                OptionFiveRadio.Checked = True
+                MailTwoRadio.Checked = True
             End If
 
             If AuctionUtil.ItemUrls(1) = "True" Then
-                AutoBidCheckBox.Checked = True
+                PhoneWatchCheckBox.Checked = True
             Else
-                AutoBidCheckBox.Checked = False
+                PhoneWatchCheckBox.Checked = False
             End If
 
             If AuctionUtil.ItemUrls(2) = "True" Then
@@ -90,12 +90,12 @@ Partial Public Class AuctionForm
             End If
 
             If AuctionUtil.ItemUrls(3) = "True" Then
-                RememberCheckBox.Checked = True
+                DelayedBidCheckBox.Checked = True
             Else
-                RememberCheckBox.Checked = False
+                DelayedBidCheckBox.Checked = False
             End If
 
-            QuantityComboBox.Text = AuctionUtil.ItemUrls(4)
+            BidSecondsComboBox.Text = AuctionUtil.ItemUrls(4)
             UrlTextBox.Text = AuctionUtil.ItemUrls(5)
             AuctionIdTextBox.Text = AuctionUtil.ItemUrls(6)
 
@@ -256,10 +256,10 @@ Partial Public Class AuctionForm
 
     End Sub
     Private Sub DefaultDelayIfBlank(ByVal sender As System.Object, _
-                    ByVal e As System.EventArgs) Handles QuantityComboBox.Leave
+                    ByVal e As System.EventArgs) Handles BidSecondsComboBox.Leave
 
-        If QuantityComboBox.Text.Trim = "" Then
-            QuantityComboBox.Text = CStr(60)
+        If BidSecondsComboBox.Text.Trim = "" Then
+            BidSecondsComboBox.Text = CStr(60)
         End If
 
     End Sub
@@ -672,7 +672,7 @@ Partial Public Class AuctionForm
 
         If AuctionUtil.IsDefaultEnabled = True Then
             AuctionUtil.ShowStartupForm()
-            RememberCheckBox.Checked = False
+            DelayedBidCheckBox.Checked = False
             Exit Sub
         Else
 
@@ -686,10 +686,10 @@ Partial Public Class AuctionForm
                      ByVal e As System.EventArgs) Handles AutoBidToggleMenuItem.Click
 
         If OffRadioButton.Checked = False Then
-            If AutoBidCheckBox.Checked = False Then
-                AutoBidCheckBox.Checked = True
+            If PhoneWatchCheckBox.Checked = False Then
+                PhoneWatchCheckBox.Checked = True
             Else
-                AutoBidCheckBox.Checked = False
+                PhoneWatchCheckBox.Checked = False
             End If
         Else
 
@@ -711,12 +711,12 @@ Partial Public Class AuctionForm
 
     End Sub
 
-    Private Sub RememberCheckBox_Click(ByVal sender As System.Object, _
-                 ByVal e As System.EventArgs) Handles RememberCheckBox.Click
+    Private Sub DelayedBidCheckBox_Click(ByVal sender As System.Object, _
+                 ByVal e As System.EventArgs) Handles DelayedBidCheckBox.Click
 
         If AuctionUtil.IsDefaultEnabled = True Then
             AuctionUtil.ShowStartupForm()
-            RememberCheckBox.Checked = False
+            DelayedBidCheckBox.Checked = False
             Exit Sub
         Else
 

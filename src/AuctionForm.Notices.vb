@@ -23,15 +23,15 @@ Partial Public Class AuctionForm
         受信箱 = ""
 
         エンターパス = AuctionUtil.ItemStatus
-        ' If both radios were checked, the OptionFour values would win because that block runs
+        ' If both radios were checked, the MailOneRadio values would win because that block runs
         ' second.
-        If OptionFiveRadio.Checked = True Then
+        If MailTwoRadio.Checked = True Then
             アカウント名 = AuctionUtil.ItemCondition
             メールアドレス = AuctionUtil.ItemShipping
             送受信ＳＶ = AuctionUtil.ItemLocation
             受信箱 = AuctionUtil.ItemImageUrl
         End If
-        If OptionFourRadio.Checked = True Then
+        If MailOneRadio.Checked = True Then
             アカウント名 = AuctionUtil.ItemEndTime
             メールアドレス = AuctionUtil.ItemBidCount
             送受信ＳＶ = AuctionUtil.ItemStartPrice
@@ -79,13 +79,13 @@ Partial Public Class AuctionForm
         受信箱 = ""
 
         エンターパス = AuctionUtil.ItemStatus
-        If OptionFiveRadio.Checked = True Then
+        If MailTwoRadio.Checked = True Then
             アカウント名 = AuctionUtil.ItemCondition
             メールアドレス = AuctionUtil.ItemShipping
             送受信ＳＶ = AuctionUtil.ItemLocation
             受信箱 = AuctionUtil.ItemImageUrl
         End If
-        If OptionFourRadio.Checked = True Then
+        If MailOneRadio.Checked = True Then
             アカウント名 = AuctionUtil.ItemEndTime
             メールアドレス = AuctionUtil.ItemBidCount
             送受信ＳＶ = AuctionUtil.ItemStartPrice
@@ -126,13 +126,13 @@ Partial Public Class AuctionForm
         受信箱 = ""
 
         エンターパス = AuctionUtil.ItemStatus
-        If OptionFiveRadio.Checked = True Then
+        If MailTwoRadio.Checked = True Then
             アカウント名 = AuctionUtil.ItemCondition
             メールアドレス = AuctionUtil.ItemShipping
             送受信ＳＶ = AuctionUtil.ItemLocation
             受信箱 = AuctionUtil.ItemImageUrl
         End If
-        If OptionFourRadio.Checked = True Then
+        If MailOneRadio.Checked = True Then
             アカウント名 = AuctionUtil.ItemEndTime
             メールアドレス = AuctionUtil.ItemBidCount
             送受信ＳＶ = AuctionUtil.ItemStartPrice
@@ -163,7 +163,7 @@ Partial Public Class AuctionForm
     Private Sub CheckAutoBid()
         Try
 
-            If AutoBidCheckBox.Checked = True And AuctionUtil.IsResultSaved = True Then
+            If PhoneWatchCheckBox.Checked = True And AuctionUtil.IsResultSaved = True Then
                 Dim Flag1 As Boolean = False
                 Dim String_html As String = ""
                 Dim 入札額さん As Integer = 0
@@ -648,8 +648,8 @@ Partial Public Class AuctionForm
                 reader.Close()
 
 
-                OptionFiveRadio.Text = AuctionUtil.ItemCategory + "送信"
-                OptionFourRadio.Text = AuctionUtil.ItemSeller + "送信"
+                MailTwoRadio.Text = AuctionUtil.ItemCategory + "送信"
+                MailOneRadio.Text = AuctionUtil.ItemSeller + "送信"
 
                 If flag_moji_54 = False Then
                     LoginIdTextBox.Text = "改竄はやめようね^^"

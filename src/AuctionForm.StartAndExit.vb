@@ -485,13 +485,13 @@ Partial Public Class AuctionForm
             '設定情報をセット
             If Me.OffRadioButton.Checked Then
                 設定情報(0) = CStr(1)
-            ElseIf Me.OptionFourRadio.Checked Then
+            ElseIf Me.MailOneRadio.Checked Then
                 設定情報(0) = CStr(2)
-            ElseIf Me.OptionFiveRadio.Checked Then
+            ElseIf Me.MailTwoRadio.Checked Then
                 設定情報(0) = CStr(3)
             End If
 
-            If Me.AutoBidCheckBox.Checked Then
+            If Me.PhoneWatchCheckBox.Checked Then
                 設定情報(1) = "True"
             Else
                 設定情報(1) = "False"
@@ -503,13 +503,13 @@ Partial Public Class AuctionForm
                 設定情報(2) = "False"
             End If
 
-            If Me.RememberCheckBox.Checked Then
+            If Me.DelayedBidCheckBox.Checked Then
                 設定情報(3) = "True"
             Else
                 設定情報(3) = "False"
             End If
 
-            設定情報(4) = Me.QuantityComboBox.Text
+            設定情報(4) = Me.BidSecondsComboBox.Text
             設定情報(5) = Me.UrlTextBox.Text
             設定情報(6) = Me.AuctionIdTextBox.Text
             ' The user text box is kept only while IsCancelled is set. Otherwise an empty field is
@@ -734,7 +734,7 @@ Partial Public Class AuctionForm
         AuctionUtil.IsFocused = False
         SetControlsEnabled(True)
         PcOffCheckBox.Checked = False
-        RememberCheckBox.Checked = False
+        DelayedBidCheckBox.Checked = False
         AuctionUtil.SearchPage = 0
         AuctionUtil.SearchCount = 0
         AuctionUtil.IsSilent = False
@@ -761,9 +761,9 @@ Partial Public Class AuctionForm
         PollTimer.Enabled = False
         AmountTextBox.Enabled = True
         AmountTextBox.Text = ""
-        QuantityComboBox.Enabled = True
+        BidSecondsComboBox.Enabled = True
         ' The Integer 60 is turned into the text "60", the default set by every reset.
-        QuantityComboBox.Text = 60
+        BidSecondsComboBox.Text = 60
         MainBrowser.AllowNavigation = True
 
         AuctionUtil.IsSearchDone = False
@@ -806,7 +806,7 @@ Partial Public Class AuctionForm
         AuctionUtil.IsNotifyEnabled = True
         AuctionUtil.IsFocused = False
         PcOffCheckBox.Checked = False
-        RememberCheckBox.Checked = False
+        DelayedBidCheckBox.Checked = False
         AuctionUtil.SearchPage = 0
         AuctionUtil.SearchCount = 0
         AuctionUtil.IsSilent = False
@@ -832,8 +832,8 @@ Partial Public Class AuctionForm
         PollTimer.Enabled = False
         AmountTextBox.Enabled = True
         AmountTextBox.Text = ""
-        QuantityComboBox.Enabled = True
-        QuantityComboBox.Text = 60
+        BidSecondsComboBox.Enabled = True
+        BidSecondsComboBox.Text = 60
         MainBrowser.AllowNavigation = True
 
         AuctionUtil.IsSearchDone = False
@@ -954,7 +954,7 @@ Partial Public Class AuctionForm
         End If
     End Sub
 
-    Private Sub OnQuantityKeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles QuantityComboBox.KeyPress
+    Private Sub OnBidSecondsKeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles BidSecondsComboBox.KeyPress
         If eventArgs.KeyChar < "0"c Or eventArgs.KeyChar > "9"c Then
             If eventArgs.KeyChar <> ControlChars.Back Then
                 eventArgs.Handled = True

@@ -10,7 +10,7 @@ Partial Public Class AuctionForm
         If OffRadioButton.Checked Then
             MsgBox("送信先を選択してください")
         Else
-            If OptionFourRadio.Checked Then
+            If MailOneRadio.Checked Then
                 If AuctionUtil.ItemBuyNowPrice = "" Then
                     MsgBox("アドレスが未登録です")
                 Else
@@ -18,7 +18,7 @@ Partial Public Class AuctionForm
                     SendNotification()
                 End If
             End If
-            If OptionFiveRadio.Checked Then
+            If MailTwoRadio.Checked Then
                 If AuctionUtil.ItemImageUrl = "" Then
                     MsgBox("アドレスが未登録です")
                 Else
@@ -169,7 +169,7 @@ Partial Public Class AuctionForm
         ItemLabel.Visible = False
 
         ExecuteButton.Enabled = False
-        QuantityComboBox.Enabled = True
+        BidSecondsComboBox.Enabled = True
         AmountTextBox.Enabled = True
         SetControlsEnabled(True)
         If i = 1 Then
@@ -200,14 +200,14 @@ Partial Public Class AuctionForm
     End Sub
 
     ''' <summary>
-    ''' With AutoBidCheckBox checked, auto-bidding is paused and the poll timer keeps running. i =
+    ''' With PhoneWatchCheckBox checked, auto-bidding is paused and the poll timer keeps running. i =
     ''' -1 cancels without reloading the page. Any other i reloads the page, then cancels. Messages
     ''' quote i as the price to send by mail to resume.
     ''' </summary>
     Private Sub HandleAutoBid(ByVal i As Integer)
 
         Dim SaikouGaku As Integer = 0
-        If AutoBidCheckBox.Checked Then
+        If PhoneWatchCheckBox.Checked Then
             If AuctionUtil.IsHidden = False Then
                 ResultTextBox.Text = ResultTextBox.Text + ControlChars.CrLf + ControlChars.CrLf & GetTimestamp() & "設定価格 " & AmountTextBox.Text & "円に到達、自動入札を休止しました"
                 ResultTextBox.Text = ResultTextBox.Text + ControlChars.CrLf + ControlChars.CrLf & GetTimestamp() & "自動入札を継続する場合、このオークションの更新通知メール(dallanor・フリー版では機能しません)から、【" & i & "円】以上の値段を付けて下さい" & ControlChars.CrLf
@@ -418,7 +418,7 @@ Partial Public Class AuctionForm
 
         ' No comment is attempted on the added constant; the sum is stored as the countdown value
         ' that OnCountdownTick decrements.
-        AuctionUtil.SelectedIndex = Val(QuantityComboBox.Text) + 305
+        AuctionUtil.SelectedIndex = Val(BidSecondsComboBox.Text) + 305
     End Sub
 
     Private Sub CopyFirstText(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DummyIdTextBox.TextChanged
@@ -432,7 +432,7 @@ Partial Public Class AuctionForm
         PasswordTextBox.Text = DummyPassTextBox.Text
     End Sub
 
-    Private Sub WarnNoExtension(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoBidCheckBox.CheckedChanged
+    Private Sub WarnNoExtension(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PhoneWatchCheckBox.CheckedChanged
         ' Runs on both checking and unchecking.
         If AuctionUtil.IsHidden Then
             MsgBox("自動延長なしの商品です。" + ControlChars.CrLf + "他者の入札が終了寸前にあると「価格更新通知」や" + ControlChars.CrLf + "「遠隔価格更新」が間に合いません。" + ControlChars.CrLf + "ご注意ください。")
@@ -445,17 +445,17 @@ Partial Public Class AuctionForm
     End Sub
 
 
-    Private Sub EnableAutoBidOption(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OptionFourRadio.CheckedChanged
-        AutoBidCheckBox.Enabled = True
+    Private Sub EnablePhoneWatchForMailOne(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MailOneRadio.CheckedChanged
+        PhoneWatchCheckBox.Enabled = True
     End Sub
 
-    Private Sub EnableAutoBidOnChange(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OptionFiveRadio.CheckedChanged
-        AutoBidCheckBox.Enabled = True
+    Private Sub EnablePhoneWatchForMailTwo(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MailTwoRadio.CheckedChanged
+        PhoneWatchCheckBox.Enabled = True
     End Sub
 
-    Private Sub DisableAutoBidOption(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OffRadioButton.CheckedChanged
-        AutoBidCheckBox.Checked = False
-        AutoBidCheckBox.Enabled = False
+    Private Sub DisablePhoneWatchOption(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OffRadioButton.CheckedChanged
+        PhoneWatchCheckBox.Checked = False
+        PhoneWatchCheckBox.Enabled = False
     End Sub
 
 
@@ -659,7 +659,7 @@ Partial Public Class AuctionForm
             If AuctionUtil.IsShareware Then Exit Sub
             ' Triggers once remaining falls below the combo value minus 2. For example, a combo
             ' value of 10 triggers at 7 or less, and only while under 60 remain.
-            If Val(QuantityComboBox.Text) - 2 > AuctionUtil.SelectedIndex And AuctionUtil.IsAutoRefresh Then
+            If Val(BidSecondsComboBox.Text) - 2 > AuctionUtil.SelectedIndex And AuctionUtil.IsAutoRefresh Then
                 If AuctionUtil.SelectedIndex < 60 And Not AuctionUtil.IsSilent Then
                     MainBrowser.Refresh()
                     Do While MainBrowser.ReadyState <> WebBrowserReadyState.Complete

@@ -19,13 +19,13 @@ Partial Public Class AuctionForm
                         AuctionUtil.ErrorCode = 0
                         '***************************************************************
                         'unitテキストの金額以上で範囲内の場合は最後の乱数秒数で入札する
-                        If AuctionUtil.SelectedIndex >= Val(QuantityComboBox.Text) And AuctionUtil.SelectedIndex <= Val(QuantityComboBox.Text) + 300 Then
+                        If AuctionUtil.SelectedIndex >= Val(BidSecondsComboBox.Text) And AuctionUtil.SelectedIndex <= Val(BidSecondsComboBox.Text) + 300 Then
                             If AuctionUtil.IsAutoBidEnabled = True Then
                                 AuctionUtil.CheckGuestLogin()
                             End If
                         End If
 
-                        If AuctionUtil.SelectedIndex >= Val(QuantityComboBox.Text) And AuctionUtil.SelectedIndex <= Val(QuantityComboBox.Text) + 300 Then
+                        If AuctionUtil.SelectedIndex >= Val(BidSecondsComboBox.Text) And AuctionUtil.SelectedIndex <= Val(BidSecondsComboBox.Text) + 300 Then
                             If AuctionUtil.IsAutoBidEnabled = False And AuctionUtil.IsUpdating = False Then
                                 AuctionUtil.IsUpdating = True
                                 AuctionUtil.CheckGuestLogin()
@@ -34,7 +34,7 @@ Partial Public Class AuctionForm
 
                         CheckAutoBid()
 
-                        If AuctionUtil.IsUpgraded And AutoBidCheckBox.Checked And AuctionUtil.IsResultShown = True And AuctionUtil.SelectedIndex > 30 Then
+                        If AuctionUtil.IsUpgraded And PhoneWatchCheckBox.Checked And AuctionUtil.IsResultShown = True And AuctionUtil.SelectedIndex > 30 Then
                             Auction_Finally_Time()
                         End If
                     End If
@@ -237,7 +237,7 @@ Partial Public Class AuctionForm
                             AuctionUtil.IsHidden = False
                         Else
                             AuctionUtil.IsHidden = True
-                            RememberCheckBox.Checked = False
+                            DelayedBidCheckBox.Checked = False
                             ResultTextBox.Text = ResultTextBox.Text & "◎なし" & vbNewLine
                         End If
                         ResultTextBox.Text = ResultTextBox.Text & vbNewLine
@@ -442,7 +442,7 @@ Partial Public Class AuctionForm
             End If
 
 
-            If AuctionUtil.IsResultShown = True And AuctionUtil.IsHidden = False And Val(QuantityComboBox.Text) + 10 = AuctionUtil.SelectedIndex And AuctionUtil.IsResultShown = True And AuctionUtil.IsExpired = False Then
+            If AuctionUtil.IsResultShown = True And AuctionUtil.IsHidden = False And Val(BidSecondsComboBox.Text) + 10 = AuctionUtil.SelectedIndex And AuctionUtil.IsResultShown = True And AuctionUtil.IsExpired = False Then
                 '10秒前に再取得
                 MainBrowser.AllowNavigation = True
                 ReadRemainingTime()
@@ -451,7 +451,7 @@ Partial Public Class AuctionForm
 
 
             If AuctionUtil.SelectedIndex > 0 And AuctionUtil.IsExpired = False And AuctionUtil.IsResultShown = True Then
-                If CDbl(QuantityComboBox.Text) + 1 = AuctionUtil.SelectedIndex Then
+                If CDbl(BidSecondsComboBox.Text) + 1 = AuctionUtil.SelectedIndex Then
                     '前に再取得
                     MainBrowser.AllowNavigation = True
                     PlaceBid()
@@ -836,7 +836,7 @@ Partial Public Class AuctionForm
     Private Sub OnBidButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExecuteButton.Click
         Dim result_end As Long = 0
 
-        If RememberCheckBox.Checked = False Then
+        If DelayedBidCheckBox.Checked = False Then
             '焦らし無し
             result_end = MsgBox("今すぐ自動MAX金額、範囲内で「通常入札」を開始します" & vbCrLf & "宜しいですか？", MsgBoxStyle.YesNo, "確認")
             Select Case result_end
