@@ -18,7 +18,7 @@ Partial Public Class AuctionForm
         Dl = New BidDialog
         ' This check and the empty-field check run before the arm/disarm branch, so disarming is
         ' refused too while the URL field is not an auction page or a field is empty.
-        If UserTextBox.Text.IndexOf("yahoo.co.jp/jp/auction/") = -1 Then
+        If CurrentUrlTextBox.Text.IndexOf("yahoo.co.jp/jp/auction/") = -1 Then
             Me.ExecuteButton.Enabled = False
             Me.ResultTextBox.Text = Me.ResultTextBox.Text & "ここでは操作できません"
             Exit Sub
@@ -129,7 +129,7 @@ Partial Public Class AuctionForm
             Me.SaveButton.ForeColor = Color.Red
             Me.SaveButton.Font = New System.Drawing.Font("ＭＳ ゴシック", 13, FontStyle.Bold)
             Me.SaveButton.Text = "待機中..."
-            AuctionUtil.SearchQuery = UserTextBox.Text
+            AuctionUtil.SearchQuery = CurrentUrlTextBox.Text
             ResultTextBox.Text = ""
             SetControlsEnabled(False)
 
@@ -339,7 +339,7 @@ Partial Public Class AuctionForm
                 Loop
 
 
-                AuctionUtil.SearchQuery = UserTextBox.Text
+                AuctionUtil.SearchQuery = CurrentUrlTextBox.Text
 
 
                 ' The text is converted to a number for this comparison. With IsFreeVersion False

@@ -82,14 +82,14 @@ Partial Class AuctionForm
         Me.TrayIcon = New System.Windows.Forms.NotifyIcon(Me._components)
         Me.TrayContextMenu = New System.Windows.Forms.ContextMenuStrip(Me._components)
         Me.TrayExitMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.StatusLabel = New System.Windows.Forms.Label()
+        Me.EndTimeLabel = New System.Windows.Forms.Label()
         Me.PollTimer = New System.Windows.Forms.Timer(Me._components)
         Me.CountdownTimer = New System.Windows.Forms.Timer(Me._components)
         Me.LeftSplitter = New System.Windows.Forms.SplitContainer()
         Me.HeaderPanel = New System.Windows.Forms.Panel()
-        Me.TimeLabel2 = New System.Windows.Forms.Label()
-        Me.CommentTextBox = New System.Windows.Forms.TextBox()
-        Me.TitleLabel = New System.Windows.Forms.Label()
+        Me.ClockLabel = New System.Windows.Forms.Label()
+        Me.RemainingSecondsTextBox = New System.Windows.Forms.TextBox()
+        Me.VersionLabel = New System.Windows.Forms.Label()
         Me.SubtitleLabel = New System.Windows.Forms.Label()
         Me.ItemLabel = New System.Windows.Forms.Label()
         Me.CountLabel = New System.Windows.Forms.Label()
@@ -118,9 +118,9 @@ Partial Class AuctionForm
         Me.FourthLabel = New System.Windows.Forms.Label()
         Me.FourteenthLabel = New System.Windows.Forms.Label()
         Me.ResetButton = New System.Windows.Forms.Button()
-        Me.TimeLabel = New System.Windows.Forms.Label()
-        Me.PriceLabel = New System.Windows.Forms.Label()
-        Me.UserTextBox = New System.Windows.Forms.TextBox()
+        Me.StateLabel = New System.Windows.Forms.Label()
+        Me.RemainingTimeLabel = New System.Windows.Forms.Label()
+        Me.CurrentUrlTextBox = New System.Windows.Forms.TextBox()
         Me.Browser = New System.Windows.Forms.WebBrowser()
         Me.ThirdButton = New System.Windows.Forms.Button()
         Me.MainMenu.SuspendLayout()
@@ -1039,16 +1039,16 @@ Partial Class AuctionForm
         Me.TrayExitMenuItem.Size = New System.Drawing.Size(100, 22)
         Me.TrayExitMenuItem.Text = "終了"
         '
-        'StatusLabel
+        'EndTimeLabel
         '
-        Me.StatusLabel.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.StatusLabel.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.StatusLabel.ForeColor = System.Drawing.Color.Black
-        Me.StatusLabel.Location = New System.Drawing.Point(993, 1)
-        Me.StatusLabel.Name = "lblTitle"
-        Me.StatusLabel.Size = New System.Drawing.Size(294, 19)
-        Me.StatusLabel.TabIndex = 64
-        Me.StatusLabel.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.EndTimeLabel.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.EndTimeLabel.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.EndTimeLabel.ForeColor = System.Drawing.Color.Black
+        Me.EndTimeLabel.Location = New System.Drawing.Point(993, 1)
+        Me.EndTimeLabel.Name = "lblTitle"
+        Me.EndTimeLabel.Size = New System.Drawing.Size(294, 19)
+        Me.EndTimeLabel.TabIndex = 64
+        Me.EndTimeLabel.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'PollTimer
         '
@@ -1090,9 +1090,9 @@ Partial Class AuctionForm
         Me.HeaderPanel.Controls.Add(Me.MyAuctionButton)
         Me.HeaderPanel.Controls.Add(Me.EvaluateButton)
         Me.HeaderPanel.Controls.Add(Me.SellButton)
-        Me.HeaderPanel.Controls.Add(Me.TimeLabel2)
-        Me.HeaderPanel.Controls.Add(Me.CommentTextBox)
-        Me.HeaderPanel.Controls.Add(Me.TitleLabel)
+        Me.HeaderPanel.Controls.Add(Me.ClockLabel)
+        Me.HeaderPanel.Controls.Add(Me.RemainingSecondsTextBox)
+        Me.HeaderPanel.Controls.Add(Me.VersionLabel)
         Me.HeaderPanel.Controls.Add(Me.SubtitleLabel)
         Me.HeaderPanel.Controls.Add(Me.ItemLabel)
         Me.HeaderPanel.Controls.Add(Me.ToolbarPanel)
@@ -1123,45 +1123,45 @@ Partial Class AuctionForm
         Me.HeaderPanel.Size = New System.Drawing.Size(1197, 127)
         Me.HeaderPanel.TabIndex = 78
         '
-        'TimeLabel2
+        'ClockLabel
         '
-        Me.TimeLabel2.Anchor = System.Windows.Forms.AnchorStyles.Top
-        Me.TimeLabel2.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 12.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.TimeLabel2.ForeColor = System.Drawing.Color.Indigo
-        Me.TimeLabel2.Location = New System.Drawing.Point(47, 83)
-        Me.TimeLabel2.Name = "lbl_time"
-        Me.TimeLabel2.Size = New System.Drawing.Size(125, 39)
-        Me.TimeLabel2.TabIndex = 70
-        Me.TimeLabel2.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.ClockLabel.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.ClockLabel.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 12.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.ClockLabel.ForeColor = System.Drawing.Color.Indigo
+        Me.ClockLabel.Location = New System.Drawing.Point(47, 83)
+        Me.ClockLabel.Name = "lbl_time"
+        Me.ClockLabel.Size = New System.Drawing.Size(125, 39)
+        Me.ClockLabel.TabIndex = 70
+        Me.ClockLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'CommentTextBox
+        'RemainingSecondsTextBox
         '
-        Me.CommentTextBox.BackColor = System.Drawing.SystemColors.MenuBar
-        Me.CommentTextBox.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.CommentTextBox.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.CommentTextBox.ForeColor = System.Drawing.Color.DeepSkyBlue
-        Me.CommentTextBox.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.CommentTextBox.Location = New System.Drawing.Point(787, 109)
-        Me.CommentTextBox.Multiline = True
-        Me.CommentTextBox.Name = "TextBox1"
-        Me.CommentTextBox.ReadOnly = True
-        Me.CommentTextBox.Size = New System.Drawing.Size(72, 14)
-        Me.CommentTextBox.TabIndex = 40
-        Me.CommentTextBox.TabStop = False
-        Me.CommentTextBox.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.RemainingSecondsTextBox.BackColor = System.Drawing.SystemColors.MenuBar
+        Me.RemainingSecondsTextBox.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.RemainingSecondsTextBox.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.RemainingSecondsTextBox.ForeColor = System.Drawing.Color.DeepSkyBlue
+        Me.RemainingSecondsTextBox.ImeMode = System.Windows.Forms.ImeMode.Off
+        Me.RemainingSecondsTextBox.Location = New System.Drawing.Point(787, 109)
+        Me.RemainingSecondsTextBox.Multiline = True
+        Me.RemainingSecondsTextBox.Name = "TextBox1"
+        Me.RemainingSecondsTextBox.ReadOnly = True
+        Me.RemainingSecondsTextBox.Size = New System.Drawing.Size(72, 14)
+        Me.RemainingSecondsTextBox.TabIndex = 40
+        Me.RemainingSecondsTextBox.TabStop = False
+        Me.RemainingSecondsTextBox.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
-        'TitleLabel
+        'VersionLabel
         '
-        Me.TitleLabel.AutoSize = True
-        Me.TitleLabel.BackColor = System.Drawing.Color.LightSteelBlue
-        Me.TitleLabel.Font = New System.Drawing.Font("MS UI Gothic", 12.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.TitleLabel.ForeColor = System.Drawing.Color.Black
-        Me.TitleLabel.Location = New System.Drawing.Point(1023, 11)
-        Me.TitleLabel.Name = "lbl_ShowVer"
-        Me.TitleLabel.Size = New System.Drawing.Size(14, 17)
-        Me.TitleLabel.TabIndex = 69
-        Me.TitleLabel.Text = " "
-        Me.TitleLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.VersionLabel.AutoSize = True
+        Me.VersionLabel.BackColor = System.Drawing.Color.LightSteelBlue
+        Me.VersionLabel.Font = New System.Drawing.Font("MS UI Gothic", 12.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.VersionLabel.ForeColor = System.Drawing.Color.Black
+        Me.VersionLabel.Location = New System.Drawing.Point(1023, 11)
+        Me.VersionLabel.Name = "lbl_ShowVer"
+        Me.VersionLabel.Size = New System.Drawing.Size(14, 17)
+        Me.VersionLabel.TabIndex = 69
+        Me.VersionLabel.Text = " "
+        Me.VersionLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'SubtitleLabel
         '
@@ -1506,40 +1506,40 @@ Partial Class AuctionForm
         Me.ResetButton.UseVisualStyleBackColor = True
         Me.ResetButton.Visible = False
         '
-        'TimeLabel
+        'StateLabel
         '
-        Me.TimeLabel.Anchor = System.Windows.Forms.AnchorStyles.Top
-        Me.TimeLabel.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 12.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.TimeLabel.ForeColor = System.Drawing.Color.Crimson
-        Me.TimeLabel.Location = New System.Drawing.Point(692, 1)
-        Me.TimeLabel.Name = "lbl_zyotai"
-        Me.TimeLabel.Size = New System.Drawing.Size(132, 17)
-        Me.TimeLabel.TabIndex = 69
-        Me.TimeLabel.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.StateLabel.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.StateLabel.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 12.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.StateLabel.ForeColor = System.Drawing.Color.Crimson
+        Me.StateLabel.Location = New System.Drawing.Point(692, 1)
+        Me.StateLabel.Name = "lbl_zyotai"
+        Me.StateLabel.Size = New System.Drawing.Size(132, 17)
+        Me.StateLabel.TabIndex = 69
+        Me.StateLabel.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'PriceLabel
+        'RemainingTimeLabel
         '
-        Me.PriceLabel.Anchor = System.Windows.Forms.AnchorStyles.Top
-        Me.PriceLabel.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.PriceLabel.ForeColor = System.Drawing.Color.Crimson
-        Me.PriceLabel.Location = New System.Drawing.Point(823, 1)
-        Me.PriceLabel.Name = "lblTime"
-        Me.PriceLabel.Size = New System.Drawing.Size(260, 18)
-        Me.PriceLabel.TabIndex = 70
-        Me.PriceLabel.TextAlign = System.Drawing.ContentAlignment.MiddleRight
-        Me.PriceLabel.Visible = False
+        Me.RemainingTimeLabel.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.RemainingTimeLabel.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.RemainingTimeLabel.ForeColor = System.Drawing.Color.Crimson
+        Me.RemainingTimeLabel.Location = New System.Drawing.Point(823, 1)
+        Me.RemainingTimeLabel.Name = "lblTime"
+        Me.RemainingTimeLabel.Size = New System.Drawing.Size(260, 18)
+        Me.RemainingTimeLabel.TabIndex = 70
+        Me.RemainingTimeLabel.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.RemainingTimeLabel.Visible = False
         '
-        'UserTextBox
+        'CurrentUrlTextBox
         '
-        Me.UserTextBox.Dock = System.Windows.Forms.DockStyle.Bottom
-        Me.UserTextBox.Location = New System.Drawing.Point(0, 456)
-        Me.UserTextBox.Multiline = True
-        Me.UserTextBox.Name = "txtShowUrl"
-        Me.UserTextBox.ReadOnly = True
-        Me.UserTextBox.Size = New System.Drawing.Size(1287, 19)
-        Me.UserTextBox.TabIndex = 77
-        Me.UserTextBox.TabStop = False
-        Me.UserTextBox.Text = "url:"
+        Me.CurrentUrlTextBox.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.CurrentUrlTextBox.Location = New System.Drawing.Point(0, 456)
+        Me.CurrentUrlTextBox.Multiline = True
+        Me.CurrentUrlTextBox.Name = "txtShowUrl"
+        Me.CurrentUrlTextBox.ReadOnly = True
+        Me.CurrentUrlTextBox.Size = New System.Drawing.Size(1287, 19)
+        Me.CurrentUrlTextBox.TabIndex = 77
+        Me.CurrentUrlTextBox.TabStop = False
+        Me.CurrentUrlTextBox.Text = "url:"
         '
         'Browser
         '
@@ -1573,20 +1573,20 @@ Partial Class AuctionForm
         Me.ClientSize = New System.Drawing.Size(1287, 475)
         Me.Controls.Add(Me.PanelToggleButton)
         Me.Controls.Add(Me.LayoutThreeRadio)
-        Me.Controls.Add(Me.PriceLabel)
+        Me.Controls.Add(Me.RemainingTimeLabel)
         Me.Controls.Add(Me.NextButton)
-        Me.Controls.Add(Me.TimeLabel)
+        Me.Controls.Add(Me.StateLabel)
         Me.Controls.Add(Me.LayoutTwoRadio)
         Me.Controls.Add(Me.ConfirmButton)
         Me.Controls.Add(Me.CancelButton)
         Me.Controls.Add(Me.LayoutOneRadio)
         Me.Controls.Add(Me.LeftSplitter)
         Me.Controls.Add(Me.PasswordTextBox)
-        Me.Controls.Add(Me.StatusLabel)
+        Me.Controls.Add(Me.EndTimeLabel)
         Me.Controls.Add(Me.Browser)
         Me.Controls.Add(Me.MainMenu)
         Me.Controls.Add(Me.LoginIdTextBox)
-        Me.Controls.Add(Me.UserTextBox)
+        Me.Controls.Add(Me.CurrentUrlTextBox)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MainMenuStrip = Me.MainMenu
         Me.Name = "Form1"
@@ -1708,14 +1708,14 @@ Partial Class AuctionForm
     Friend WithEvents StopButton As System.Windows.Forms.Button
     Friend WithEvents TrayContextMenu As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents TrayExitMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents StatusLabel As System.Windows.Forms.Label
+    Friend WithEvents EndTimeLabel As System.Windows.Forms.Label
     Friend WithEvents PollTimer As System.Windows.Forms.Timer
     Friend WithEvents CountdownTimer As System.Windows.Forms.Timer
     Friend WithEvents LeftSplitter As System.Windows.Forms.SplitContainer
     Friend WithEvents HeaderPanel As System.Windows.Forms.Panel
-    Friend WithEvents TimeLabel2 As System.Windows.Forms.Label
-    Friend WithEvents CommentTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents TitleLabel As System.Windows.Forms.Label
+    Friend WithEvents ClockLabel As System.Windows.Forms.Label
+    Friend WithEvents RemainingSecondsTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents VersionLabel As System.Windows.Forms.Label
     Friend WithEvents SubtitleLabel As System.Windows.Forms.Label
     Friend WithEvents ItemLabel As System.Windows.Forms.Label
     Friend WithEvents CountLabel As System.Windows.Forms.Label
@@ -1744,9 +1744,9 @@ Partial Class AuctionForm
     Friend WithEvents FourthLabel As System.Windows.Forms.Label
     Friend WithEvents FourteenthLabel As System.Windows.Forms.Label
     Friend WithEvents ResetButton As System.Windows.Forms.Button
-    Friend WithEvents TimeLabel As System.Windows.Forms.Label
-    Friend WithEvents PriceLabel As System.Windows.Forms.Label
-    Friend WithEvents UserTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents StateLabel As System.Windows.Forms.Label
+    Friend WithEvents RemainingTimeLabel As System.Windows.Forms.Label
+    Friend WithEvents CurrentUrlTextBox As System.Windows.Forms.TextBox
     Friend WithEvents Browser As System.Windows.Forms.WebBrowser
     Friend WithEvents ThirdButton As System.Windows.Forms.Button
 End Class

@@ -180,7 +180,7 @@ Partial Public Class AuctionForm
             End If
 
 
-            TitleLabel.Text += "-【FREE版】- "
+            VersionLabel.Text += "-【FREE版】- "
             MainBrowser.ImeMode = ImeMode.Hiragana
 
         Catch ex As Exception
@@ -570,8 +570,8 @@ Partial Public Class AuctionForm
 
 
         Try
-            Dim inim As Integer = UserTextBox.Text.IndexOf("leavefeedback")
-            Dim inil As Integer = UserTextBox.Text.IndexOf("#message")
+            Dim inim As Integer = CurrentUrlTextBox.Text.IndexOf("leavefeedback")
+            Dim inil As Integer = CurrentUrlTextBox.Text.IndexOf("#message")
 
 
             If AuctionUtil.IsLoggedIn = True Then

@@ -512,10 +512,10 @@ Partial Public Class AuctionForm
             設定情報(4) = Me.BidSecondsComboBox.Text
             設定情報(5) = Me.UrlTextBox.Text
             設定情報(6) = Me.AuctionIdTextBox.Text
-            ' The user text box is kept only while IsCancelled is set. Otherwise an empty field is
+            ' The current URL is kept only while IsCancelled is set. Otherwise an empty field is
             ' written.
             If AuctionUtil.IsCancelled = True Then
-                設定情報(7) = Me.UserTextBox.Text
+                設定情報(7) = Me.CurrentUrlTextBox.Text
             Else
                 設定情報(7) = ""
             End If
@@ -635,8 +635,8 @@ Partial Public Class AuctionForm
 
         見えない.Opacity = 0
         見えない.Show()
-        見えない._txtPotalSite.Text = UserTextBox.Text 'URLの移し替え
-        AuctionUtil.ItemNote = UserTextBox.Text 'URLの移し替え
+        見えない._txtPotalSite.Text = CurrentUrlTextBox.Text 'URLの移し替え
+        AuctionUtil.ItemNote = CurrentUrlTextBox.Text 'URLの移し替え
 
         見えない.SaveSettings()
 
@@ -757,7 +757,7 @@ Partial Public Class AuctionForm
         SaveButton.Text = "自動入札開始"
         ExecuteButton.Enabled = False
         UpdateTimer.Enabled = True
-        TimeLabel.Text = "" '現在の状態を表示する
+        StateLabel.Text = "" '現在の状態を表示する
         PollTimer.Enabled = False
         AmountTextBox.Enabled = True
         AmountTextBox.Text = ""
@@ -828,7 +828,7 @@ Partial Public Class AuctionForm
         SaveButton.Text = "自動入札開始"
         ExecuteButton.Enabled = False
         UpdateTimer.Enabled = True
-        TimeLabel.Text = ""
+        StateLabel.Text = ""
         PollTimer.Enabled = False
         AmountTextBox.Enabled = True
         AmountTextBox.Text = ""

@@ -40,11 +40,11 @@ Partial Public Class AuctionForm
             ConfirmButton.Visible = True
             CancelButton.Visible = True
             NextButton.Visible = True
-            PriceLabel.Visible = True
+            RemainingTimeLabel.Visible = True
             If AuctionUtil.IsResultSaved Then
-                TimeLabel.Text = "入札待機中"
+                StateLabel.Text = "入札待機中"
             Else
-                TimeLabel.Text = ""
+                StateLabel.Text = ""
             End If
 
         ElseIf MainSplitter.Panel1Collapsed = True And RightSplitter.Panel1Collapsed = False And LeftSplitter.Panel1Collapsed = False Then
@@ -54,11 +54,11 @@ Partial Public Class AuctionForm
             ConfirmButton.Visible = True
             CancelButton.Visible = True
             NextButton.Visible = True
-            PriceLabel.Visible = True
+            RemainingTimeLabel.Visible = True
             If AuctionUtil.IsResultSaved Then
-                TimeLabel.Text = "入札待機中"
+                StateLabel.Text = "入札待機中"
             Else
-                TimeLabel.Text = ""
+                StateLabel.Text = ""
             End If
 
         ElseIf MainSplitter.Panel1Collapsed = False And LeftSplitter.Panel1Collapsed = False Then
@@ -68,11 +68,11 @@ Partial Public Class AuctionForm
             ConfirmButton.Visible = True
             CancelButton.Visible = True
             NextButton.Visible = True
-            PriceLabel.Visible = True
+            RemainingTimeLabel.Visible = True
             If AuctionUtil.IsResultSaved Then
-                TimeLabel.Text = "入札待機中"
+                StateLabel.Text = "入札待機中"
             Else
-                TimeLabel.Text = ""
+                StateLabel.Text = ""
             End If
 
         ElseIf MainSplitter.Panel1Collapsed = False And RightSplitter.Panel1Collapsed = False And LeftSplitter.Panel1Collapsed = True Then
@@ -82,8 +82,8 @@ Partial Public Class AuctionForm
             ConfirmButton.Visible = False
             CancelButton.Visible = False
             NextButton.Visible = False
-            PriceLabel.Visible = False
-            TimeLabel.Text = ""
+            RemainingTimeLabel.Visible = False
+            StateLabel.Text = ""
         ElseIf MainSplitter.Panel1Collapsed = True And RightSplitter.Panel1Collapsed = False And LeftSplitter.Panel1Collapsed = True Then
             MainSplitter.Panel1Collapsed = True
             LeftSplitter.Panel1Collapsed = False
@@ -91,8 +91,8 @@ Partial Public Class AuctionForm
             ConfirmButton.Visible = False
             CancelButton.Visible = False
             NextButton.Visible = False
-            PriceLabel.Visible = False
-            TimeLabel.Text = ""
+            RemainingTimeLabel.Visible = False
+            StateLabel.Text = ""
 
             ' Only this branch resets the selection to LayoutThreeRadio.
             LayoutThreeRadio.Checked = True
@@ -103,8 +103,8 @@ Partial Public Class AuctionForm
             ConfirmButton.Visible = False
             CancelButton.Visible = False
             NextButton.Visible = False
-            PriceLabel.Visible = False
-            TimeLabel.Text = ""
+            RemainingTimeLabel.Visible = False
+            StateLabel.Text = ""
         End If
 
     End Sub
@@ -361,7 +361,7 @@ Partial Public Class AuctionForm
         Dim AL As String
         Dim AK As Integer = 1
         '入札モーション
-        Browser.Navigate(UserTextBox.Text)
+        Browser.Navigate(CurrentUrlTextBox.Text)
         '最下部に入札ボタンが貼ってあると、読み込み完了しても入札ボタンが入力されていない時があるため
         Do While Browser.ReadyState <> WebBrowserReadyState.Complete
             Application.DoEvents()

@@ -61,7 +61,7 @@ Partial Public Class AuctionForm
                 If AuctionUtil.SelectedIndex = 0 Or AuctionUtil.SelectedIndex = -1 Then
                     AuctionUtil.Note = "終了"
                     CountDownTextBox.Text = AuctionUtil.Note
-                    CommentTextBox.Text = ""
+                    RemainingSecondsTextBox.Text = ""
                     AuctionUtil.SelectedIndex = -1
 
                     If AuctionUtil.IsResultSaved And (AuctionUtil.SelectedIndex = 0 Or AuctionUtil.SelectedIndex = -1) Then
@@ -72,7 +72,7 @@ Partial Public Class AuctionForm
                         If AuctionUtil.SearchQuery <> "" Then
                             MainBrowser.Navigate(AuctionUtil.SearchQuery)
                         Else
-                            MainBrowser.Navigate(UserTextBox.Text)
+                            MainBrowser.Navigate(CurrentUrlTextBox.Text)
                         End If
 
                         '*******************************************************************************************
@@ -158,7 +158,7 @@ Partial Public Class AuctionForm
                             timeinfo = MainBrowser.Document.All(0).InnerText.ToString
 
                             Me.Text = "dallanor  /  商品 : " & MainBrowser.Document.All(1).OuterText.ToString.Replace("- Yahoo!オークション", "")
-                            StatusLabel.Text = " 終了日時：" & timeinfo.Substring(timeinfo.IndexOf("終了日時") + 5, 16).Trim
+                            EndTimeLabel.Text = " 終了日時：" & timeinfo.Substring(timeinfo.IndexOf("終了日時") + 5, 16).Trim
 
                             If timeinfo.IndexOf("残り時間： 終了") <> -1 Then
                                 GetTimeButton.Enabled = False
@@ -351,12 +351,12 @@ Partial Public Class AuctionForm
                 If AuctionUtil.UserId > 0 Then
                     AuctionUtil.Note = AuctionUtil.UserId & "日+ " & AuctionUtil.Note
                     CountDownTextBox.Text = AuctionUtil.Note
-                    CommentTextBox.Text = AuctionUtil.SelectedIndex & "秒"
-                    PriceLabel.Text = "残り：" & AuctionUtil.Note
+                    RemainingSecondsTextBox.Text = AuctionUtil.SelectedIndex & "秒"
+                    RemainingTimeLabel.Text = "残り：" & AuctionUtil.Note
                 Else
                     CountDownTextBox.Text = AuctionUtil.Note
-                    CommentTextBox.Text = AuctionUtil.SelectedIndex & "秒"
-                    PriceLabel.Text = "残り：" & AuctionUtil.Note
+                    RemainingSecondsTextBox.Text = AuctionUtil.SelectedIndex & "秒"
+                    RemainingTimeLabel.Text = "残り：" & AuctionUtil.Note
                 End If
             End If
 
@@ -367,9 +367,9 @@ Partial Public Class AuctionForm
                 SaveButton.Enabled = False
 
                 CountDownTextBox.Text = ""
-                CommentTextBox.Text = ""
-                StatusLabel.Text = ""
-                PriceLabel.Text = ""
+                RemainingSecondsTextBox.Text = ""
+                EndTimeLabel.Text = ""
+                RemainingTimeLabel.Text = ""
 
                 Me.Text = "dallanor"
 
@@ -380,7 +380,7 @@ Partial Public Class AuctionForm
                     AuctionUtil.IsResultSaved = False
                     AmountTextBox.Text = ""
                     AuctionUtil.HasSavedLogin = False
-                    TimeLabel.Text = ""
+                    StateLabel.Text = ""
                 End If
 
                 AuctionUtil.IsRestartPending = False
@@ -412,14 +412,14 @@ Partial Public Class AuctionForm
 
             If AuctionUtil.SelectedIndex < 600 Then
                 CountDownTextBox.ForeColor = Color.Red
-                PriceLabel.ForeColor = Color.Red
+                RemainingTimeLabel.ForeColor = Color.Red
             Else
                 CountDownTextBox.ForeColor = Color.Blue
-                PriceLabel.ForeColor = Color.Blue
+                RemainingTimeLabel.ForeColor = Color.Blue
             End If
 
             Try
-                TimeLabel2.Text = System.DateTime.Today.ToString("MM月dd日(ddd)") & vbNewLine & DateTime.Now.ToString("HH:mm:ss")
+                ClockLabel.Text = System.DateTime.Today.ToString("MM月dd日(ddd)") & vbNewLine & DateTime.Now.ToString("HH:mm:ss")
             Catch ex As Exception
 
             End Try
@@ -786,7 +786,7 @@ Partial Public Class AuctionForm
 
             If html.ToString <> "about:blank" Then
                 AuctionUtil.LoginUserName = html.ToString
-                UserTextBox.Text = AuctionUtil.LoginUserName
+                CurrentUrlTextBox.Text = AuctionUtil.LoginUserName
             End If
 
             AuctionUtil.IsUpdatingCurrentUrl = False
@@ -821,8 +821,8 @@ Partial Public Class AuctionForm
 
     Private Sub OnOpenInBrowserClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenBrowserButton.Click
         Dim target As Uri = Nothing
-        If Uri.TryCreate(UserTextBox.Text, UriKind.Absolute, target) AndAlso (target.Scheme = Uri.UriSchemeHttp OrElse target.Scheme = Uri.UriSchemeHttps) Then
-            Process.Start(UserTextBox.Text)
+        If Uri.TryCreate(CurrentUrlTextBox.Text, UriKind.Absolute, target) AndAlso (target.Scheme = Uri.UriSchemeHttp OrElse target.Scheme = Uri.UriSchemeHttps) Then
+            Process.Start(CurrentUrlTextBox.Text)
         End If
     End Sub
 
