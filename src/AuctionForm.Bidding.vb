@@ -87,7 +87,7 @@ Partial Public Class AuctionForm
                 Exit Sub
             End If
             ''確認ダイアログボックス表示
-            If AuctionUtil.ItemTag <> "" And AuctionUtil.IsAutoLogin = False And AuctionUtil.IsRegistered = False Then
+            If AuctionUtil.ItemTag <> "" And AuctionUtil.IsAutoLogin = False And AuctionUtil.SkipStartupPassword = False Then
                 ' The dialog's result is not read; only IsAutoLogin, checked after it closes, lets
                 ' setup continue.
                 Dl.ShowDialog()
@@ -238,7 +238,7 @@ Partial Public Class AuctionForm
 
                     ' The log is saved only outside debug mode; the log file list is refreshed
                     ' either way.
-                    If AuctionUtil.IsDebugMode = False Then
+                    If AuctionUtil.NoAuctionLog = False Then
                         SaveAuctionLog()
                     End If
 
@@ -799,27 +799,27 @@ Partial Public Class AuctionForm
     ''' empty.
     ''' </summary>
     Private Sub SendNotification()
-        Dim SendAddress01 As String = AuctionUtil.ItemDescription '送信元メールアドレス
+        Dim SendAddress01 As String = AuctionUtil.MailTitle '送信元メールアドレス
         Dim TextBox01 As String = Me.ResultTextBox.Text '本文
 
         Dim SendAddress02 As String = ""
         Dim ToAddress01 As String = ""
         Dim ToAddress02 As String = ""
         Dim ToAddress03 As String = ""
-        Dim PassWord As String = AuctionUtil.ItemStatus
+        Dim PassWord As String = AuctionUtil.SmtpServer
 
         If Me.MailTwoRadio.Checked = True Then
-            SendAddress02 = AuctionUtil.ItemCondition
-            ToAddress01 = AuctionUtil.ItemShipping
-            ToAddress02 = AuctionUtil.ItemLocation
-            ToAddress03 = AuctionUtil.ItemImageUrl
+            SendAddress02 = AuctionUtil.SenderName2
+            ToAddress01 = AuctionUtil.SenderAddress2
+            ToAddress02 = AuctionUtil.RecipientName2
+            ToAddress03 = AuctionUtil.RecipientAddress2
         End If
 
         If Me.MailOneRadio.Checked = True Then
-            SendAddress02 = AuctionUtil.ItemEndTime
-            ToAddress01 = AuctionUtil.ItemBidCount
-            ToAddress02 = AuctionUtil.ItemStartPrice
-            ToAddress03 = AuctionUtil.ItemBuyNowPrice
+            SendAddress02 = AuctionUtil.SenderName1
+            ToAddress01 = AuctionUtil.SenderAddress1
+            ToAddress02 = AuctionUtil.RecipientName1
+            ToAddress03 = AuctionUtil.RecipientAddress1
         End If
 
         If Me.OffRadioButton.Checked = True Then
@@ -827,14 +827,14 @@ Partial Public Class AuctionForm
         End If
 
         If Me.MailOneRadio.Checked = True Then
-            If AuctionUtil.ItemBuyNowPrice = "" Then
+            If AuctionUtil.RecipientAddress1 = "" Then
                 Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & vbCrLf & GetTimestamp() & "メール送信失敗、アドレス設定確認"
                 Exit Sub
             End If
         End If
 
         If Me.MailTwoRadio.Checked = True Then
-            If AuctionUtil.ItemImageUrl = "" Then
+            If AuctionUtil.RecipientAddress2 = "" Then
                 Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & vbCrLf & GetTimestamp() & "メール送信失敗、アドレス設定確認"
                 Exit Sub
             End If
@@ -856,11 +856,11 @@ Partial Public Class AuctionForm
         End If
 
         ' "0" and "1" both send through SendMailViaSmtp, "2" through SendMailViaTkmp.
-        If AuctionUtil.BidAmountText = "1" Then
+        If AuctionUtil.SmtpPortOption = "1" Then
             Me.SendMailViaSmtp(SendAddress01, TextBox01, SendAddress02, ToAddress01, ToAddress02, ToAddress03, PassWord)
-        ElseIf AuctionUtil.BidAmountText = "2" Then
+        ElseIf AuctionUtil.SmtpPortOption = "2" Then
             Me.SendMailViaTkmp(SendAddress01, TextBox01, SendAddress02, ToAddress01, ToAddress02, ToAddress03, PassWord)
-        ElseIf AuctionUtil.BidAmountText = "0" Then
+        ElseIf AuctionUtil.SmtpPortOption = "0" Then
             Me.SendMailViaSmtp(SendAddress01, TextBox01, SendAddress02, ToAddress01, ToAddress02, ToAddress03, PassWord)
         End If
 

@@ -99,7 +99,7 @@ Partial Public Class AuctionForm
             UrlTextBox.Text = AuctionUtil.ItemUrls(5)
             AuctionIdTextBox.Text = AuctionUtil.ItemUrls(6)
 
-            If AuctionUtil.IsCancelled = True Then
+            If AuctionUtil.ShowLastPageAtStart = True Then
                 If AuctionUtil.ItemUrls(7) <> "" Then
                     MainBrowser.Navigate(AuctionUtil.ItemUrls(7))
                 End If
@@ -121,7 +121,7 @@ Partial Public Class AuctionForm
             End If
 
 
-            If AuctionUtil.IsCancelled = True Then
+            If AuctionUtil.ShowLastPageAtStart = True Then
                 If AuctionUtil.ItemUrls(7) <> "" Then
                     If AuctionUtil.ItemUrls(7).IndexOf("auctions.yahoo.co.jp/jp/auction/") = -1 Then
                         NowActive = True
@@ -189,8 +189,8 @@ Partial Public Class AuctionForm
         End Try
 
         Try
-            If Val(AuctionUtil.DefaultBidText) <> 0 Then
-                If AuctionUtil.DefaultFontSize > Val(AuctionUtil.DefaultBidText) Then
+            If Val(AuctionUtil.SavedVersionIndex) <> 0 Then
+                If AuctionUtil.VersionIndex > Val(AuctionUtil.SavedVersionIndex) Then
                     Dim newChild As SettingsForm = New SettingsForm
                     newChild.Opacity = 0
                     newChild.Show()
@@ -529,7 +529,7 @@ Partial Public Class AuctionForm
                 Exit Sub
             End If
 
-            If AuctionUtil.IsDebugMode = False Then
+            If AuctionUtil.NoAuctionLog = False Then
                 SaveAuctionLog()
             End If
 
@@ -574,12 +574,12 @@ Partial Public Class AuctionForm
             Dim inil As Integer = CurrentUrlTextBox.Text.IndexOf("#message")
 
 
-            If AuctionUtil.IsLoggedIn = True Then
+            If AuctionUtil.AskPasswordForPersonalData = True Then
                 If AuctionUtil.IsTrialMode = False Then
 
                     pg = InputBox("パスワードを入力して下さい", "認証フォーム", "", 200, 100)
 
-                    If pg = AuctionUtil.ItemOwner Then
+                    If pg = AuctionUtil.ProtectionPassword Then
                         AuctionUtil.IsTrialMode = True
 
                         If AuctionUtil.IsConfirmed = False Then
@@ -655,7 +655,7 @@ Partial Public Class AuctionForm
 
 
             If AuctionUtil.IsResultSaved = True Then
-                AuctionUtil.IsPaused = True
+                AuctionUtil.ExitAfterAuction = True
                 Me.WindowState = FormWindowState.Minimized
                 Me.Visible = False
             Else

@@ -22,20 +22,20 @@ Partial Public Class AuctionForm
         送受信ＳＶ = ""
         受信箱 = ""
 
-        エンターパス = AuctionUtil.ItemStatus
+        エンターパス = AuctionUtil.SmtpServer
         ' If both radios were checked, the MailOneRadio values would win because that block runs
         ' second.
         If MailTwoRadio.Checked = True Then
-            アカウント名 = AuctionUtil.ItemCondition
-            メールアドレス = AuctionUtil.ItemShipping
-            送受信ＳＶ = AuctionUtil.ItemLocation
-            受信箱 = AuctionUtil.ItemImageUrl
+            アカウント名 = AuctionUtil.SenderName2
+            メールアドレス = AuctionUtil.SenderAddress2
+            送受信ＳＶ = AuctionUtil.RecipientName2
+            受信箱 = AuctionUtil.RecipientAddress2
         End If
         If MailOneRadio.Checked = True Then
-            アカウント名 = AuctionUtil.ItemEndTime
-            メールアドレス = AuctionUtil.ItemBidCount
-            送受信ＳＶ = AuctionUtil.ItemStartPrice
-            受信箱 = AuctionUtil.ItemBuyNowPrice
+            アカウント名 = AuctionUtil.SenderName1
+            メールアドレス = AuctionUtil.SenderAddress1
+            送受信ＳＶ = AuctionUtil.RecipientName1
+            受信箱 = AuctionUtil.RecipientAddress1
         End If
 
         ' These guards run after the values are picked, so they can be moved above them without
@@ -43,18 +43,18 @@ Partial Public Class AuctionForm
         If OffRadioButton.Checked = True Then Exit Sub
         ' Both recipient addresses ([8] and [13] in the settings file) must be set, whichever
         ' option is chosen.
-        If AuctionUtil.ItemBuyNowPrice = "" Or AuctionUtil.ItemImageUrl = "" Then Exit Sub
+        If AuctionUtil.RecipientAddress1 = "" Or AuctionUtil.RecipientAddress2 = "" Then Exit Sub
         If AuctionUtil.IsResultShown = False Then Exit Sub
 
         ' "0" and "1" both use System.Net.Mail, and "2" uses TKMP. Any other value sends nothing,
         ' but the log line below is still written.
-        If AuctionUtil.BidAmountText = "1" Then
+        If AuctionUtil.SmtpPortOption = "1" Then
             ' Arguments bind by position, so 送受信ＳＶ, 受信箱 and エンターパス land in 宛先名, 宛先アドレス and 送受信ＳＶ.
-            ' The host actually used is ItemStatus ([14]).
+            ' The host actually used is SmtpServer ([14]).
             Call SendMailViaSmtp(件名, 本文, アカウント名, メールアドレス, 送受信ＳＶ, 受信箱, エンターパス)
-        ElseIf AuctionUtil.BidAmountText = "2" Then
+        ElseIf AuctionUtil.SmtpPortOption = "2" Then
             Call SendMailViaTkmp(件名, 本文, アカウント名, メールアドレス, 送受信ＳＶ, 受信箱, エンターパス)
-        ElseIf AuctionUtil.BidAmountText = "0" Then
+        ElseIf AuctionUtil.SmtpPortOption = "0" Then
             Call SendMailViaSmtp(件名, 本文, アカウント名, メールアドレス, 送受信ＳＶ, 受信箱, エンターパス)
         End If
 
@@ -78,29 +78,29 @@ Partial Public Class AuctionForm
         送受信ＳＶ = ""
         受信箱 = ""
 
-        エンターパス = AuctionUtil.ItemStatus
+        エンターパス = AuctionUtil.SmtpServer
         If MailTwoRadio.Checked = True Then
-            アカウント名 = AuctionUtil.ItemCondition
-            メールアドレス = AuctionUtil.ItemShipping
-            送受信ＳＶ = AuctionUtil.ItemLocation
-            受信箱 = AuctionUtil.ItemImageUrl
+            アカウント名 = AuctionUtil.SenderName2
+            メールアドレス = AuctionUtil.SenderAddress2
+            送受信ＳＶ = AuctionUtil.RecipientName2
+            受信箱 = AuctionUtil.RecipientAddress2
         End If
         If MailOneRadio.Checked = True Then
-            アカウント名 = AuctionUtil.ItemEndTime
-            メールアドレス = AuctionUtil.ItemBidCount
-            送受信ＳＶ = AuctionUtil.ItemStartPrice
-            受信箱 = AuctionUtil.ItemBuyNowPrice
+            アカウント名 = AuctionUtil.SenderName1
+            メールアドレス = AuctionUtil.SenderAddress1
+            送受信ＳＶ = AuctionUtil.RecipientName1
+            受信箱 = AuctionUtil.RecipientAddress1
         End If
 
         If OffRadioButton.Checked = True Then Exit Sub
-        If AuctionUtil.ItemBuyNowPrice = "" Or AuctionUtil.ItemImageUrl = "" Then Exit Sub
+        If AuctionUtil.RecipientAddress1 = "" Or AuctionUtil.RecipientAddress2 = "" Then Exit Sub
         If AuctionUtil.IsResultShown = False Then Exit Sub
 
-        If AuctionUtil.BidAmountText = "1" Then
+        If AuctionUtil.SmtpPortOption = "1" Then
             Call SendMailViaSmtp(件名, 本文, アカウント名, メールアドレス, 送受信ＳＶ, 受信箱, エンターパス)
-        ElseIf AuctionUtil.BidAmountText = "2" Then
+        ElseIf AuctionUtil.SmtpPortOption = "2" Then
             Call SendMailViaTkmp(件名, 本文, アカウント名, メールアドレス, 送受信ＳＶ, 受信箱, エンターパス)
-        ElseIf AuctionUtil.BidAmountText = "0" Then
+        ElseIf AuctionUtil.SmtpPortOption = "0" Then
             Call SendMailViaSmtp(件名, 本文, アカウント名, メールアドレス, 送受信ＳＶ, 受信箱, エンターパス)
         End If
 
@@ -125,29 +125,29 @@ Partial Public Class AuctionForm
         送受信ＳＶ = ""
         受信箱 = ""
 
-        エンターパス = AuctionUtil.ItemStatus
+        エンターパス = AuctionUtil.SmtpServer
         If MailTwoRadio.Checked = True Then
-            アカウント名 = AuctionUtil.ItemCondition
-            メールアドレス = AuctionUtil.ItemShipping
-            送受信ＳＶ = AuctionUtil.ItemLocation
-            受信箱 = AuctionUtil.ItemImageUrl
+            アカウント名 = AuctionUtil.SenderName2
+            メールアドレス = AuctionUtil.SenderAddress2
+            送受信ＳＶ = AuctionUtil.RecipientName2
+            受信箱 = AuctionUtil.RecipientAddress2
         End If
         If MailOneRadio.Checked = True Then
-            アカウント名 = AuctionUtil.ItemEndTime
-            メールアドレス = AuctionUtil.ItemBidCount
-            送受信ＳＶ = AuctionUtil.ItemStartPrice
-            受信箱 = AuctionUtil.ItemBuyNowPrice
+            アカウント名 = AuctionUtil.SenderName1
+            メールアドレス = AuctionUtil.SenderAddress1
+            送受信ＳＶ = AuctionUtil.RecipientName1
+            受信箱 = AuctionUtil.RecipientAddress1
         End If
 
         If OffRadioButton.Checked = True Then Exit Sub
-        If AuctionUtil.ItemBuyNowPrice = "" Or AuctionUtil.ItemImageUrl = "" Then Exit Sub
+        If AuctionUtil.RecipientAddress1 = "" Or AuctionUtil.RecipientAddress2 = "" Then Exit Sub
         If AuctionUtil.IsResultShown = False Then Exit Sub
 
-        If AuctionUtil.BidAmountText = "1" Then
+        If AuctionUtil.SmtpPortOption = "1" Then
             Call SendMailViaSmtp(件名, 本文, アカウント名, メールアドレス, 送受信ＳＶ, 受信箱, エンターパス)
-        ElseIf AuctionUtil.BidAmountText = "2" Then
+        ElseIf AuctionUtil.SmtpPortOption = "2" Then
             Call SendMailViaTkmp(件名, 本文, アカウント名, メールアドレス, 送受信ＳＶ, 受信箱, エンターパス)
-        ElseIf AuctionUtil.BidAmountText = "0" Then
+        ElseIf AuctionUtil.SmtpPortOption = "0" Then
             Call SendMailViaSmtp(件名, 本文, アカウント名, メールアドレス, 送受信ＳＶ, 受信箱, エンターパス)
         End If
 
@@ -441,7 +441,7 @@ Partial Public Class AuctionForm
             writer.MainPart = New TKMP.Writer.TextPart(本文)
 
             ' The login uses the name and code read from settings [21] and [22].
-            auth_moji = New TKMP.Net.AuthLogin(AuctionUtil.RegisteredName, AuctionUtil.ActivationCode)
+            auth_moji = New TKMP.Net.AuthLogin(AuctionUtil.MailAccountName, AuctionUtil.MailAccountPassword)
             Dim client As TKMP.Net.SmtpClient = New TKMP.Net.SmtpClient(送受信ＳＶ, port_moji, auth_moji)
 
             ' A failed connection is logged and returns without sending.
@@ -557,86 +557,86 @@ Partial Public Class AuctionForm
                         Case "[1]"
                             ' Most values pass through TransformValue with mode 1. The flag-like
                             ' entries ([17], [23]–[29], [32]–[35]) are read as plain text.
-                            AuctionUtil.SearchKeyword = Info_moji.TransformValue(reader.ReadLine, 1)
-                            If Trim(AuctionUtil.SearchKeyword) <> "" Then
+                            AuctionUtil.YahooUserId = Info_moji.TransformValue(reader.ReadLine, 1)
+                            If Trim(AuctionUtil.YahooUserId) <> "" Then
                                 DummyIdTextBox.Text = "＊＊＊＊＊"
                             End If
-                            LoginIdTextBox.Text = AuctionUtil.SearchKeyword
+                            LoginIdTextBox.Text = AuctionUtil.YahooUserId
                         Case "[2]"
-                            AuctionUtil.ItemPrice = Info_moji.TransformValue(reader.ReadLine, 1)
-                            If Trim(AuctionUtil.ItemPrice) <> "" Then
+                            AuctionUtil.YahooPassword = Info_moji.TransformValue(reader.ReadLine, 1)
+                            If Trim(AuctionUtil.YahooPassword) <> "" Then
                                 DummyPassTextBox.Text = "＊＊＊＊＊"
                             End If
-                            PasswordTextBox.Text = AuctionUtil.ItemPrice
+                            PasswordTextBox.Text = AuctionUtil.YahooPassword
                         Case "[3]"
-                            AuctionUtil.ItemDescription = Info_moji.TransformValue(reader.ReadLine, 1)
+                            AuctionUtil.MailTitle = Info_moji.TransformValue(reader.ReadLine, 1)
                         Case "[4]"
-                            AuctionUtil.ItemSeller = Info_moji.TransformValue(reader.ReadLine, 1)
+                            AuctionUtil.MailDestinationName1 = Info_moji.TransformValue(reader.ReadLine, 1)
                         Case "[5]"
-                            AuctionUtil.ItemEndTime = Info_moji.TransformValue(reader.ReadLine, 1)
+                            AuctionUtil.SenderName1 = Info_moji.TransformValue(reader.ReadLine, 1)
                         Case "[6]"
-                            AuctionUtil.ItemBidCount = Info_moji.TransformValue(reader.ReadLine, 1)
+                            AuctionUtil.SenderAddress1 = Info_moji.TransformValue(reader.ReadLine, 1)
                         Case "[7]"
-                            AuctionUtil.ItemStartPrice = Info_moji.TransformValue(reader.ReadLine, 1)
+                            AuctionUtil.RecipientName1 = Info_moji.TransformValue(reader.ReadLine, 1)
                         Case "[8]"
-                            AuctionUtil.ItemBuyNowPrice = Info_moji.TransformValue(reader.ReadLine, 1)
+                            AuctionUtil.RecipientAddress1 = Info_moji.TransformValue(reader.ReadLine, 1)
                         Case "[9]"
-                            AuctionUtil.ItemCategory = Info_moji.TransformValue(reader.ReadLine, 1)
+                            AuctionUtil.MailDestinationName2 = Info_moji.TransformValue(reader.ReadLine, 1)
                         Case "[10]"
-                            AuctionUtil.ItemCondition = Info_moji.TransformValue(reader.ReadLine, 1)
+                            AuctionUtil.SenderName2 = Info_moji.TransformValue(reader.ReadLine, 1)
                         Case "[11]"
-                            AuctionUtil.ItemShipping = Info_moji.TransformValue(reader.ReadLine, 1)
+                            AuctionUtil.SenderAddress2 = Info_moji.TransformValue(reader.ReadLine, 1)
                         Case "[12]"
-                            AuctionUtil.ItemLocation = Info_moji.TransformValue(reader.ReadLine, 1)
+                            AuctionUtil.RecipientName2 = Info_moji.TransformValue(reader.ReadLine, 1)
                         Case "[13]"
-                            AuctionUtil.ItemImageUrl = Info_moji.TransformValue(reader.ReadLine, 1)
+                            AuctionUtil.RecipientAddress2 = Info_moji.TransformValue(reader.ReadLine, 1)
                         Case "[14]"
-                            AuctionUtil.ItemStatus = Info_moji.TransformValue(reader.ReadLine, 1)
+                            AuctionUtil.SmtpServer = Info_moji.TransformValue(reader.ReadLine, 1)
                         Case "[15]"
-                            AuctionUtil.ItemNote = Info_moji.TransformValue(reader.ReadLine, 1)
+                            AuctionUtil.PortalSiteUrl = Info_moji.TransformValue(reader.ReadLine, 1)
                         Case "[16]"
                             AuctionUtil.ItemTag = Info_moji.TransformValue(reader.ReadLine, 1)
                         Case "[17]"
-                            AuctionUtil.IsRegistered = reader.ReadLine
+                            AuctionUtil.SkipStartupPassword = reader.ReadLine
                         Case "[18]"
-                            AuctionUtil.ItemIndex = Info_moji.TransformValue(reader.ReadLine, 1)
+                            AuctionUtil.SettingsLengthSum = Info_moji.TransformValue(reader.ReadLine, 1)
                             ' The [18] marker must be present, or the file is treated as broken.
                             flag_moji_54 = True
                         Case "[19]"
                             AuctionUtil.PageHtml = Info_moji.TransformValue(reader.ReadLine, 1)
                         Case "[20]"
-                            AuctionUtil.ProductKey = Info_moji.TransformValue(reader.ReadLine, 1)
+                            AuctionUtil.PopServer = Info_moji.TransformValue(reader.ReadLine, 1)
 
                         Case "[21]"
-                            AuctionUtil.RegisteredName = Info_moji.TransformValue(reader.ReadLine, 1)
+                            AuctionUtil.MailAccountName = Info_moji.TransformValue(reader.ReadLine, 1)
                         Case "[22]"
-                            AuctionUtil.ActivationCode = Info_moji.TransformValue(reader.ReadLine, 1)
+                            AuctionUtil.MailAccountPassword = Info_moji.TransformValue(reader.ReadLine, 1)
                         Case "[23]"
-                            AuctionUtil.IsUpgraded = reader.ReadLine
+                            AuctionUtil.PriceUpdateEnabled = reader.ReadLine
                         Case "[24]"
-                            AuctionUtil.IsBusy = reader.ReadLine
+                            AuctionUtil.SoftwareUpdateEnabled = reader.ReadLine
                         Case "[25]"
-                            AuctionUtil.IsCancelled = reader.ReadLine
+                            AuctionUtil.ShowLastPageAtStart = reader.ReadLine
                         Case "[26]"
-                            AuctionUtil.IsPaused = reader.ReadLine
+                            AuctionUtil.ExitAfterAuction = reader.ReadLine
                         Case "[27]"
                             AuctionUtil.IsCompleted = reader.ReadLine
                         Case "[28]"
-                            AuctionUtil.DefaultBidText = reader.ReadLine
+                            AuctionUtil.SavedVersionIndex = reader.ReadLine
                         Case "[29]"
-                            AuctionUtil.HasError = reader.ReadLine
+                            AuctionUtil.MinimizeToTray = reader.ReadLine
                         Case "[30]"
-                            AuctionUtil.ItemOwner = Info_moji.TransformValue(reader.ReadLine, 1)
+                            AuctionUtil.ProtectionPassword = Info_moji.TransformValue(reader.ReadLine, 1)
                         Case "[31]"
                             AuctionUtil.CryptPassword = Info_moji.TransformValue(reader.ReadLine, 1)
                         Case "[32]"
-                            AuctionUtil.IsLoggedIn = reader.ReadLine
+                            AuctionUtil.AskPasswordForPersonalData = reader.ReadLine
                         Case "[33]"
-                            AuctionUtil.IsAutoBidEnabled = reader.ReadLine
+                            AuctionUtil.LogoutAfterBid = reader.ReadLine
                         Case "[34]"
-                            AuctionUtil.IsDebugMode = reader.ReadLine
+                            AuctionUtil.NoAuctionLog = reader.ReadLine
                         Case "[35]"
-                            AuctionUtil.BidAmountText = reader.ReadLine
+                            AuctionUtil.SmtpPortOption = reader.ReadLine
 
                     End Select
                     If TextLine Is Nothing Then
@@ -648,8 +648,8 @@ Partial Public Class AuctionForm
                 reader.Close()
 
 
-                MailTwoRadio.Text = AuctionUtil.ItemCategory + "送信"
-                MailOneRadio.Text = AuctionUtil.ItemSeller + "送信"
+                MailTwoRadio.Text = AuctionUtil.MailDestinationName2 + "送信"
+                MailOneRadio.Text = AuctionUtil.MailDestinationName1 + "送信"
 
                 If flag_moji_54 = False Then
                     LoginIdTextBox.Text = "改竄はやめようね^^"
@@ -662,35 +662,35 @@ Partial Public Class AuctionForm
                 ' Tamper check: [18] must equal the total character count of the 20 transformed
                 ' text fields. For example, lengths 5 and 8 with all others empty need [18] = 13.
                 ' The flag entries are not counted.
-                Indexkazu = AuctionUtil.SearchKeyword.Length
-                Indexkazu = Indexkazu + AuctionUtil.ItemPrice.Length
-                Indexkazu = Indexkazu + AuctionUtil.ItemDescription.Length
-                Indexkazu = Indexkazu + AuctionUtil.ItemSeller.Length
-                Indexkazu = Indexkazu + AuctionUtil.ItemEndTime.Length
-                Indexkazu = Indexkazu + AuctionUtil.ItemBidCount.Length
-                Indexkazu = Indexkazu + AuctionUtil.ItemStartPrice.Length
-                Indexkazu = Indexkazu + AuctionUtil.ItemBuyNowPrice.Length
-                Indexkazu = Indexkazu + AuctionUtil.ItemCategory.Length
-                Indexkazu = Indexkazu + AuctionUtil.ItemCondition.Length
-                Indexkazu = Indexkazu + AuctionUtil.ItemShipping.Length
-                Indexkazu = Indexkazu + AuctionUtil.ItemLocation.Length
-                Indexkazu = Indexkazu + AuctionUtil.ItemImageUrl.Length
-                Indexkazu = Indexkazu + AuctionUtil.ItemStatus.Length
-                Indexkazu = Indexkazu + AuctionUtil.ItemNote.Length
+                Indexkazu = AuctionUtil.YahooUserId.Length
+                Indexkazu = Indexkazu + AuctionUtil.YahooPassword.Length
+                Indexkazu = Indexkazu + AuctionUtil.MailTitle.Length
+                Indexkazu = Indexkazu + AuctionUtil.MailDestinationName1.Length
+                Indexkazu = Indexkazu + AuctionUtil.SenderName1.Length
+                Indexkazu = Indexkazu + AuctionUtil.SenderAddress1.Length
+                Indexkazu = Indexkazu + AuctionUtil.RecipientName1.Length
+                Indexkazu = Indexkazu + AuctionUtil.RecipientAddress1.Length
+                Indexkazu = Indexkazu + AuctionUtil.MailDestinationName2.Length
+                Indexkazu = Indexkazu + AuctionUtil.SenderName2.Length
+                Indexkazu = Indexkazu + AuctionUtil.SenderAddress2.Length
+                Indexkazu = Indexkazu + AuctionUtil.RecipientName2.Length
+                Indexkazu = Indexkazu + AuctionUtil.RecipientAddress2.Length
+                Indexkazu = Indexkazu + AuctionUtil.SmtpServer.Length
+                Indexkazu = Indexkazu + AuctionUtil.PortalSiteUrl.Length
                 Indexkazu = Indexkazu + AuctionUtil.ItemTag.Length
                 Indexkazu = Indexkazu + AuctionUtil.PageHtml.Length
-                Indexkazu = Indexkazu + AuctionUtil.ProductKey.Length
-                Indexkazu = Indexkazu + AuctionUtil.RegisteredName.Length
-                Indexkazu = Indexkazu + AuctionUtil.ActivationCode.Length
+                Indexkazu = Indexkazu + AuctionUtil.PopServer.Length
+                Indexkazu = Indexkazu + AuctionUtil.MailAccountName.Length
+                Indexkazu = Indexkazu + AuctionUtil.MailAccountPassword.Length
 
-                ' Unlike the missing-[18] case, this path does not return. It resets ItemIndex to
+                ' Unlike the missing-[18] case, this path does not return. It resets SettingsLengthSum to
                 ' the computed sum and goes on to the upgrade check.
-                If AuctionUtil.ItemIndex <> Indexkazu Then
+                If AuctionUtil.SettingsLengthSum <> Indexkazu Then
                     LoginIdTextBox.Text = "改竄はやめようね^^"
                     PasswordTextBox.Text = "******"
                     ClearSessionValues()
                     MsgBox("設定ファイルが壊れています！再度初期設定を行ってください")
-                    AuctionUtil.ItemIndex = Indexkazu
+                    AuctionUtil.SettingsLengthSum = Indexkazu
                 End If
 
                 ' A value that does not match the seven-part concatenation is the normal path. A
@@ -714,7 +714,7 @@ Partial Public Class AuctionForm
                 ' Stores the running executable's file version in ConfirmText.
                 versionInfo = FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetExecutingAssembly().Location)
                 AuctionUtil.ConfirmText = versionInfo.FileVersion.ToString
-                If AuctionUtil.HasError = True Then
+                If AuctionUtil.MinimizeToTray = True Then
                     TrayIcon.Visible = True
                 End If
 

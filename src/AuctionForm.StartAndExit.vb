@@ -8,15 +8,15 @@ Partial Public Class AuctionForm
     Private Sub OnSettingsMenuClick(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles SettingsMenuItem.Click
         Dim dialog As Object = New BidDialog
         'セッションチェック
-        If AuctionUtil.ItemOwner <> "" And AuctionUtil.IsLoggedIn Then
+        If AuctionUtil.ProtectionPassword <> "" And AuctionUtil.AskPasswordForPersonalData Then
             ' The password is asked once. A match sets IsTrialMode, and later clicks open settings
-            ' directly. Cancel returns "", which never matches because ItemOwner is not empty
+            ' directly. Cancel returns "", which never matches because ProtectionPassword is not empty
             ' here.
             If Not AuctionUtil.IsTrialMode Then
                 Dim s As String = ""
                 s = InputBox("パスワードを入力して下さい", "認証フォーム", "", 200, 100)
 
-                If s = AuctionUtil.ItemOwner Then
+                If s = AuctionUtil.ProtectionPassword Then
                     AuctionUtil.IsTrialMode = True
                     Dim yy As Object = New SettingsForm
                     yy.ShowDialog()
@@ -56,7 +56,7 @@ Partial Public Class AuctionForm
             If MessageBox.Show("自動入札セット中です" & ControlChars.NewLine & "終了しますか？", "終了確認", MessageBoxButtons.YesNo) = DialogResult.No Then
                 Exit Sub
             End If
-            If AuctionUtil.IsDebugMode = False Then
+            If AuctionUtil.NoAuctionLog = False Then
                 SaveAuctionLog()
             End If
         End If
@@ -64,14 +64,14 @@ Partial Public Class AuctionForm
         SaveStartInfo()
 
         '常駐中の場合
-        If AuctionUtil.HasError Then
+        If AuctionUtil.MinimizeToTray Then
             ' The tray icon is hidden before exit so it does not stay in the tray after the
             ' process ends.
             TrayIcon.Visible = False
         End If
 
         'タイマーが動いている場合
-        If AuctionUtil.IsAutoBidEnabled = True Then
+        If AuctionUtil.LogoutAfterBid = True Then
             Call LogOutOfYahoo()
             Call SleepWithButtonsLocked(1500)
         End If
@@ -92,15 +92,15 @@ Partial Public Class AuctionForm
         SellerAuctionsBrowser.ScriptErrorsSuppressed = True ' スクリプトエラー発生の防止
         QuestionBrowser.ScriptErrorsSuppressed = True ' スクリプトエラー発生の防止
 
-        ' Settings must be loaded before ItemNote is read to choose the start page.
+        ' Settings must be loaded before PortalSiteUrl is read to choose the start page.
         LoadSettingsFile()
 
         'ホームページが設定されてないか？or ホームページ未設定中は、デフォルトページへ
-        If Trim(AuctionUtil.ItemNote) = "" Then
+        If Trim(AuctionUtil.PortalSiteUrl) = "" Then
             ' A value made only of spaces counts as unset.
             MainBrowser.Navigate("http://auctions.yahoo.co.jp/jp/")
         Else
-            MainBrowser.Navigate(AuctionUtil.ItemNote)
+            MainBrowser.Navigate(AuctionUtil.PortalSiteUrl)
         End If
 
         AmountTextBox.Focus() 'フォーカスセット
@@ -512,9 +512,9 @@ Partial Public Class AuctionForm
             設定情報(4) = Me.BidSecondsComboBox.Text
             設定情報(5) = Me.UrlTextBox.Text
             設定情報(6) = Me.AuctionIdTextBox.Text
-            ' The current URL is kept only while IsCancelled is set. Otherwise an empty field is
+            ' The current URL is kept only while ShowLastPageAtStart is set. Otherwise an empty field is
             ' written.
-            If AuctionUtil.IsCancelled = True Then
+            If AuctionUtil.ShowLastPageAtStart = True Then
                 設定情報(7) = Me.CurrentUrlTextBox.Text
             Else
                 設定情報(7) = ""
@@ -636,7 +636,7 @@ Partial Public Class AuctionForm
         見えない.Opacity = 0
         見えない.Show()
         見えない._txtPotalSite.Text = CurrentUrlTextBox.Text 'URLの移し替え
-        AuctionUtil.ItemNote = CurrentUrlTextBox.Text 'URLの移し替え
+        AuctionUtil.PortalSiteUrl = CurrentUrlTextBox.Text 'URLの移し替え
 
         見えない.SaveSettings()
 
@@ -646,9 +646,9 @@ Partial Public Class AuctionForm
     Private Sub OnNavigateClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyPageButton.Click
 
         '保存されているホームページが存在する
-        If AuctionUtil.ItemNote <> "" Then
+        If AuctionUtil.PortalSiteUrl <> "" Then
 
-            MainBrowser.Navigate(AuctionUtil.ItemNote)
+            MainBrowser.Navigate(AuctionUtil.PortalSiteUrl)
 
         Else
 
@@ -696,23 +696,23 @@ Partial Public Class AuctionForm
     'データクリア
     Private Sub ClearSessionValues()
 
-        AuctionUtil.SearchKeyword = ""
-        AuctionUtil.ItemPrice = ""
-        AuctionUtil.ItemDescription = ""
-        AuctionUtil.ItemSeller = ""
-        AuctionUtil.ItemEndTime = ""
-        AuctionUtil.ItemBidCount = ""
-        AuctionUtil.ItemStartPrice = ""
-        AuctionUtil.ItemBuyNowPrice = ""
-        AuctionUtil.ItemCategory = ""
-        AuctionUtil.ItemCondition = ""
-        AuctionUtil.ItemShipping = ""
-        AuctionUtil.ItemLocation = ""
-        AuctionUtil.ItemImageUrl = ""
-        AuctionUtil.ItemStatus = ""
-        ' Clearing ItemNote also drops the saved home page, so startup and the home button fall
+        AuctionUtil.YahooUserId = ""
+        AuctionUtil.YahooPassword = ""
+        AuctionUtil.MailTitle = ""
+        AuctionUtil.MailDestinationName1 = ""
+        AuctionUtil.SenderName1 = ""
+        AuctionUtil.SenderAddress1 = ""
+        AuctionUtil.RecipientName1 = ""
+        AuctionUtil.RecipientAddress1 = ""
+        AuctionUtil.MailDestinationName2 = ""
+        AuctionUtil.SenderName2 = ""
+        AuctionUtil.SenderAddress2 = ""
+        AuctionUtil.RecipientName2 = ""
+        AuctionUtil.RecipientAddress2 = ""
+        AuctionUtil.SmtpServer = ""
+        ' Clearing PortalSiteUrl also drops the saved home page, so startup and the home button fall
         ' back to the default page.
-        AuctionUtil.ItemNote = ""
+        AuctionUtil.PortalSiteUrl = ""
         AuctionUtil.ItemTag = ""
 
     End Sub
@@ -864,7 +864,7 @@ Partial Public Class AuctionForm
     End Sub
 
     Private Sub OnNotifyIconClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TrayIcon.DoubleClick
-        If AuctionUtil.HasError Then
+        If AuctionUtil.MinimizeToTray Then
             ' Double-click toggles the window. Restoring makes it visible before setting Normal,
             ' and hiding minimizes before making it invisible.
             If Me.WindowState = FormWindowState.Minimized Then
@@ -887,7 +887,7 @@ Partial Public Class AuctionForm
             If MessageBox.Show("自動入札セット中です" & ControlChars.NewLine & "終了しますか？", "終了確認", MessageBoxButtons.YesNo) = DialogResult.No Then
                 eventArgs.Cancel = True
                 Exit Sub
-            ElseIf AuctionUtil.IsDebugMode = False Then
+            ElseIf AuctionUtil.NoAuctionLog = False Then
                 SaveAuctionLog()
             End If
         End If
@@ -895,7 +895,7 @@ Partial Public Class AuctionForm
         SaveStartInfo()
 
         'タイマーが動いている場合
-        If AuctionUtil.IsAutoBidEnabled = True Then
+        If AuctionUtil.LogoutAfterBid = True Then
             Call LogOutOfYahoo()
             Call SleepWithButtonsLocked(1500)
         End If
@@ -904,15 +904,15 @@ Partial Public Class AuctionForm
 
     Private Sub OnTrayExitClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TrayExitMenuItem.Click
 
-        ' Tray exit works only while HasError is set. Its prompt depends on IsResultShown, not
+        ' Tray exit works only while MinimizeToTray is set. Its prompt depends on IsResultShown, not
         ' IsResultSaved.
-        If AuctionUtil.HasError Then
+        If AuctionUtil.MinimizeToTray Then
             If AuctionUtil.IsResultShown = True Then
                 '終了実行確認
                 If MessageBox.Show("自動入札セット中です" & ControlChars.NewLine & "終了しますか？", "終了確認", MessageBoxButtons.YesNo) = DialogResult.No Then
                     Exit Sub
                 End If
-                If AuctionUtil.IsDebugMode = False Then
+                If AuctionUtil.NoAuctionLog = False Then
                     SaveAuctionLog()
                 End If
 
@@ -936,7 +936,7 @@ Partial Public Class AuctionForm
     Private Sub OnResizeMinimize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.ClientSizeChanged
 
         ' While resident, minimizing hides the window so only the tray icon is left.
-        If AuctionUtil.HasError Then
+        If AuctionUtil.MinimizeToTray Then
             If Me.WindowState = FormWindowState.Minimized Then
                 Me.Visible = False
             End If

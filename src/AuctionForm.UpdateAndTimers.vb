@@ -11,7 +11,7 @@ Partial Public Class AuctionForm
             MsgBox("送信先を選択してください")
         Else
             If MailOneRadio.Checked Then
-                If AuctionUtil.ItemBuyNowPrice = "" Then
+                If AuctionUtil.RecipientAddress1 = "" Then
                     MsgBox("アドレスが未登録です")
                 Else
                     AuctionUtil.IsUpgradeNotified = False
@@ -19,7 +19,7 @@ Partial Public Class AuctionForm
                 End If
             End If
             If MailTwoRadio.Checked Then
-                If AuctionUtil.ItemImageUrl = "" Then
+                If AuctionUtil.RecipientAddress2 = "" Then
                     MsgBox("アドレスが未登録です")
                 Else
                     AuctionUtil.IsUpgradeNotified = False
@@ -589,9 +589,9 @@ Partial Public Class AuctionForm
             Update_Window_Settings = Web_Update.DownloadString(Update_URL_HTML)
             Web_Update.Dispose()
 
-            ' Reads 4 characters after "Ver_Idx:" and compares them with DefaultFontSize. Any
+            ' Reads 4 characters after "Ver_Idx:" and compares them with VersionIndex. Any
             ' network or parse failure is reported with a message.
-            If CInt(Update_Window_Settings.Substring(Update_Window_Settings.IndexOf("Ver_Idx:") + 8, 4).Trim()) > AuctionUtil.DefaultFontSize Then
+            If CInt(Update_Window_Settings.Substring(Update_Window_Settings.IndexOf("Ver_Idx:") + 8, 4).Trim()) > AuctionUtil.VersionIndex Then
                 AuctionUtil.IsCompleted = False
                 ShowUpdateDialog()
             Else
@@ -619,8 +619,8 @@ Partial Public Class AuctionForm
             Update_Window_Settings = Web_Update.DownloadString(Update_URL_HTML)
             Web_Update.Dispose()
 
-            ' Same comparison, additionally requiring IsBusy. Both operands are always evaluated.
-            If CInt(Update_Window_Settings.Substring(Update_Window_Settings.IndexOf("Ver_Idx:") + 8, 4).Trim()) > AuctionUtil.DefaultFontSize And AuctionUtil.IsBusy Then
+            ' Same comparison, additionally requiring SoftwareUpdateEnabled. Both operands are always evaluated.
+            If CInt(Update_Window_Settings.Substring(Update_Window_Settings.IndexOf("Ver_Idx:") + 8, 4).Trim()) > AuctionUtil.VersionIndex And AuctionUtil.SoftwareUpdateEnabled Then
                 Dim Update_Uri_Check As Object
                 Try
                     Dim Msg_Start As Integer = 0

@@ -20,13 +20,13 @@ Partial Public Class AuctionForm
                         '***************************************************************
                         'unitテキストの金額以上で範囲内の場合は最後の乱数秒数で入札する
                         If AuctionUtil.SelectedIndex >= Val(BidSecondsComboBox.Text) And AuctionUtil.SelectedIndex <= Val(BidSecondsComboBox.Text) + 300 Then
-                            If AuctionUtil.IsAutoBidEnabled = True Then
+                            If AuctionUtil.LogoutAfterBid = True Then
                                 AuctionUtil.CheckGuestLogin()
                             End If
                         End If
 
                         If AuctionUtil.SelectedIndex >= Val(BidSecondsComboBox.Text) And AuctionUtil.SelectedIndex <= Val(BidSecondsComboBox.Text) + 300 Then
-                            If AuctionUtil.IsAutoBidEnabled = False And AuctionUtil.IsUpdating = False Then
+                            If AuctionUtil.LogoutAfterBid = False And AuctionUtil.IsUpdating = False Then
                                 AuctionUtil.IsUpdating = True
                                 AuctionUtil.CheckGuestLogin()
                             End If
@@ -34,7 +34,7 @@ Partial Public Class AuctionForm
 
                         CheckAutoBid()
 
-                        If AuctionUtil.IsUpgraded And PhoneWatchCheckBox.Checked And AuctionUtil.IsResultShown = True And AuctionUtil.SelectedIndex > 30 Then
+                        If AuctionUtil.PriceUpdateEnabled And PhoneWatchCheckBox.Checked And AuctionUtil.IsResultShown = True And AuctionUtil.SelectedIndex > 30 Then
                             Auction_Finally_Time()
                         End If
                     End If
@@ -108,16 +108,16 @@ Partial Public Class AuctionForm
 
                         SaveStartInfo()
 
-                        If AuctionUtil.IsDebugMode = False Then SaveAuctionLog()
+                        If AuctionUtil.NoAuctionLog = False Then SaveAuctionLog()
 
                         LoadLogFileList()
 
                         'DoEvents
                         Application.DoEvents()
 
-                        If AuctionUtil.IsAutoBidEnabled = True Then LogOutOfYahoo()
+                        If AuctionUtil.LogoutAfterBid = True Then LogOutOfYahoo()
 
-                        If PcOffCheckBox.Checked = False AndAlso AuctionUtil.IsPaused Then
+                        If PcOffCheckBox.Checked = False AndAlso AuctionUtil.ExitAfterAuction Then
                             End
                         End If
 
@@ -644,7 +644,7 @@ Partial Public Class AuctionForm
             '*************************************************
             '入力されたパスワードとIDが一致すれば処理続行
             Dim AuctionLoginOld As Object = New BidDialog
-            If AuctionUtil.ItemTag <> "" And AuctionUtil.IsAutoLogin = False And AuctionUtil.IsRegistered = False Then
+            If AuctionUtil.ItemTag <> "" And AuctionUtil.IsAutoLogin = False And AuctionUtil.SkipStartupPassword = False Then
                 AuctionLoginOld.ShowDialog()
                 If AuctionUtil.IsAutoLogin = False Then Exit Sub
             End If

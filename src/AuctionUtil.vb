@@ -16,36 +16,36 @@ Module AuctionUtil
     Public SessionToken As String
 
 
-    Public SearchKeyword As String = ""
-    Public ItemPrice As String = ""
-    Public ItemDescription As String = ""
-    Public ItemSeller As String = ""
-    Public ItemEndTime As String = ""
-    Public ItemBidCount As String = ""
-    Public ItemStartPrice As String = ""
-    Public ItemBuyNowPrice As String = ""
-    Public ItemCategory As String = ""
-    Public ItemCondition As String = ""
-    Public ItemShipping As String = ""
-    Public ItemLocation As String = ""
-    Public ItemImageUrl As String = ""
-    Public ItemStatus As String = ""
-    Public ItemNote As String = ""
+    Public YahooUserId As String = ""
+    Public YahooPassword As String = ""
+    Public MailTitle As String = ""
+    Public MailDestinationName1 As String = ""
+    Public SenderName1 As String = ""
+    Public SenderAddress1 As String = ""
+    Public RecipientName1 As String = ""
+    Public RecipientAddress1 As String = ""
+    Public MailDestinationName2 As String = ""
+    Public SenderName2 As String = ""
+    Public SenderAddress2 As String = ""
+    Public RecipientName2 As String = ""
+    Public RecipientAddress2 As String = ""
+    Public SmtpServer As String = ""
+    Public PortalSiteUrl As String = ""
     Public ItemTag As String = ""
-    Public ItemOwner As String = ""
+    Public ProtectionPassword As String = ""
 
-    Public IsLoggedIn As Boolean = False
+    Public AskPasswordForPersonalData As Boolean = False
 
-    Public IsAutoBidEnabled As Boolean = False
+    Public LogoutAfterBid As Boolean = False
 
 
     Public ShowWarnings As Boolean = False
 
     Public IsAutoLogin As Boolean = False
     Public IsTrialMode As Boolean = False
-    Public IsRegistered As Boolean = False
+    Public SkipStartupPassword As Boolean = False
 
-    Public ItemIndex As Integer = 0
+    Public SettingsLengthSum As Integer = 0
     Public PageHtml As String = ""
     Public PageIndex As Integer = 0
     Public PageUrl As String = ""
@@ -58,20 +58,20 @@ Module AuctionUtil
     Public SavedLayoutIndex As Integer = 1
     Public LinkSeparator As String = "/l;"
 
-    Public ProductKey As String = ""
-    Public RegisteredName As String = ""
-    Public ActivationCode As String = ""
+    Public PopServer As String = ""
+    Public MailAccountName As String = ""
+    Public MailAccountPassword As String = ""
 
-    Public IsUpgraded As Boolean = False
-    Public IsBusy As Boolean = False
-    Public IsCancelled As Boolean = False
-    Public IsPaused As Boolean = False
+    Public PriceUpdateEnabled As Boolean = False
+    Public SoftwareUpdateEnabled As Boolean = False
+    Public ShowLastPageAtStart As Boolean = False
+    Public ExitAfterAuction As Boolean = False
     Public IsCompleted As Boolean = False
-    Public HasError As Boolean = False
+    Public MinimizeToTray As Boolean = False
 
     Public CryptPassword As String = ""
-    Public IsDebugMode As Boolean = False
-    Public BidAmountText As String = "0"
+    Public NoAuctionLog As Boolean = False
+    Public SmtpPortOption As String = "0"
 
     'パスワードが間違っている
     Public PasswordErrorMessage As String = "パスワードが間違っています"
@@ -192,10 +192,10 @@ Module AuctionUtil
 
     Public WindowWidth As Integer = 0
     Public WindowHeight As Integer = 0
-    Public DefaultFontSize As Integer = 55
+    Public VersionIndex As Integer = 55
     Public IsDefaultEnabled As Boolean = True
 
-    Public DefaultBidText As String = "0"
+    Public SavedVersionIndex As String = "0"
     Public DefaultNote As String = ""
 
     Public Function CryptText(ByVal text As String, ByVal mode As Integer)

@@ -80,9 +80,9 @@ Public Class SettingsForm
         objWr.Write("[25]" & vbCrLf) '　起動時最後に開いたページ表示
         objWr.Write(Me.ChkEndpage.Checked & vbCrLf)
         If Me.ChkEndpage.Checked = True Then
-            AuctionUtil.IsCancelled = True
+            AuctionUtil.ShowLastPageAtStart = True
         Else
-            AuctionUtil.IsCancelled = False
+            AuctionUtil.ShowLastPageAtStart = False
         End If
 
 
@@ -91,7 +91,7 @@ Public Class SettingsForm
         objWr.Write("[27]" & vbCrLf) '　「起動時、通知なしに自動更新を行う」
         objWr.Write(Me._chkAutoUpdate.Checked & vbCrLf)
         objWr.Write("[28]" & vbCrLf)
-        objWr.Write(AuctionUtil.DefaultFontSize & vbCrLf)
+        objWr.Write(AuctionUtil.VersionIndex & vbCrLf)
         objWr.Write("[29]" & vbCrLf) '　最小化時、タスクトレイへ格納を行う
         objWr.Write(Me.Chk_TaskIn.Checked & vbCrLf)
         objWr.Write("[30]" & vbCrLf) '保護パスワード
@@ -123,7 +123,7 @@ Public Class SettingsForm
             objWr.Write("2" & vbCrLf)
         End If
 
-        AuctionUtil.ItemIndex = liLen '文字列の補正文字
+        AuctionUtil.SettingsLengthSum = liLen '文字列の補正文字
         objWr.Close()
         Me.Close()
 
@@ -187,7 +187,7 @@ Public Class SettingsForm
                 MsgBox("設定ファイルが壊れています！再度初期設定を行ってください")
                 Exit Sub
             End If
-            If AuctionUtil.ItemIndex <> r Then
+            If AuctionUtil.SettingsLengthSum <> r Then
                 ClearFields()
                 MsgBox("設定ファイルが壊れています！再度初期設定を行ってください")
                 Exit Sub
@@ -282,7 +282,7 @@ Public Class SettingsForm
                             Me._chkAutoUpdate.Checked = False
                         End If
                     Case "[28]"
-                        AuctionUtil.DefaultBidText = objFS.ReadLine()
+                        AuctionUtil.SavedVersionIndex = objFS.ReadLine()
 
                     Case "[29]"
                         Dim sLine As String = objFS.ReadLine()
@@ -551,7 +551,7 @@ Public Class SettingsForm
         objWr.Write("[27]" & vbCrLf) '　「起動時、通知なしに自動更新を行う」
         objWr.Write(Me._chkAutoUpdate.Checked & vbCrLf)
         objWr.Write("[28]" & vbCrLf)
-        objWr.Write(AuctionUtil.DefaultFontSize & vbCrLf)
+        objWr.Write(AuctionUtil.VersionIndex & vbCrLf)
 
 
         objWr.Write("[29]" & vbCrLf) '　最小化時、タスクトレイへ格納を行う
@@ -586,7 +586,7 @@ Public Class SettingsForm
             objWr.Write("2" & vbCrLf)
         End If
 
-        AuctionUtil.ItemIndex = liLen '文字列の補正文字
+        AuctionUtil.SettingsLengthSum = liLen '文字列の補正文字
         objWr.Close()
         Me.Close()
     End Sub
@@ -802,19 +802,19 @@ Public Class SettingsForm
         Dim from_address As String = ""
         Dim to_name As String = ""
         Dim to_address As String = ""
-        Dim item_status As String = AuctionUtil.ItemStatus
+        Dim smtp_server As String = AuctionUtil.SmtpServer
         from_name = Me.txt送信者名1.Text
         from_address = Me.txt送信者アドレス1.Text
         to_name = Me.txt受信者名1.Text
         to_address = Me._txtMail_1.Text
 
         If sel = 1 Then
-            メール送信_smtp(crp, mail_Txt_res, from_name, from_address, to_name, to_address, item_status)
+            メール送信_smtp(crp, mail_Txt_res, from_name, from_address, to_name, to_address, smtp_server)
         ElseIf sel = 2 Then
-            メール送信_SSLAUTH(crp, mail_Txt_res, from_name, from_address, to_name, to_address, item_status)
+            メール送信_SSLAUTH(crp, mail_Txt_res, from_name, from_address, to_name, to_address, smtp_server)
         End If
     End Sub
-    Private Sub メール送信_smtp(ByVal title As String, ByVal mailbun As String, ByVal from_name As String, ByVal from_address As String, ByVal to_name As String, ByVal to_address As String, ByVal item_status As String)
+    Private Sub メール送信_smtp(ByVal title As String, ByVal mailbun As String, ByVal from_name As String, ByVal from_address As String, ByVal to_name As String, ByVal to_address As String, ByVal smtp_server As String)
         'SMTP 送信処理
         Try
             '日本語用エンコーダを取得する
@@ -857,7 +857,7 @@ Public Class SettingsForm
         End Try
     End Sub
 
-    Private Sub メール送信_SSLAUTH(ByVal title As String, ByVal mailbun As String, ByVal from_name As String, ByVal from_address As String, ByVal to_name As String, ByVal to_address As String, ByVal item_status As String)
+    Private Sub メール送信_SSLAUTH(ByVal title As String, ByVal mailbun As String, ByVal from_name As String, ByVal from_address As String, ByVal to_name As String, ByVal to_address As String, ByVal smtp_server As String)
         ' SSLAUTH　送信処理
         Try
             '日本語用エンコーダを取得する
