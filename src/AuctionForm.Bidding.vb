@@ -60,7 +60,7 @@ Partial Public Class AuctionForm
                     Price_four = Price_four.Substring(0, Price_four.IndexOf("円"))
 
                     ' Commas are stripped, so "12,000" is stored as 12000.
-                    AuctionUtil.WindowHeight = Price_four.Replace(",", "")
+                    AuctionUtil.CurrentPrice = Price_four.Replace(",", "")
 
 
                     false_Start_Auction = True
@@ -102,7 +102,7 @@ Partial Public Class AuctionForm
                 Exit Sub
             End If
             ''個数が複数なら１個で止めさせる
-            If AuctionUtil.LoginAttempts <> -1 And AuctionUtil.LoginAttempts > 1 Then
+            If AuctionUtil.ItemQuantity <> -1 And AuctionUtil.ItemQuantity > 1 Then
                 ' Only a warning; setup continues with a single-item bid.
                 MsgBox("自動入札は個数１個で固定の入札となります")
             End If
@@ -156,7 +156,7 @@ Partial Public Class AuctionForm
                     Application.DoEvents()
                 End Try
             Loop
-            If AuctionUtil.IsFocused = True Then
+            If AuctionUtil.HasBuyNowPrice = True Then
                 MsgBox("即決価格が設定されています" & vbCrLf & "ご注意下さい")
             End If
 
@@ -175,13 +175,13 @@ Partial Public Class AuctionForm
             ' Arming clears IsUpgradeNotified, so SendNotification can mail again after it stopped
             ' while disarmed.
             AuctionUtil.IsUpgradeNotified = False
-            AuctionUtil.MinBids = 0
+            AuctionUtil.CountdownTicks = 0
 
             Me.PollTimer.Enabled = True
 
             AuctionUtil.IsShareware = False
             AuctionUtil.IsAutoRefresh = True
-            AuctionUtil.ErrorCode = 0
+            AuctionUtil.StatusTicks = 0
 
             ' SavedLayoutIndex is saved and restored around checking LayoutOneRadio so that whatever
             ' runs when that radio changes cannot leave it altered.
@@ -372,8 +372,8 @@ Partial Public Class AuctionForm
                 End If
 
                 '入札価格に達していない場合、入札処理を行う
-                If AuctionUtil.IsHidden = True Then
-                    ' With IsHidden set, the full maximum is bid instead of the minimum that was
+                If AuctionUtil.HasNoAutoExtension = True Then
+                    ' With HasNoAutoExtension set, the full maximum is bid instead of the minimum that was
                     ' read.
                     Price = AmountTextBox.Text
                 End If
@@ -383,9 +383,9 @@ Partial Public Class AuctionForm
                 ' MainBrowser's page.
                 Dim aucelement As HtmlElementCollection = MainBrowser.Document.All.GetElementsByName("Bid")
                 aucelement(0).SetAttribute("Value", Price)
-                ' The bid form is the second form when IsProductValid is False and the third when
+                ' The bid form is the second form when IsStoreAuction is False and the third when
                 ' it is True.
-                If Not AuctionUtil.IsProductValid Then
+                If Not AuctionUtil.IsStoreAuction Then
                     MainBrowser.Document.Forms(1).InvokeMember("submit")
                 Else
                     MainBrowser.Document.Forms(2).InvokeMember("submit")

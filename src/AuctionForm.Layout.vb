@@ -292,12 +292,12 @@ Partial Public Class AuctionForm
         Try
             If AuctionUtil.IsVisible = True Then
 
-                If AuctionUtil.IsLocked = True Then
-                    If AuctionUtil.IsChecked = False Then
+                If AuctionUtil.IsOnAuctionPage = True Then
+                    If AuctionUtil.AreSellerLinksRead = False Then
                         AuctionUtil.RatingUrl = FindLinkByKind("HYOUKA")
                         AuctionUtil.SellerAuctionsUrl = FindLinkByKind("SONOTA_AUC")
                         AuctionUtil.QuestionUrl = FindLinkByKind("SHITUMON")
-                        AuctionUtil.IsChecked = True
+                        AuctionUtil.AreSellerLinksRead = True
                     End If
 
                     MainSplitter.Panel1Collapsed = False
@@ -368,13 +368,13 @@ Partial Public Class AuctionForm
                                   ByVal e As System.EventArgs) Handles LayoutThreeRadio.Click
         Try
             If AuctionUtil.IsVisible = True Then
-                If AuctionUtil.IsLocked = True Then
+                If AuctionUtil.IsOnAuctionPage = True Then
 
-                    If AuctionUtil.IsChecked = False Then
+                    If AuctionUtil.AreSellerLinksRead = False Then
                         AuctionUtil.RatingUrl = FindLinkByKind("HYOUKA")
                         AuctionUtil.SellerAuctionsUrl = FindLinkByKind("SONOTA_AUC")
                         AuctionUtil.QuestionUrl = FindLinkByKind("SHITUMON")
-                        AuctionUtil.IsChecked = True
+                        AuctionUtil.AreSellerLinksRead = True
                     End If
 
                     MainSplitter.Panel1Collapsed = True
@@ -624,9 +624,9 @@ Partial Public Class AuctionForm
 
         AuctionUtil.IsMinimized = True
 
-        If AuctionUtil.WindowWidth <> -1 Then
-            If AuctionUtil.Summary <> AuctionUtil.SearchQuery And AuctionUtil.SearchQuery <> "" Then
-                AuctionUtil.Summary = AuctionUtil.SearchQuery
+        If AuctionUtil.AuctionPathIndex <> -1 Then
+            If AuctionUtil.LastAuctionUrl <> AuctionUtil.SearchQuery And AuctionUtil.SearchQuery <> "" Then
+                AuctionUtil.LastAuctionUrl = AuctionUtil.SearchQuery
             End If
         End If
 

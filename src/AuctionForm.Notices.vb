@@ -211,7 +211,7 @@ Partial Public Class AuctionForm
                         ' An empty limit counts as 0, and a non-numeric one throws here and ends in
                         ' the outer Catch.
                         If 入札額さん >= If(AmountTextBox.Text <> "", CInt(AmountTextBox.Text), 0) Then
-                            AuctionUtil.WindowHeight = 入札額さん
+                            AuctionUtil.CurrentPrice = 入札額さん
 
                             If AmountTextBox.Text <> "" Then
                                 Shimei_start4 = CInt(AmountTextBox.Text)
@@ -224,7 +224,7 @@ Partial Public Class AuctionForm
 
                             Page = Page + "自動入札価格を上回る入札がありました。" + vbCrLf + vbCrLf
 
-                            Page = Page + "Auction_ID：" + AuctionUtil.Caption + vbCrLf
+                            Page = Page + "Auction_ID：" + AuctionUtil.AuctionId + vbCrLf
                             Page = Page + "価格更新　：*【】*" + vbCrLf + vbCrLf
 
                             Page = Page + "自動入札　：" + Shimei_start4.ToString("#,##0") + " 円" + vbCrLf
@@ -298,7 +298,7 @@ Partial Public Class AuctionForm
                 End Try
             Loop
 
-            AuctionUtil.WindowHeight = 入札額さん
+            AuctionUtil.CurrentPrice = 入札額さん
 
             ' An empty limit is reported as 0.
             If AmountTextBox.Text <> "" Then
@@ -309,7 +309,7 @@ Partial Public Class AuctionForm
 
             Page = Text.Replace("- Yahoo!オークション", "") + vbCrLf + vbCrLf
 
-            Page = Page + "Auction_ID：" + AuctionUtil.Caption + vbCrLf
+            Page = Page + "Auction_ID：" + AuctionUtil.AuctionId + vbCrLf
             Page = Page + "価格更新　：*【】*" + vbCrLf + vbCrLf
 
             Page = Page + "★開始メール★" + vbCrLf + vbCrLf

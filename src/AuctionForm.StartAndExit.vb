@@ -722,7 +722,7 @@ Partial Public Class AuctionForm
 
         ' Keep this in step with ResetSession. This handler also re-enables the login controls and
         ' sets IsMinimized to True. ResetSession does neither.
-        AuctionUtil.IsProductValid = False
+        AuctionUtil.IsStoreAuction = False
         AuctionUtil.IsMainBrowserLoaded = False
         AuctionUtil.IsWaitingForPageLoad = False
         AuctionUtil.IsWaitingForPageLoadSilently = False
@@ -731,24 +731,24 @@ Partial Public Class AuctionForm
         AuctionUtil.IsUpdatingCurrentUrl = False
         AuctionUtil.IsResultSaved = False
         AuctionUtil.IsNotifyEnabled = True
-        AuctionUtil.IsFocused = False
+        AuctionUtil.HasBuyNowPrice = False
         SetControlsEnabled(True)
         PcOffCheckBox.Checked = False
         DelayedBidCheckBox.Checked = False
         AuctionUtil.SearchPage = 0
         AuctionUtil.SearchCount = 0
         AuctionUtil.IsSilent = False
-        AuctionUtil.LoginAttempts = 0
+        AuctionUtil.ItemQuantity = 0
         AuctionUtil.ItemCount = 0
         AuctionUtil.IsMinimized = True
-        AuctionUtil.MinBids = 0
+        AuctionUtil.CountdownTicks = 0
         AuctionUtil.LeftOffset = 0
         AuctionUtil.UpgradeStep = 0
-        AuctionUtil.RefreshInterval = 0
+        AuctionUtil.LoginPromptState = 0
         AuctionUtil.Status = ""
         AuctionUtil.IsAutoRefresh = True
         AuctionUtil.ElapsedSeconds = 0
-        AuctionUtil.WindowHeight = 0
+        AuctionUtil.CurrentPrice = 0
         AuctionUtil.RowIndex = 0
         AuctionUtil.IsFreeVersion = False
         CountdownTimer.Enabled = True
@@ -768,34 +768,34 @@ Partial Public Class AuctionForm
 
         AuctionUtil.IsSearchDone = False
         AuctionUtil.LastError = ""
-        AuctionUtil.WindowWidth = 0
-        AuctionUtil.Note = ""
+        AuctionUtil.AuctionPathIndex = 0
+        AuctionUtil.TimeLeftText = ""
         OffRadioButton.Checked = True
-        AuctionUtil.ErrorCode = 0
+        AuctionUtil.StatusTicks = 0
         AuctionUtil.WarningCount = 0
         AuctionUtil.TimeoutSeconds = 0
         AuctionUtil.MaxRetries = 0
         AuctionUtil.ResultCount = 0
         AuctionUtil.IsPremium = False
-        AuctionUtil.IsRestartPending = False
+        AuctionUtil.IsPageInfoRead = False
         AuctionUtil.IsShareware = False
         AuctionUtil.SearchResult = ""
         AuctionUtil.IsExpired = False
         AuctionUtil.IsSearchEnabled = True
-        AuctionUtil.IsFirstRun = False
+        AuctionUtil.IsCountingDown = False
         AuctionUtil.IsEnabled = True
         AuctionIdTextBox.Text = ""
         CountDownTextBox.Text = ""
         UrlTextBox.Text = ""
         AuctionUtil.IsResultShown = False
-        AuctionUtil.IsHidden = False
+        AuctionUtil.HasNoAutoExtension = False
         AuctionUtil.IsMuted = False
 
     End Sub
 
     Private Sub ResetSession()
 
-        AuctionUtil.IsProductValid = False
+        AuctionUtil.IsStoreAuction = False
         AuctionUtil.IsMainBrowserLoaded = False
         AuctionUtil.IsWaitingForPageLoad = False
         AuctionUtil.IsWaitingForPageLoadSilently = False
@@ -804,22 +804,22 @@ Partial Public Class AuctionForm
         AuctionUtil.IsUpdatingCurrentUrl = False
         AuctionUtil.IsResultSaved = False
         AuctionUtil.IsNotifyEnabled = True
-        AuctionUtil.IsFocused = False
+        AuctionUtil.HasBuyNowPrice = False
         PcOffCheckBox.Checked = False
         DelayedBidCheckBox.Checked = False
         AuctionUtil.SearchPage = 0
         AuctionUtil.SearchCount = 0
         AuctionUtil.IsSilent = False
-        AuctionUtil.LoginAttempts = 0
+        AuctionUtil.ItemQuantity = 0
         AuctionUtil.ItemCount = 0
-        AuctionUtil.MinBids = 0
+        AuctionUtil.CountdownTicks = 0
         AuctionUtil.LeftOffset = 0
         AuctionUtil.UpgradeStep = 0
-        AuctionUtil.RefreshInterval = 0
+        AuctionUtil.LoginPromptState = 0
         AuctionUtil.Status = ""
         AuctionUtil.IsAutoRefresh = True
         AuctionUtil.ElapsedSeconds = 0
-        AuctionUtil.WindowHeight = 0
+        AuctionUtil.CurrentPrice = 0
         AuctionUtil.RowIndex = 0
         AuctionUtil.IsFreeVersion = False
         CountdownTimer.Enabled = True
@@ -838,27 +838,27 @@ Partial Public Class AuctionForm
 
         AuctionUtil.IsSearchDone = False
         AuctionUtil.LastError = ""
-        AuctionUtil.WindowWidth = 0
-        AuctionUtil.Note = ""
+        AuctionUtil.AuctionPathIndex = 0
+        AuctionUtil.TimeLeftText = ""
         OffRadioButton.Checked = True
-        AuctionUtil.ErrorCode = 0
+        AuctionUtil.StatusTicks = 0
         AuctionUtil.WarningCount = 0
         AuctionUtil.TimeoutSeconds = 0
         AuctionUtil.MaxRetries = 0
         AuctionUtil.ResultCount = 0
         AuctionUtil.IsPremium = False
-        AuctionUtil.IsRestartPending = False
+        AuctionUtil.IsPageInfoRead = False
         AuctionUtil.IsShareware = False
         AuctionUtil.SearchResult = ""
         AuctionUtil.IsExpired = False
         AuctionUtil.IsSearchEnabled = True
-        AuctionUtil.IsFirstRun = False
+        AuctionUtil.IsCountingDown = False
         AuctionUtil.IsEnabled = True
         AuctionIdTextBox.Text = ""
         CountDownTextBox.Text = ""
         UrlTextBox.Text = ""
         AuctionUtil.IsResultShown = False
-        AuctionUtil.IsHidden = False
+        AuctionUtil.HasNoAutoExtension = False
         AuctionUtil.IsMuted = False
 
     End Sub

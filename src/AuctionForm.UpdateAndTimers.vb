@@ -147,7 +147,7 @@ Partial Public Class AuctionForm
     End Function
 
     ''' <summary>
-    ''' With i = 1 it also ends the countdown (SelectedIndex -1) and sets IsExpired, which makes
+    ''' With i = 1 it also ends the countdown (TimeLeft -1) and sets IsExpired, which makes
     ''' OnInsuranceTick and the remaining-time re-reads stop.
     ''' </summary>
     Private Sub ResetAutoBidState(ByVal i As Integer)
@@ -174,7 +174,7 @@ Partial Public Class AuctionForm
         SetControlsEnabled(True)
         If i = 1 Then
             AuctionUtil.IsResultSaved = False
-            AuctionUtil.SelectedIndex = -1
+            AuctionUtil.TimeLeft = -1
             AuctionUtil.IsExpired = True
 
             PollTimer.Enabled = False
@@ -208,7 +208,7 @@ Partial Public Class AuctionForm
 
         Dim SaikouGaku As Integer = 0
         If PhoneWatchCheckBox.Checked Then
-            If AuctionUtil.IsHidden = False Then
+            If AuctionUtil.HasNoAutoExtension = False Then
                 ResultTextBox.Text = ResultTextBox.Text + ControlChars.CrLf + ControlChars.CrLf & GetTimestamp() & "設定価格 " & AmountTextBox.Text & "円に到達、自動入札を休止しました"
                 ResultTextBox.Text = ResultTextBox.Text + ControlChars.CrLf + ControlChars.CrLf & GetTimestamp() & "自動入札を継続する場合、このオークションの更新通知メール(dallanor・フリー版では機能しません)から、【" & i & "円】以上の値段を付けて下さい" & ControlChars.CrLf
             Else
@@ -250,7 +250,7 @@ Partial Public Class AuctionForm
             ResultTextBox.Text = ResultTextBox.Text + ControlChars.CrLf + ControlChars.CrLf & GetTimestamp() & "設定価格 " & AmountTextBox.Text & "円に到達、自動入札を解除しました" & ControlChars.CrLf
             i = CInt(AmountTextBox.Text)
             SendNotification()
-            ' Passing 0 keeps IsResultSaved and SelectedIndex. IsExpired is then forced back to
+            ' Passing 0 keeps IsResultSaved and TimeLeft. IsExpired is then forced back to
             ' False just below.
             Call ResetAutoBidState(0)
             UpdateTimer.Enabled = True
@@ -369,9 +369,9 @@ Partial Public Class AuctionForm
         Dim BidInputs As HtmlElementCollection = Browser.Document.All.GetElementsByName("Bid")
         ' The Bid field is filled with AK before the form is submitted.
         BidInputs(0).SetAttribute("Value", AK)
-        ' Which form is submitted depends on IsProductValid: the second form when False, the third
+        ' Which form is submitted depends on IsStoreAuction: the second form when False, the third
         ' when True.
-        If AuctionUtil.IsProductValid = False Then
+        If AuctionUtil.IsStoreAuction = False Then
             Browser.Document.Forms(1).InvokeMember("submit")
         Else
             Browser.Document.Forms(2).InvokeMember("submit")
@@ -418,7 +418,7 @@ Partial Public Class AuctionForm
 
         ' No comment is attempted on the added constant; the sum is stored as the countdown value
         ' that OnCountdownTick decrements.
-        AuctionUtil.SelectedIndex = Val(BidSecondsComboBox.Text) + 305
+        AuctionUtil.TimeLeft = Val(BidSecondsComboBox.Text) + 305
     End Sub
 
     Private Sub CopyFirstText(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DummyIdTextBox.TextChanged
@@ -434,7 +434,7 @@ Partial Public Class AuctionForm
 
     Private Sub WarnNoExtension(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PhoneWatchCheckBox.CheckedChanged
         ' Runs on both checking and unchecking.
-        If AuctionUtil.IsHidden Then
+        If AuctionUtil.HasNoAutoExtension Then
             MsgBox("自動延長なしの商品です。" + ControlChars.CrLf + "他者の入札が終了寸前にあると「価格更新通知」や" + ControlChars.CrLf + "「遠隔価格更新」が間に合いません。" + ControlChars.CrLf + "ご注意ください。")
 
         End If
@@ -655,12 +655,12 @@ Partial Public Class AuctionForm
             ' safety bid not already triggered.
             If AuctionUtil.IsExpired Then Exit Sub
             If UpdateTimer.Enabled = False Then Exit Sub
-            If AuctionUtil.SelectedIndex = 0 Or AuctionUtil.SelectedIndex = -1 Then Exit Sub
+            If AuctionUtil.TimeLeft = 0 Or AuctionUtil.TimeLeft = -1 Then Exit Sub
             If AuctionUtil.IsShareware Then Exit Sub
             ' Triggers once remaining falls below the combo value minus 2. For example, a combo
             ' value of 10 triggers at 7 or less, and only while under 60 remain.
-            If Val(BidSecondsComboBox.Text) - 2 > AuctionUtil.SelectedIndex And AuctionUtil.IsAutoRefresh Then
-                If AuctionUtil.SelectedIndex < 60 And Not AuctionUtil.IsSilent Then
+            If Val(BidSecondsComboBox.Text) - 2 > AuctionUtil.TimeLeft And AuctionUtil.IsAutoRefresh Then
+                If AuctionUtil.TimeLeft < 60 And Not AuctionUtil.IsSilent Then
                     MainBrowser.Refresh()
                     Do While MainBrowser.ReadyState <> WebBrowserReadyState.Complete
                         My.Application.DoEvents()
@@ -670,7 +670,7 @@ Partial Public Class AuctionForm
                     ' only once. An unreadable price (-1) also passes this test and additionally
                     ' turns auto refresh off.
                     If AuctionUtil.UpgradeStep < Val(AmountTextBox.Text) Then
-                        ResultTextBox.Text = ResultTextBox.Text + ControlChars.CrLf & GetTimestamp() & "保険入札機能ＯＮ" & "[" & AuctionUtil.SelectedIndex & "]"
+                        ResultTextBox.Text = ResultTextBox.Text + ControlChars.CrLf & GetTimestamp() & "保険入札機能ＯＮ" & "[" & AuctionUtil.TimeLeft & "]"
                         If AuctionUtil.UpgradeStep = -1 Then
                             AuctionUtil.IsShareware = True
                             AuctionUtil.IsAutoRefresh = False
@@ -690,22 +690,22 @@ Partial Public Class AuctionForm
     End Sub
 
     Private Sub OnCountdownTick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CountdownTimer.Tick
-        AuctionUtil.MinBids = AuctionUtil.MinBids + 1
+        AuctionUtil.CountdownTicks = AuctionUtil.CountdownTicks + 1
         AuctionUtil.LeftOffset = AuctionUtil.LeftOffset + 1
 
         Try
             ' The countdown only decrements while above zero, so 0 and -1 both stop it and clear
-            ' IsFirstRun instead.
-            If AuctionUtil.SelectedIndex > 0 Then
-                AuctionUtil.SelectedIndex = AuctionUtil.SelectedIndex - 1
+            ' IsCountingDown instead.
+            If AuctionUtil.TimeLeft > 0 Then
+                AuctionUtil.TimeLeft = AuctionUtil.TimeLeft - 1
 
-                ' Splits the countdown into UserId (whole 86400 blocks), UserPassword (3600
-                ' blocks), SessionCookie (60 blocks) and SessionToken (remainder). For example,
+                ' Splits the countdown into DaysLeft (whole 86400 blocks), HoursLeft (3600
+                ' blocks), MinutesLeft (60 blocks) and SecondsLeft (remainder). For example,
                 ' 90061 gives 1, 1, 1, 1.
-                AuctionUtil.UserId = Math.Floor(AuctionUtil.SelectedIndex / 86400)
-                AuctionUtil.UserPassword = Math.Floor((AuctionUtil.SelectedIndex - (AuctionUtil.UserId * 86400)) / (60 * 60))
-                AuctionUtil.SessionCookie = Math.Floor((AuctionUtil.SelectedIndex - (AuctionUtil.UserId * 86400) - (AuctionUtil.UserPassword * 3600)) / 60)
-                AuctionUtil.SessionToken = AuctionUtil.SelectedIndex - (AuctionUtil.UserId * 86400) - (AuctionUtil.UserPassword * 3600) - (AuctionUtil.SessionCookie * 60)
+                AuctionUtil.DaysLeft = Math.Floor(AuctionUtil.TimeLeft / 86400)
+                AuctionUtil.HoursLeft = Math.Floor((AuctionUtil.TimeLeft - (AuctionUtil.DaysLeft * 86400)) / (60 * 60))
+                AuctionUtil.MinutesLeft = Math.Floor((AuctionUtil.TimeLeft - (AuctionUtil.DaysLeft * 86400) - (AuctionUtil.HoursLeft * 3600)) / 60)
+                AuctionUtil.SecondsLeft = AuctionUtil.TimeLeft - (AuctionUtil.DaysLeft * 86400) - (AuctionUtil.HoursLeft * 3600) - (AuctionUtil.MinutesLeft * 60)
                 ' IsEnabled flips on every counting tick, giving a two-phase signal that
                 ' alternates each tick.
                 If AuctionUtil.IsEnabled Then
@@ -713,7 +713,7 @@ Partial Public Class AuctionForm
                 Else
                     AuctionUtil.IsEnabled = True
                 End If
-                AuctionUtil.IsFirstRun = True
+                AuctionUtil.IsCountingDown = True
 
                 ' SaveButton alternates between "待機中..." and empty to blink, but only if it
                 ' already holds one of those two texts. Any other caption is left alone.
@@ -728,7 +728,7 @@ Partial Public Class AuctionForm
                 End If
 
             Else
-                AuctionUtil.IsFirstRun = False
+                AuctionUtil.IsCountingDown = False
             End If
 
             ' The ThirdButton colour only swaps while idle ("自動入札開始"), and only if it is already
@@ -741,18 +741,18 @@ Partial Public Class AuctionForm
                 End If
             End If
 
-            ' MinBids counts ticks. Every 30 ticks the remaining time is re-read, and then the
+            ' CountdownTicks counts ticks. Every 30 ticks the remaining time is re-read, and then the
             ' counter restarts at zero.
-            If AuctionUtil.MinBids >= 30 Then
+            If AuctionUtil.CountdownTicks >= 30 Then
                 ' Re-reads only while more than 30 remain. In the final stretch the local
                 ' countdown runs on its own.
-                If AuctionUtil.SelectedIndex > 30 And Not AuctionUtil.IsExpired Then
+                If AuctionUtil.TimeLeft > 30 And Not AuctionUtil.IsExpired Then
                     ReadRemainingTime()
                 End If
-                If AuctionUtil.SelectedIndex = -1 And Not AuctionUtil.IsExpired And AuctionUtil.IsResultShown Then
+                If AuctionUtil.TimeLeft = -1 And Not AuctionUtil.IsExpired And AuctionUtil.IsResultShown Then
                     ReadRemainingTime()
                 End If
-                AuctionUtil.MinBids = 0
+                AuctionUtil.CountdownTicks = 0
             End If
 
         Catch ex As Exception

@@ -11,21 +11,21 @@ Partial Public Class AuctionForm
 
     Private Sub UpdateAuctionStatus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpdateTimer.Tick
         Try
-            If AuctionUtil.SelectedIndex <> -1 Then
-                AuctionUtil.ErrorCode = AuctionUtil.ErrorCode + 1 '表示カウンターが加算されます。
-                If AuctionUtil.ErrorCode >= 600 And AuctionUtil.IsExpired = False And AuctionUtil.IsResultSaved Then
+            If AuctionUtil.TimeLeft <> -1 Then
+                AuctionUtil.StatusTicks = AuctionUtil.StatusTicks + 1 '表示カウンターが加算されます。
+                If AuctionUtil.StatusTicks >= 600 And AuctionUtil.IsExpired = False And AuctionUtil.IsResultSaved Then
                     MainBrowser.Refresh()
-                    If AuctionUtil.SelectedIndex > 30 Then
-                        AuctionUtil.ErrorCode = 0
+                    If AuctionUtil.TimeLeft > 30 Then
+                        AuctionUtil.StatusTicks = 0
                         '***************************************************************
                         'unitテキストの金額以上で範囲内の場合は最後の乱数秒数で入札する
-                        If AuctionUtil.SelectedIndex >= Val(BidSecondsComboBox.Text) And AuctionUtil.SelectedIndex <= Val(BidSecondsComboBox.Text) + 300 Then
+                        If AuctionUtil.TimeLeft >= Val(BidSecondsComboBox.Text) And AuctionUtil.TimeLeft <= Val(BidSecondsComboBox.Text) + 300 Then
                             If AuctionUtil.LogoutAfterBid = True Then
                                 AuctionUtil.CheckGuestLogin()
                             End If
                         End If
 
-                        If AuctionUtil.SelectedIndex >= Val(BidSecondsComboBox.Text) And AuctionUtil.SelectedIndex <= Val(BidSecondsComboBox.Text) + 300 Then
+                        If AuctionUtil.TimeLeft >= Val(BidSecondsComboBox.Text) And AuctionUtil.TimeLeft <= Val(BidSecondsComboBox.Text) + 300 Then
                             If AuctionUtil.LogoutAfterBid = False And AuctionUtil.IsUpdating = False Then
                                 AuctionUtil.IsUpdating = True
                                 AuctionUtil.CheckGuestLogin()
@@ -34,14 +34,14 @@ Partial Public Class AuctionForm
 
                         CheckAutoBid()
 
-                        If AuctionUtil.PriceUpdateEnabled And PhoneWatchCheckBox.Checked And AuctionUtil.IsResultShown = True And AuctionUtil.SelectedIndex > 30 Then
+                        If AuctionUtil.PriceUpdateEnabled And PhoneWatchCheckBox.Checked And AuctionUtil.IsResultShown = True And AuctionUtil.TimeLeft > 30 Then
                             Auction_Finally_Time()
                         End If
                     End If
                 End If
             End If
 
-            If AuctionUtil.SelectedIndex = 0 And AuctionUtil.IsExpired = False Then
+            If AuctionUtil.TimeLeft = 0 And AuctionUtil.IsExpired = False Then
 
                 CountDownTextBox.Text = "終了確認中"
                 Application.DoEvents()
@@ -51,20 +51,20 @@ Partial Public Class AuctionForm
 
                 ReadRemainingTime()
 
-                If AuctionUtil.SelectedIndex = -1 Then
+                If AuctionUtil.TimeLeft = -1 Then
                     AuctionUtil.IsResultShown = False
                 End If
 
                 MainBrowser.Refresh()
                 AuctionUtil.IsSilent = False
 
-                If AuctionUtil.SelectedIndex = 0 Or AuctionUtil.SelectedIndex = -1 Then
-                    AuctionUtil.Note = "終了"
-                    CountDownTextBox.Text = AuctionUtil.Note
+                If AuctionUtil.TimeLeft = 0 Or AuctionUtil.TimeLeft = -1 Then
+                    AuctionUtil.TimeLeftText = "終了"
+                    CountDownTextBox.Text = AuctionUtil.TimeLeftText
                     RemainingSecondsTextBox.Text = ""
-                    AuctionUtil.SelectedIndex = -1
+                    AuctionUtil.TimeLeft = -1
 
-                    If AuctionUtil.IsResultSaved And (AuctionUtil.SelectedIndex = 0 Or AuctionUtil.SelectedIndex = -1) Then
+                    If AuctionUtil.IsResultSaved And (AuctionUtil.TimeLeft = 0 Or AuctionUtil.TimeLeft = -1) Then
 
                         MainBrowser.AllowNavigation = True
                         SleepWithButtonsLocked(5000)
@@ -129,24 +129,24 @@ Partial Public Class AuctionForm
 
             End If
 
-            If AuctionUtil.SelectedIndex <> 0 Then UpdateCurrentUrl()
+            If AuctionUtil.TimeLeft <> 0 Then UpdateCurrentUrl()
 
-            AuctionUtil.WindowWidth = AuctionUtil.LoginUserName.IndexOf("auctions.yahoo.co.jp/jp/auction/")
-            If AuctionUtil.WindowWidth <> -1 And AuctionUtil.Summary <> AuctionUtil.LoginUserName And AuctionUtil.LoginUserName <> "" Then
+            AuctionUtil.AuctionPathIndex = AuctionUtil.CurrentUrl.IndexOf("auctions.yahoo.co.jp/jp/auction/")
+            If AuctionUtil.AuctionPathIndex <> -1 And AuctionUtil.LastAuctionUrl <> AuctionUtil.CurrentUrl And AuctionUtil.CurrentUrl <> "" Then
                 CountDownTextBox.Text = ""
-                AuctionUtil.IsRestartPending = False
-                AuctionUtil.Summary = AuctionUtil.LoginUserName
+                AuctionUtil.IsPageInfoRead = False
+                AuctionUtil.LastAuctionUrl = AuctionUtil.CurrentUrl
             End If
 
-            If CountDownTextBox.Text = "" AndAlso AuctionUtil.WindowWidth <> -1 Then
+            If CountDownTextBox.Text = "" AndAlso AuctionUtil.AuctionPathIndex <> -1 Then
 
                 '自動入札情報が入ってるならリターン
-                If AuctionUtil.LoginUserName.IndexOf(_ignoredUrlPart) <> -1 Then Exit Sub
+                If AuctionUtil.CurrentUrl.IndexOf(_ignoredUrlPart) <> -1 Then Exit Sub
 
-                If AuctionUtil.IsRestartPending = False Then
+                If AuctionUtil.IsPageInfoRead = False Then
 
-                    AuctionUtil.IsLocked = True
-                    AuctionUtil.IsChecked = False
+                    AuctionUtil.IsOnAuctionPage = True
+                    AuctionUtil.AreSellerLinksRead = False
                     Dim timeinfo As String = ""
                     Dim retry_flag As Boolean = False
                     While retry_flag = False
@@ -163,7 +163,7 @@ Partial Public Class AuctionForm
                             If timeinfo.IndexOf("残り時間： 終了") <> -1 Then
                                 GetTimeButton.Enabled = False
                                 SaveButton.Enabled = False
-                                AuctionUtil.IsRestartPending = True
+                                AuctionUtil.IsPageInfoRead = True
                                 Exit Sub
                             Else
                                 GetTimeButton.Enabled = True
@@ -176,7 +176,7 @@ Partial Public Class AuctionForm
                         Catch ex As Exception
                             If AuctionUtil.SearchPage > 20 Then
                                 ResultTextBox.Text = ResultTextBox.Text & vbNewLine & vbNewLine & GetTimestamp() & "エラー情報：0100"
-                                AuctionUtil.IsRestartPending = True
+                                AuctionUtil.IsPageInfoRead = True
                                 retry_flag = True
                                 AuctionUtil.SearchPage = 0
                             End If
@@ -234,9 +234,9 @@ Partial Public Class AuctionForm
                         ResultTextBox.Text = ResultTextBox.Text & "【自動延長】" & vbNewLine
                         If allinfo.IndexOf("自動延長： あり") <> -1 Then
                             ResultTextBox.Text = ResultTextBox.Text & "・あり" & vbNewLine
-                            AuctionUtil.IsHidden = False
+                            AuctionUtil.HasNoAutoExtension = False
                         Else
-                            AuctionUtil.IsHidden = True
+                            AuctionUtil.HasNoAutoExtension = True
                             DelayedBidCheckBox.Checked = False
                             ResultTextBox.Text = ResultTextBox.Text & "◎なし" & vbNewLine
                         End If
@@ -244,10 +244,10 @@ Partial Public Class AuctionForm
                         ResultTextBox.Text = ResultTextBox.Text & "【即決】" & vbNewLine
                         If Mid(allinfo, allinfo.IndexOf("即決価格" & vbNewLine) + 8, 20).IndexOf("円") <> -1 Then
                             ResultTextBox.Text = ResultTextBox.Text & "◎あり" & vbNewLine
-                            AuctionUtil.IsFocused = True
+                            AuctionUtil.HasBuyNowPrice = True
                         Else
                             ResultTextBox.Text = ResultTextBox.Text & "・なし" & vbNewLine
-                            AuctionUtil.IsFocused = False
+                            AuctionUtil.HasBuyNowPrice = False
                         End If
 
                         If ReadMinimumBid() > -1 Then
@@ -256,15 +256,15 @@ Partial Public Class AuctionForm
 
 
                         If MainBrowser.Document.Body.InnerText.IndexOf("オークションストア") = -1 Then
-                            AuctionUtil.IsProductValid = False
+                            AuctionUtil.IsStoreAuction = False
                         Else
-                            AuctionUtil.IsProductValid = True
+                            AuctionUtil.IsStoreAuction = True
                         End If
 
                         Try
-                            If allinfo.IndexOf("個数") <> -1 Then AuctionUtil.LoginAttempts = allinfo.Substring(allinfo.IndexOf("個数") + 5, 4).Trim & vbNewLine
+                            If allinfo.IndexOf("個数") <> -1 Then AuctionUtil.ItemQuantity = allinfo.Substring(allinfo.IndexOf("個数") + 5, 4).Trim & vbNewLine
                         Catch ex As Exception
-                            AuctionUtil.LoginAttempts = -1
+                            AuctionUtil.ItemQuantity = -1
                         End Try
 
                         '**********************************************************************************************
@@ -281,12 +281,12 @@ Partial Public Class AuctionForm
 
                     End If
 
-                    AuctionUtil.IsRestartPending = True
+                    AuctionUtil.IsPageInfoRead = True
 
                     If allinfo.IndexOf("ゲスト さん") = -1 Then
-                        AuctionUtil.RefreshInterval = 0
+                        AuctionUtil.LoginPromptState = 0
 
-                        AuctionUtil.Caption = GetItemId()
+                        AuctionUtil.AuctionId = GetItemId()
                         ReadRemainingTime()
 
                         UpdateTimer.Enabled = True
@@ -338,7 +338,7 @@ Partial Public Class AuctionForm
                         '**********************************************************************************************
 
                     Else
-                        AuctionUtil.RefreshInterval = 1
+                        AuctionUtil.LoginPromptState = 1
                     End If
 
                 End If
@@ -346,23 +346,23 @@ Partial Public Class AuctionForm
 
 
 
-            If AuctionUtil.SelectedIndex > 0 And AuctionUtil.IsFirstRun = True Then
-                AuctionUtil.Note = AuctionUtil.UserPassword & "時間_" & AuctionUtil.SessionCookie & "分_" & AuctionUtil.SessionToken & "秒"
-                If AuctionUtil.UserId > 0 Then
-                    AuctionUtil.Note = AuctionUtil.UserId & "日+ " & AuctionUtil.Note
-                    CountDownTextBox.Text = AuctionUtil.Note
-                    RemainingSecondsTextBox.Text = AuctionUtil.SelectedIndex & "秒"
-                    RemainingTimeLabel.Text = "残り：" & AuctionUtil.Note
+            If AuctionUtil.TimeLeft > 0 And AuctionUtil.IsCountingDown = True Then
+                AuctionUtil.TimeLeftText = AuctionUtil.HoursLeft & "時間_" & AuctionUtil.MinutesLeft & "分_" & AuctionUtil.SecondsLeft & "秒"
+                If AuctionUtil.DaysLeft > 0 Then
+                    AuctionUtil.TimeLeftText = AuctionUtil.DaysLeft & "日+ " & AuctionUtil.TimeLeftText
+                    CountDownTextBox.Text = AuctionUtil.TimeLeftText
+                    RemainingSecondsTextBox.Text = AuctionUtil.TimeLeft & "秒"
+                    RemainingTimeLabel.Text = "残り：" & AuctionUtil.TimeLeftText
                 Else
-                    CountDownTextBox.Text = AuctionUtil.Note
-                    RemainingSecondsTextBox.Text = AuctionUtil.SelectedIndex & "秒"
-                    RemainingTimeLabel.Text = "残り：" & AuctionUtil.Note
+                    CountDownTextBox.Text = AuctionUtil.TimeLeftText
+                    RemainingSecondsTextBox.Text = AuctionUtil.TimeLeft & "秒"
+                    RemainingTimeLabel.Text = "残り：" & AuctionUtil.TimeLeftText
                 End If
             End If
 
-            If AuctionUtil.WindowWidth = -1 Then
-                AuctionUtil.SelectedIndex = -1
-                AuctionUtil.ErrorCode = 0
+            If AuctionUtil.AuctionPathIndex = -1 Then
+                AuctionUtil.TimeLeft = -1
+                AuctionUtil.StatusTicks = 0
                 GetTimeButton.Enabled = False
                 SaveButton.Enabled = False
 
@@ -373,9 +373,9 @@ Partial Public Class AuctionForm
 
                 Me.Text = "dallanor"
 
-                AuctionUtil.Caption = ""
+                AuctionUtil.AuctionId = ""
 
-                If AuctionUtil.IsRestartPending = True And AuctionUtil.IsResultShown = False Then
+                If AuctionUtil.IsPageInfoRead = True And AuctionUtil.IsResultShown = False Then
                     ResultTextBox.Text = ""
                     AuctionUtil.IsResultSaved = False
                     AmountTextBox.Text = ""
@@ -383,20 +383,20 @@ Partial Public Class AuctionForm
                     StateLabel.Text = ""
                 End If
 
-                AuctionUtil.IsRestartPending = False
+                AuctionUtil.IsPageInfoRead = False
 
                 If ResultTextBox.Text.Trim = "" Then ResultTextBox.Text = vbNewLine & "開催中のオークションページへ移動すると自動入札予約が可能になります"
 
-                AuctionUtil.IsLocked = False
+                AuctionUtil.IsOnAuctionPage = False
 
             Else
 
-                If AuctionUtil.RefreshInterval = 0 Then
+                If AuctionUtil.LoginPromptState = 0 Then
                     SaveButton.Enabled = True
 
-                ElseIf AuctionUtil.RefreshInterval = 1 Then
+                ElseIf AuctionUtil.LoginPromptState = 1 Then
                     SaveButton.Enabled = False
-                    AuctionUtil.RefreshInterval = AuctionUtil.RefreshInterval + 1 '2
+                    AuctionUtil.LoginPromptState = AuctionUtil.LoginPromptState + 1 '2
                     Dim result_login As Long = 0
                     result_login = MsgBox("ログインされていません" & vbCrLf & "今すぐログインしますか？", MsgBoxStyle.YesNo, "確認")
                     Select Case result_login
@@ -410,7 +410,7 @@ Partial Public Class AuctionForm
             End If
 
 
-            If AuctionUtil.SelectedIndex < 600 Then
+            If AuctionUtil.TimeLeft < 600 Then
                 CountDownTextBox.ForeColor = Color.Red
                 RemainingTimeLabel.ForeColor = Color.Red
             Else
@@ -442,7 +442,7 @@ Partial Public Class AuctionForm
             End If
 
 
-            If AuctionUtil.IsResultShown = True And AuctionUtil.IsHidden = False And Val(BidSecondsComboBox.Text) + 10 = AuctionUtil.SelectedIndex And AuctionUtil.IsResultShown = True And AuctionUtil.IsExpired = False Then
+            If AuctionUtil.IsResultShown = True And AuctionUtil.HasNoAutoExtension = False And Val(BidSecondsComboBox.Text) + 10 = AuctionUtil.TimeLeft And AuctionUtil.IsResultShown = True And AuctionUtil.IsExpired = False Then
                 '10秒前に再取得
                 MainBrowser.AllowNavigation = True
                 ReadRemainingTime()
@@ -450,8 +450,8 @@ Partial Public Class AuctionForm
             End If
 
 
-            If AuctionUtil.SelectedIndex > 0 And AuctionUtil.IsExpired = False And AuctionUtil.IsResultShown = True Then
-                If CDbl(BidSecondsComboBox.Text) + 1 = AuctionUtil.SelectedIndex Then
+            If AuctionUtil.TimeLeft > 0 And AuctionUtil.IsExpired = False And AuctionUtil.IsResultShown = True Then
+                If CDbl(BidSecondsComboBox.Text) + 1 = AuctionUtil.TimeLeft Then
                     '前に再取得
                     MainBrowser.AllowNavigation = True
                     PlaceBid()
@@ -464,7 +464,7 @@ Partial Public Class AuctionForm
             End If
 
             '前に再取得
-            If AuctionUtil.SelectedIndex > 0 And AuctionUtil.IsExpired = False And AuctionUtil.IsResultShown = True Then
+            If AuctionUtil.TimeLeft > 0 And AuctionUtil.IsExpired = False And AuctionUtil.IsResultShown = True Then
                 If AuctionUtil.IsPremium = True And AuctionUtil.ResultCount <> 0 Then
                     MainBrowser.AllowNavigation = True
                     PlaceBid()
@@ -493,7 +493,7 @@ Partial Public Class AuctionForm
             CountdownTimer.Enabled = True
             MainBrowser.Navigate(AuctionUtil.SearchQuery)
             ReadRemainingTime()
-            ResultTextBox.Text = ResultTextBox.Text & vbNewLine & GetTimestamp() & "エラー情報：9999" & vbNewLine & "[" & AuctionUtil.SelectedIndex & "]"
+            ResultTextBox.Text = ResultTextBox.Text & vbNewLine & GetTimestamp() & "エラー情報：9999" & vbNewLine & "[" & AuctionUtil.TimeLeft & "]"
         End Try
     End Sub
 
@@ -622,7 +622,7 @@ Partial Public Class AuctionForm
     Private Sub LogOutOfYahoo()
         Dim old_url As String = ""
         Try
-            old_url = AuctionUtil.LoginUserName
+            old_url = AuctionUtil.CurrentUrl
 
             Browser.Navigate("http://login.yahoo.co.jp/config/login?.lg=jp&.intl=jp&logout=1&.src=auc&.done=http://auctions.yahoo.co.jp/jp")
             'ページが読み込み完了するまで待つ
@@ -651,7 +651,7 @@ Partial Public Class AuctionForm
             '*************************************************
 
             input_url = UrlTextBox.Text
-            old_url = AuctionUtil.LoginUserName
+            old_url = AuctionUtil.CurrentUrl
 
             Browser.Navigate("http://login.yahoo.co.jp/config/login?.lg=jp&.intl=jp&logout=1&.src=auc&.done=http://auctions.yahoo.co.jp/jp")
 
@@ -715,16 +715,16 @@ Partial Public Class AuctionForm
             End If
 
             result = ""
-            result = DownloadPage(url_addr.Substring(0, browser) & "show/countdown?aID=" & AuctionUtil.Caption)
+            result = DownloadPage(url_addr.Substring(0, browser) & "show/countdown?aID=" & AuctionUtil.AuctionId)
 
             search_result = result.IndexOf("var timeLeft =", 0)
             result = result.Substring(search_result, 22)
             result = result.Substring(15, 7)
-            AuctionUtil.SelectedIndex = result.Substring(0, result.IndexOf(";"))
+            AuctionUtil.TimeLeft = result.Substring(0, result.IndexOf(";"))
 
         Catch ex As Exception
             Beep()
-            AuctionUtil.SelectedIndex = -1
+            AuctionUtil.TimeLeft = -1
         End Try
 
     End Sub
@@ -785,8 +785,8 @@ Partial Public Class AuctionForm
             Dim html As Object = MainBrowser.Url
 
             If html.ToString <> "about:blank" Then
-                AuctionUtil.LoginUserName = html.ToString
-                CurrentUrlTextBox.Text = AuctionUtil.LoginUserName
+                AuctionUtil.CurrentUrl = html.ToString
+                CurrentUrlTextBox.Text = AuctionUtil.CurrentUrl
             End If
 
             AuctionUtil.IsUpdatingCurrentUrl = False

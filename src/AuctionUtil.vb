@@ -10,10 +10,10 @@ Module AuctionUtil
     Public ItemNames() As String
 
     Public TrialEndDate As Date
-    Public UserId As String
-    Public UserPassword As String
-    Public SessionCookie As String
-    Public SessionToken As String
+    Public DaysLeft As String
+    Public HoursLeft As String
+    Public MinutesLeft As String
+    Public SecondsLeft As String
 
 
     Public YahooUserId As String = ""
@@ -90,9 +90,9 @@ Module AuctionUtil
 
     Public MarkerPrefix As String = "@["
     Public IsUpdating As Boolean = False
-    Public LoginUserName As String = ""
+    Public CurrentUrl As String = ""
     Public HasSavedLogin As Boolean = False
-    Public LoginAttempts As Integer = 0
+    Public ItemQuantity As Integer = 0
     Public RandomTag As String = "RAN"
     Public ItemCount As Integer = 0
     Public SettingsTable(0, 3) As String
@@ -109,26 +109,26 @@ Module AuctionUtil
 
     Public UpgradeStep As Integer = 0
 
-    Public IsRestartPending As Boolean = False
+    Public IsPageInfoRead As Boolean = False
 
     Public IsShareware As Boolean = False
-    Public Note As String = ""
+    Public TimeLeftText As String = ""
     Public ToFlag As String = "/TO"
-    Public SelectedIndex As Integer = -1
-    Public ErrorCode As Integer = 0
+    Public TimeLeft As Integer = -1
+    Public StatusTicks As Integer = 0
     Public WarningCount As Integer = 0
     Public IsEnabled As Boolean = True
     Public Status As String = ""
     Public DatePrefix As String = "12/"
     Public IsVisible As Boolean = True
-    Public IsLocked As Boolean = False
-    Public IsChecked As Boolean = False
-    Public IsFirstRun As Boolean = False
+    Public IsOnAuctionPage As Boolean = False
+    Public AreSellerLinksRead As Boolean = False
+    Public IsCountingDown As Boolean = False
     Public ProductCode As String = "EKO_2"
-    Public IsProductValid As Boolean = False
+    Public IsStoreAuction As Boolean = False
     Public HasPendingUpdate As Boolean = False
 
-    Public Caption As String = ""
+    Public AuctionId As String = ""
     Public RatingUrl As String = ""
     Public SellerAuctionsUrl As String = ""
     Public QuestionUrl As String = ""
@@ -136,16 +136,16 @@ Module AuctionUtil
 
     Public StartupDelay As Integer = 0
     Public IsMinimized As Boolean = False
-    Public Summary As String = ""
+    Public LastAuctionUrl As String = ""
     Public BidCount As Integer = 0
     Public MaxBids As Integer = 0
 
-    Public MinBids As Integer = 0
+    Public CountdownTicks As Integer = 0
 
 
     Public IsAutoRefresh As Boolean = True
 
-    Public RefreshInterval As Integer = 0
+    Public LoginPromptState As Integer = 0
 
     Public IsSilent As Boolean = False
     Public TimeoutSeconds As Integer = 0
@@ -184,14 +184,14 @@ Module AuctionUtil
 
     Public IsNotifyEnabled As Boolean = True
 
-    Public IsFocused As Boolean = False
-    Public IsHidden As Boolean = False
+    Public HasBuyNowPrice As Boolean = False
+    Public HasNoAutoExtension As Boolean = False
     Public IsMuted As Boolean = False
     Public LeftOffset As Integer = 0
     Public LayoutIndex As Integer = 0
 
-    Public WindowWidth As Integer = 0
-    Public WindowHeight As Integer = 0
+    Public AuctionPathIndex As Integer = 0
+    Public CurrentPrice As Integer = 0
     Public VersionIndex As Integer = 55
     Public IsDefaultEnabled As Boolean = True
 
@@ -361,11 +361,11 @@ Module AuctionUtil
         End Try
     End Sub
     Public Sub AutoLogin()
-        Dim userName As String = ""
+        Dim old_url As String = ""
 
         Try
 
-            userName = AuctionUtil.LoginUserName
+            old_url = AuctionUtil.CurrentUrl
             My.Forms.AuctionForm.Browser.Navigate("http://login.yahoo.co.jp/config/login?.lg=jp&.intl=jp&logout=1&.src=auc&.done=http://auctions.yahoo.co.jp/jp")
             While My.Forms.AuctionForm.Browser.ReadyState <> WebBrowserReadyState.Complete
                 My.Application.DoEvents()
