@@ -39,24 +39,24 @@ Partial Public Class AuctionForm
         If Not AuctionUtil.IsResultShown Then
             Do Until false_Start_Auction
                 Try
-                    ' SearchPage is one attempt counter shared by every retry loop in this file,
+                    ' RetryAttempts is one attempt counter shared by every retry loop in this file,
                     ' so each loop resets it to 0 when it ends or the next loop would start
                     ' part-used.
-                    AuctionUtil.SearchPage += 1
+                    AuctionUtil.RetryAttempts += 1
                     ''現在の金額を変数化する
-                    AuctionUtil.LastError = ""
+                    AuctionUtil.PageText = ""
                     ' If the minimum-bid phrase is missing, IndexOf gives -1, Substring gets a
                     ' negative start and throws, and control goes to the retry path. The same
                     ' happens when no "円" follows the current price.
-                    AuctionUtil.LastError = MainBrowser.Document.All(0).InnerText.ToString
-                    If AuctionUtil.LastError.IndexOf("残り時間： 終了") <> -1 Then
+                    AuctionUtil.PageText = MainBrowser.Document.All(0).InnerText.ToString
+                    If AuctionUtil.PageText.IndexOf("残り時間： 終了") <> -1 Then
                         ResultTextBox.Text = ResultTextBox.Text & vbCrLf & vbCrLf & "このオークションは終了しています"
                         Exit Sub
                     End If
                     ''入札可能額の文字列より前の数値を取得
-                    Price = AuctionUtil.LastError.Substring(AuctionUtil.LastError.IndexOf(" 円以上の金額で入札できます") - 7, 7).Trim.Replace(",", "")
+                    Price = AuctionUtil.PageText.Substring(AuctionUtil.PageText.IndexOf(" 円以上の金額で入札できます") - 7, 7).Trim.Replace(",", "")
                     ''現在の金額を変数化
-                    Price_four = AuctionUtil.LastError.Substring((AuctionUtil.LastError.IndexOf("現在の価格") + 8), 16).Trim
+                    Price_four = AuctionUtil.PageText.Substring((AuctionUtil.PageText.IndexOf("現在の価格") + 8), 16).Trim
                     Price_four = Price_four.Substring(0, Price_four.IndexOf("円"))
 
                     ' Commas are stripped, so "12,000" is stored as 12000.
@@ -64,14 +64,14 @@ Partial Public Class AuctionForm
 
 
                     false_Start_Auction = True
-                    AuctionUtil.SearchPage = 0
+                    AuctionUtil.RetryAttempts = 0
                 Catch ex As Exception
                     ' After more than 40 failed reads, about four seconds of 100 ms waits, the
                     ' loop gives up silently. Price keeps whatever was parsed before the failure,
                     ' 0 if nothing, and 0 passes the minimum-bid check below.
-                    If AuctionUtil.SearchPage > 40 Then
+                    If AuctionUtil.RetryAttempts > 40 Then
                         false_Start_Auction = True
-                        AuctionUtil.SearchPage = 0
+                        AuctionUtil.RetryAttempts = 0
                     End If
                     ' Sleeping and then pumping messages lets the browser finish loading on this
                     ' UI thread; until it does, reading the document throws.
@@ -129,7 +129,7 @@ Partial Public Class AuctionForm
             Me.SaveButton.ForeColor = Color.Red
             Me.SaveButton.Font = New System.Drawing.Font("ＭＳ ゴシック", 13, FontStyle.Bold)
             Me.SaveButton.Text = "待機中..."
-            AuctionUtil.SearchQuery = CurrentUrlTextBox.Text
+            AuctionUtil.BidAuctionUrl = CurrentUrlTextBox.Text
             ResultTextBox.Text = ""
             SetControlsEnabled(False)
 
@@ -139,18 +139,18 @@ Partial Public Class AuctionForm
             ' until the item title element can be read.
             Do Until FaStart_Auction
                 Try
-                    AuctionUtil.SearchPage += 1
+                    AuctionUtil.RetryAttempts += 1
                     Me.ResultTextBox.Text = Me.ResultTextBox.Text & _
                     "開始日時： " & Format(Date.Now, "MM/dd") & vbCrLf & _
                     "予約価格： " & AmountTextBox.Text & "円" & vbCrLf & _
                     "予約秒数： " & BidSecondsComboBox.Text & "秒前" & vbCrLf & vbCrLf & _
                     "商品 : " & MainBrowser.Document.All(1).OuterText.ToString.Replace("- Yahoo!オークション", "") & vbCrLf
                     FaStart_Auction = True
-                    AuctionUtil.SearchPage = 0
+                    AuctionUtil.RetryAttempts = 0
                 Catch ex As Exception
-                    If AuctionUtil.SearchPage > 40 Then
+                    If AuctionUtil.RetryAttempts > 40 Then
                         FaStart_Auction = True
-                        AuctionUtil.SearchPage = 0
+                        AuctionUtil.RetryAttempts = 0
                     End If
                     Thread.Sleep(100)
                     Application.DoEvents()
@@ -164,7 +164,7 @@ Partial Public Class AuctionForm
             Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & GetTimestamp() & "【入札_セット完了！】" & vbCrLf
 
 
-            AuctionUtil.IsUpdating = False
+            AuctionUtil.IsGuestLoginChecked = False
             Me.UpdateTimer.Enabled = True
             Me.ExecuteButton.Enabled = True
 
@@ -172,15 +172,15 @@ Partial Public Class AuctionForm
             Me.AmountTextBox.Enabled = False
             AuctionUtil.IsResultSaved = True
 
-            ' Arming clears IsUpgradeNotified, so SendNotification can mail again after it stopped
+            ' Arming clears IsDisarmedMailStopped, so SendNotification can mail again after it stopped
             ' while disarmed.
-            AuctionUtil.IsUpgradeNotified = False
+            AuctionUtil.IsDisarmedMailStopped = False
             AuctionUtil.CountdownTicks = 0
 
             Me.PollTimer.Enabled = True
 
-            AuctionUtil.IsShareware = False
-            AuctionUtil.IsAutoRefresh = True
+            AuctionUtil.IsBidRequested = False
+            AuctionUtil.IsInsuranceBidEnabled = True
             AuctionUtil.StatusTicks = 0
 
             ' SavedLayoutIndex is saved and restored around checking LayoutOneRadio so that whatever
@@ -223,7 +223,7 @@ Partial Public Class AuctionForm
                     Me.BidSecondsComboBox.Enabled = True
                     Me.AmountTextBox.Enabled = True
 
-                    AuctionUtil.IsShareware = False
+                    AuctionUtil.IsBidRequested = False
                     Me.PollTimer.Enabled = False
                     AuctionUtil.HasSavedLogin = False
                     AuctionUtil.IsResultSaved = False
@@ -276,7 +276,7 @@ Partial Public Class AuctionForm
         ' IsExpired stays True while a bid is in progress and is set back to False before
         ' returning.
         AuctionUtil.IsExpired = True
-        Browser.Navigate(AuctionUtil.SearchQuery)
+        Browser.Navigate(AuctionUtil.BidAuctionUrl)
 
         While Browser.ReadyState <> WebBrowserReadyState.Complete
 
@@ -300,14 +300,14 @@ Partial Public Class AuctionForm
         ' The user's login ID followed by " / 評価：" is taken to mean the user is already the top
         ' bidder; a page without it starts a bid round.
         If targetPage.IndexOf(LoginIdTextBox.Text & " / 評価：") = -1 Then
-            ' IsSearchDone records that a bid round has started; the top-bidder message below is
+            ' IsBidRoundStarted records that a bid round has started; the top-bidder message below is
             ' shown only when it is set, and is cleared there.
-            AuctionUtil.IsSearchDone = True
+            AuctionUtil.IsBidRoundStarted = True
 
             '自動入札の場合、入札価格に達したかどうか確認する
-            If AuctionUtil.ResultCount = 0 Then
+            If AuctionUtil.RoundBidCount = 0 Then
 
-                ' ResultCount is 0 for the first bid of a round; after a rebid it is above 0 and
+                ' RoundBidCount is 0 for the first bid of a round; after a rebid it is above 0 and
                 ' the Else branch only keeps checking the result.
                 Dim False_Auc_Start As Boolean
 
@@ -315,23 +315,23 @@ Partial Public Class AuctionForm
                 False_Auc_Start = False
                 Do Until False_Auc_Start
                     Try
-                        AuctionUtil.SearchPage += 1
-                        AuctionUtil.LastError = ""
+                        AuctionUtil.RetryAttempts += 1
+                        AuctionUtil.PageText = ""
                         ' Ten characters before the phrase are read here, enough for "9,999,999";
                         ' the setup check reads only seven, enough for "999,999".
-                        AuctionUtil.LastError = Browser.Document.All(0).InnerText.ToString
+                        AuctionUtil.PageText = Browser.Document.All(0).InnerText.ToString
 
                         ''入札可能額の文字列より前の数値を取得
-                        Price = AuctionUtil.LastError.Substring(AuctionUtil.LastError.IndexOf(" 円以上の金額で入札できます") - 10, 10).Trim.Replace(",", "")
+                        Price = AuctionUtil.PageText.Substring(AuctionUtil.PageText.IndexOf(" 円以上の金額で入札できます") - 10, 10).Trim.Replace(",", "")
 
                         False_Auc_Start = True
-                        AuctionUtil.SearchPage = 0
+                        AuctionUtil.RetryAttempts = 0
                     Catch ex As Exception
-                        If AuctionUtil.SearchPage > 40 Then
+                        If AuctionUtil.RetryAttempts > 40 Then
 
                             Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & GetTimestamp() & "エラー情報：0001"
                             False_Auc_Start = True
-                            AuctionUtil.SearchPage = 0
+                            AuctionUtil.RetryAttempts = 0
                         End If
                         Thread.Sleep(100)
                         Application.DoEvents()
@@ -339,21 +339,21 @@ Partial Public Class AuctionForm
                 Loop
 
 
-                AuctionUtil.SearchQuery = CurrentUrlTextBox.Text
+                AuctionUtil.BidAuctionUrl = CurrentUrlTextBox.Text
 
 
-                ' The text is converted to a number for this comparison. With IsFreeVersion False
+                ' The text is converted to a number for this comparison. With IsPausedAtLimit False
                 ' the higher price goes to HandleAutoBid; otherwise the page is only reloaded and
                 ' polling resumes.
                 If (Price > Val(AmountTextBox.Text)) Then
-                    If AuctionUtil.IsFreeVersion = False Then
+                    If AuctionUtil.IsPausedAtLimit = False Then
                         Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & GetTimestamp() & "入札可能額が【" & Price & "円】、" & vbCrLf & "予約価格の【" & AmountTextBox.Text & "円】を超えています"
                         AuctionUtil.IsSilent = False
                         HandleAutoBid(Price)
                         Exit Sub
                     Else
                         ''価格の再取得を行う
-                        MainBrowser.Navigate(AuctionUtil.SearchQuery)
+                        MainBrowser.Navigate(AuctionUtil.BidAuctionUrl)
                         Me.UpdateTimer.Enabled = True
                         Me.PollTimer.Enabled = True
                         AuctionUtil.IsExpired = False
@@ -406,7 +406,7 @@ Partial Public Class AuctionForm
                 false_gakuri = False
                 Do Until false_gakuri
                     Try
-                        AuctionUtil.SearchPage += 1
+                        AuctionUtil.RetryAttempts += 1
                         nokori1 = MainBrowser.Document.All(1).InnerHtml.ToString
 
 
@@ -416,7 +416,7 @@ Partial Public Class AuctionForm
                         If nokori1.IndexOf("ガイドラインに同意して、入札する") <> -1 Then
                             MainBrowser.Document.Forms(0).InvokeMember("submit")
                             false_gakuri = True
-                            AuctionUtil.SearchPage = 0
+                            AuctionUtil.RetryAttempts = 0
                             If Me.DelayedBidCheckBox.Checked = True Then
                                 Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & GetTimestamp() & Price & "円で入札しました"
                                 Continue Do
@@ -426,11 +426,11 @@ Partial Public Class AuctionForm
                         End If
                     Catch ex As Exception
                         ' After 40 failures error 0002 is logged and the result check still runs.
-                        If AuctionUtil.SearchPage > 40 Then
+                        If AuctionUtil.RetryAttempts > 40 Then
 
                             Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & GetTimestamp() & "エラー情報：0002"
                             false_gakuri = True
-                            AuctionUtil.SearchPage = 0
+                            AuctionUtil.RetryAttempts = 0
                         End If
                         Thread.Sleep(100)
                         Application.DoEvents()
@@ -442,26 +442,26 @@ Partial Public Class AuctionForm
 
             Else
 
-                ' IsPremium is set after each rebid and cleared when the user is top bidder or the
+                ' IsRebidding is set after each rebid and cleared when the user is top bidder or the
                 ' wait for a new amount times out, which ends this loop.
-                Do While AuctionUtil.IsPremium = True
+                Do While AuctionUtil.IsRebidding = True
                     Call CheckBidResult()
                 Loop
 
             End If
 
-            ' MaxRetries holds the last bid amount seen by WaitForBidChange; clearing it keeps a
+            ' LastBidAmount holds the last bid amount seen by WaitForBidChange; clearing it keeps a
             ' new round from matching an old amount.
-            AuctionUtil.MaxRetries = 0
+            AuctionUtil.LastBidAmount = 0
         Else
 
-            If AuctionUtil.IsSearchDone = True Then
+            If AuctionUtil.IsBidRoundStarted = True Then
                 Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & vbCrLf & GetTimestamp() & "あなたが、最高入札者です。"
                 AuctionUtil.IsSilent = True
-                MainBrowser.Navigate(AuctionUtil.SearchQuery)
-                AuctionUtil.IsSearchDone = False
-                AuctionUtil.IsPremium = False
-                AuctionUtil.ResultCount = 0
+                MainBrowser.Navigate(AuctionUtil.BidAuctionUrl)
+                AuctionUtil.IsBidRoundStarted = False
+                AuctionUtil.IsRebidding = False
+                AuctionUtil.RoundBidCount = 0
 
             End If
 
@@ -483,15 +483,15 @@ Partial Public Class AuctionForm
 
     Private Sub ReadCurrentBid()
         ''入札エレメント取得
-        AuctionUtil.TimeoutSeconds = 0
+        AuctionUtil.BidFieldValue = 0
         Dim aucelement As HtmlElementCollection = MainBrowser.Document.All.GetElementsByName("Bid")
-        AuctionUtil.TimeoutSeconds = aucelement(0).GetAttribute("Value").ToString
+        AuctionUtil.BidFieldValue = aucelement(0).GetAttribute("Value").ToString
 
     End Sub
 
     ''' <summary>
-    ''' Polls the Bid field until its value differs from MaxRetries, the last amount bid.
-    ''' ElapsedSeconds counts polls, not seconds: 50 polls of 100 ms, about five seconds, end the
+    ''' Polls the Bid field until its value differs from LastBidAmount, the last amount bid.
+    ''' PollCount counts the polls: 50 polls of 100 ms, about five seconds, end the
     ''' wait and leave retrying to the timers.
     ''' </summary>
     Private Sub WaitForBidChange()
@@ -500,28 +500,28 @@ Partial Public Class AuctionForm
 
         Do Until false_one_start
             Try
-                AuctionUtil.SearchPage += 1
-                AuctionUtil.TimeoutSeconds = 0
+                AuctionUtil.RetryAttempts += 1
+                AuctionUtil.BidFieldValue = 0
                 Dim aucelement As HtmlElementCollection = MainBrowser.Document.All.GetElementsByName("Bid")
                 ''クラス変数の入札額に連動するVALUEを変数化
                 If aucelement.Count Then
-                    AuctionUtil.TimeoutSeconds = aucelement(0).GetAttribute("Value").ToString
+                    AuctionUtil.BidFieldValue = aucelement(0).GetAttribute("Value").ToString
                 Else
-                    AuctionUtil.TimeoutSeconds = 0
+                    AuctionUtil.BidFieldValue = 0
                 End If
 
                 ''今の金額と最後の金額が同じなら一定時間待つ
-                If AuctionUtil.MaxRetries = AuctionUtil.TimeoutSeconds Then
+                If AuctionUtil.LastBidAmount = AuctionUtil.BidFieldValue Then
 
                     ' Indexing the first Bid element throws if it is gone; the outer Catch retries
-                    ' without resetting ElapsedSeconds, so the count carries on.
-                    Do Until AuctionUtil.MaxRetries <> AuctionUtil.TimeoutSeconds Or AuctionUtil.ElapsedSeconds >= 50
+                    ' without resetting PollCount, so the count carries on.
+                    Do Until AuctionUtil.LastBidAmount <> AuctionUtil.BidFieldValue Or AuctionUtil.PollCount >= 50
                         Application.DoEvents()
-                        AuctionUtil.TimeoutSeconds = 0
+                        AuctionUtil.BidFieldValue = 0
                         aucelement = MainBrowser.Document.All.GetElementsByName("Bid")
                         ''クラス変数の入札額に連動するVALUEを変数化
-                        AuctionUtil.TimeoutSeconds = aucelement(0).GetAttribute("Value").ToString
-                        AuctionUtil.ElapsedSeconds += 1
+                        AuctionUtil.BidFieldValue = aucelement(0).GetAttribute("Value").ToString
+                        AuctionUtil.PollCount += 1
 
                         Thread.Sleep(100)
 
@@ -530,31 +530,31 @@ Partial Public Class AuctionForm
                 End If
 
                 ''ある一定の時間が過ぎたら再レースループを抜ける
-                If AuctionUtil.ElapsedSeconds = 50 Then
-                    AuctionUtil.IsPremium = False
+                If AuctionUtil.PollCount = 50 Then
+                    AuctionUtil.IsRebidding = False
                     Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & "再入札に失敗しました、設定時刻に再試行します。"
-                    MainBrowser.Navigate(AuctionUtil.SearchQuery)
+                    MainBrowser.Navigate(AuctionUtil.BidAuctionUrl)
                     AuctionUtil.IsSilent = False
-                    AuctionUtil.ElapsedSeconds = 0
-                    AuctionUtil.SearchPage = 0
+                    AuctionUtil.PollCount = 0
+                    AuctionUtil.RetryAttempts = 0
 
                     Exit Sub
                 End If
 
                 ' Reset here after a change was seen, and above when the wait is abandoned, so the
                 ' next wait starts its 50 polls from zero.
-                AuctionUtil.ElapsedSeconds = 0
+                AuctionUtil.PollCount = 0
 
 
                 false_one_start = True
-                AuctionUtil.SearchPage = 0
+                AuctionUtil.RetryAttempts = 0
 
             Catch ex As Exception
-                If AuctionUtil.SearchPage > 40 Then
-                    AuctionUtil.SearchPage = 0
-                    AuctionUtil.IsPremium = False
+                If AuctionUtil.RetryAttempts > 40 Then
+                    AuctionUtil.RetryAttempts = 0
+                    AuctionUtil.IsRebidding = False
                     Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & "再入札に失敗しました、設定時刻に再試行します。"
-                    MainBrowser.Navigate(AuctionUtil.SearchQuery)
+                    MainBrowser.Navigate(AuctionUtil.BidAuctionUrl)
                     AuctionUtil.IsSilent = False
                     Exit Sub
                 End If
@@ -563,52 +563,52 @@ Partial Public Class AuctionForm
             End Try
         Loop
         ''再入札
-        AuctionUtil.MaxRetries = AuctionUtil.TimeoutSeconds
+        AuctionUtil.LastBidAmount = AuctionUtil.BidFieldValue
 
         false_one_start = False
         Do Until false_one_start
             Try
-                AuctionUtil.SearchPage += 1
-                AuctionUtil.SearchResult = ""
-                AuctionUtil.SearchResult = MainBrowser.Document.All(1).InnerText.ToString
+                AuctionUtil.RetryAttempts += 1
+                AuctionUtil.BidPageText = ""
+                AuctionUtil.BidPageText = MainBrowser.Document.All(1).InnerText.ToString
                 false_one_start = True
-                AuctionUtil.SearchPage = 0
+                AuctionUtil.RetryAttempts = 0
             Catch ex As Exception
-                If AuctionUtil.SearchPage > 40 Then
+                If AuctionUtil.RetryAttempts > 40 Then
 
                     Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & GetTimestamp() & "エラー情報：0004"
                     false_one_start = True
-                    AuctionUtil.SearchPage = 0
+                    AuctionUtil.RetryAttempts = 0
                 End If
                 Thread.Sleep(100)
                 Application.DoEvents()
             End Try
         Loop
         ' If the page already names the user as top bidder, no rebid is made.
-        If AuctionUtil.SearchResult.IndexOf("最高額入札者") <> -1 Then
-            MainBrowser.Navigate(AuctionUtil.SearchQuery)
+        If AuctionUtil.BidPageText.IndexOf("最高額入札者") <> -1 Then
+            MainBrowser.Navigate(AuctionUtil.BidAuctionUrl)
             While MainBrowser.ReadyState <> WebBrowserReadyState.Complete
 
                 My.Application.DoEvents()
             End While
             AuctionUtil.IsSilent = True
             Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & vbCrLf & GetTimestamp() & "あなたが現在の最高入札者です！"
-            AuctionUtil.ResultCount = 0
-            AuctionUtil.IsPremium = False
+            AuctionUtil.RoundBidCount = 0
+            AuctionUtil.IsRebidding = False
             Me.ExecuteButton.Enabled = True
             Exit Sub
         End If
         ' 0 means no Bid field was found, and nothing is submitted.
-        If Not AuctionUtil.TimeoutSeconds = 0 Then
+        If Not AuctionUtil.BidFieldValue = 0 Then
 
 
             ' The next required amount is above the maximum, so it is handed to HandleAutoBid
             ' instead of being submitted.
-            If Not Val(AuctionUtil.TimeoutSeconds) = 0 And Val(AuctionUtil.TimeoutSeconds) > Val(AmountTextBox.Text) Then
+            If Not Val(AuctionUtil.BidFieldValue) = 0 And Val(AuctionUtil.BidFieldValue) > Val(AmountTextBox.Text) Then
                 AuctionUtil.IsSilent = False
 
 
-                HandleAutoBid(AuctionUtil.TimeoutSeconds)
+                HandleAutoBid(AuctionUtil.BidFieldValue)
 
 
                 Exit Sub
@@ -619,11 +619,11 @@ Partial Public Class AuctionForm
             ' which blocks the UI thread, the page is reloaded and bidding is left to the timers,
             ' or to HandleAutoBid(-1) once the current price reaches the maximum.
             If Me.DelayedBidCheckBox.Checked = True Then
-                AuctionUtil.IsPremium = False
+                AuctionUtil.IsRebidding = False
 
-                AuctionUtil.ResultCount = 0
+                AuctionUtil.RoundBidCount = 0
                 System.Threading.Thread.Sleep(2000)
-                MainBrowser.Navigate(AuctionUtil.SearchQuery)
+                MainBrowser.Navigate(AuctionUtil.BidAuctionUrl)
 
 
                 While MainBrowser.ReadyState <> WebBrowserReadyState.Complete
@@ -650,34 +650,34 @@ Partial Public Class AuctionForm
             false_one_start = False
             Do Until false_one_start
                 Try
-                    AuctionUtil.SearchPage += 1
+                    AuctionUtil.RetryAttempts += 1
                     ' Submitting the first form bids the amount the site already put in the Bid
                     ' field, which is the amount logged below.
                     MainBrowser.Document.Forms(0).InvokeMember("submit")
                     AuctionUtil.IsExpired = False
-                    AuctionUtil.IsPremium = True
+                    AuctionUtil.IsRebidding = True
                     false_one_start = True
-                    AuctionUtil.SearchPage = 0
+                    AuctionUtil.RetryAttempts = 0
 
 
-                    Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & GetTimestamp() & AuctionUtil.TimeoutSeconds & "円で入札しました"
+                    Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & GetTimestamp() & AuctionUtil.BidFieldValue & "円で入札しました"
                 Catch ex As Exception
-                    If AuctionUtil.SearchPage > 40 Then
+                    If AuctionUtil.RetryAttempts > 40 Then
 
                         Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & GetTimestamp() & "エラー情報：0005"
                         false_one_start = True
-                        AuctionUtil.SearchPage = 0
+                        AuctionUtil.RetryAttempts = 0
                     End If
                     Thread.Sleep(100)
                     Application.DoEvents()
                 End Try
             Loop
 
-            ' A nonzero ResultCount makes PlaceBid only check results on its next run, and
-            ' IsPremium keeps its check loop going.
-            AuctionUtil.ResultCount += 1
-            AuctionUtil.TimeoutSeconds = 0
-            AuctionUtil.IsPremium = True
+            ' A nonzero RoundBidCount makes PlaceBid only check results on its next run, and
+            ' IsRebidding keeps its check loop going.
+            AuctionUtil.RoundBidCount += 1
+            AuctionUtil.BidFieldValue = 0
+            AuctionUtil.IsRebidding = True
 
         End If
 
@@ -694,20 +694,20 @@ Partial Public Class AuctionForm
         Dim False_Nyuusatuchecker As Integer = 0
         Do Until false_one_start
             Try
-                AuctionUtil.SearchPage += 1
+                AuctionUtil.RetryAttempts += 1
                 Do Until MainBrowser.ReadyState = WebBrowserReadyState.Complete
                     Application.DoEvents()
                 Loop
 
 
-                AuctionUtil.SearchResult = ""
-                AuctionUtil.SearchResult = MainBrowser.Document.All(1).InnerHtml.ToString
+                AuctionUtil.BidPageText = ""
+                AuctionUtil.BidPageText = MainBrowser.Document.All(1).InnerHtml.ToString
                 false_one_start = True
-                AuctionUtil.SearchPage = 0
+                AuctionUtil.RetryAttempts = 0
             Catch ex As Exception
-                If AuctionUtil.SearchPage > 40 Then
+                If AuctionUtil.RetryAttempts > 40 Then
                     false_one_start = True
-                    AuctionUtil.SearchPage = 0
+                    AuctionUtil.RetryAttempts = 0
                     Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & GetTimestamp() & "エラー情報：0008"
                 End If
                 Thread.Sleep(100)
@@ -718,7 +718,7 @@ Partial Public Class AuctionForm
 
         ''取れない場合、ラストの金額に戻り再度入札
 
-        If AuctionUtil.SearchResult.IndexOf("sbutton.form.appendChild (sbtn);") <> -1 Then
+        If AuctionUtil.BidPageText.IndexOf("sbutton.form.appendChild (sbtn);") <> -1 Then
             Call WaitForBidChange()
 
         Else
@@ -727,16 +727,16 @@ Partial Public Class AuctionForm
             false_one_start = False
             Do Until false_one_start
                 Try
-                    AuctionUtil.SearchPage += 1
+                    AuctionUtil.RetryAttempts += 1
 
-                    AuctionUtil.SearchResult = ""
-                    AuctionUtil.SearchResult = MainBrowser.Document.All(1).InnerText.ToString
+                    AuctionUtil.BidPageText = ""
+                    AuctionUtil.BidPageText = MainBrowser.Document.All(1).InnerText.ToString
                     false_one_start = True
-                    AuctionUtil.SearchPage = 0
+                    AuctionUtil.RetryAttempts = 0
                 Catch ex As Exception
-                    If AuctionUtil.SearchPage > 40 Then
+                    If AuctionUtil.RetryAttempts > 40 Then
                         false_one_start = True
-                        AuctionUtil.SearchPage = 0
+                        AuctionUtil.RetryAttempts = 0
                         Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & GetTimestamp() & "エラー情報：0009"
 
 
@@ -748,8 +748,8 @@ Partial Public Class AuctionForm
             Loop
 
 
-            If AuctionUtil.SearchResult.IndexOf("最高額入札者") <> -1 Then
-                MainBrowser.Navigate(AuctionUtil.SearchQuery)
+            If AuctionUtil.BidPageText.IndexOf("最高額入札者") <> -1 Then
+                MainBrowser.Navigate(AuctionUtil.BidAuctionUrl)
 
                 While MainBrowser.ReadyState <> WebBrowserReadyState.Complete
 
@@ -757,8 +757,8 @@ Partial Public Class AuctionForm
                 End While
                 AuctionUtil.IsSilent = True
                 Me.ResultTextBox.Text = Me.ResultTextBox.Text & vbCrLf & vbCrLf & GetTimestamp() + "あなたが現在の最高入札者です！"
-                AuctionUtil.ResultCount = 0
-                AuctionUtil.IsPremium = False
+                AuctionUtil.RoundBidCount = 0
+                AuctionUtil.IsRebidding = False
                 Me.ExecuteButton.Enabled = True
                 Me.UpdateTimer.Enabled = True
                 Me.PollTimer.Enabled = True
@@ -770,7 +770,7 @@ Partial Public Class AuctionForm
 
             ' Not top bidder and no bid form: reload the item page and let the timers take over
             ' with IsSilent False.
-            MainBrowser.Navigate(AuctionUtil.SearchQuery)
+            MainBrowser.Navigate(AuctionUtil.BidAuctionUrl)
 
             While MainBrowser.ReadyState <> WebBrowserReadyState.Complete
 
@@ -840,17 +840,17 @@ Partial Public Class AuctionForm
             End If
         End If
 
-        ' While disarmed, mail is rationed: with MaxBids starting at 0, four mails go out before
-        ' IsUpgradeNotified blocks the rest. Arming clears the flag but not MaxBids, so after a
+        ' While disarmed, mail is rationed: with DisarmedMailCount starting at 0, four mails go out before
+        ' IsDisarmedMailStopped blocks the rest. Arming clears the flag but not DisarmedMailCount, so after a
         ' later disarm only one more goes out.
         If Not AuctionUtil.IsResultShown Then
-            If AuctionUtil.IsUpgradeNotified = True Then
+            If AuctionUtil.IsDisarmedMailStopped = True Then
                 Exit Sub
             Else
-                If AuctionUtil.MaxBids > 2 Then
-                    AuctionUtil.IsUpgradeNotified = True
+                If AuctionUtil.DisarmedMailCount > 2 Then
+                    AuctionUtil.IsDisarmedMailStopped = True
                 Else
-                    AuctionUtil.MaxBids += 1
+                    AuctionUtil.DisarmedMailCount += 1
                 End If
             End If
         End If

@@ -625,8 +625,8 @@ Partial Public Class AuctionForm
         AuctionUtil.IsMinimized = True
 
         If AuctionUtil.AuctionPathIndex <> -1 Then
-            If AuctionUtil.LastAuctionUrl <> AuctionUtil.SearchQuery And AuctionUtil.SearchQuery <> "" Then
-                AuctionUtil.LastAuctionUrl = AuctionUtil.SearchQuery
+            If AuctionUtil.LastAuctionUrl <> AuctionUtil.BidAuctionUrl And AuctionUtil.BidAuctionUrl <> "" Then
+                AuctionUtil.LastAuctionUrl = AuctionUtil.BidAuctionUrl
             End If
         End If
 

@@ -205,8 +205,8 @@ Partial Public Class AuctionForm
                 Loop
 
                 ' 0 means no notice has been sent yet. Case 1 does nothing, so only one notice
-                ' goes out until something resets WarningCount to 0.
-                Select Case AuctionUtil.WarningCount
+                ' goes out until something resets UpdateNoticeState to 0.
+                Select Case AuctionUtil.UpdateNoticeState
                     Case 0
                         ' An empty limit counts as 0, and a non-numeric one throws here and ends in
                         ' the outer Catch.
@@ -245,7 +245,7 @@ Partial Public Class AuctionForm
 
                             ' This is set even when sending failed, because the senders only log
                             ' their errors.
-                            AuctionUtil.WarningCount = 1
+                            AuctionUtil.UpdateNoticeState = 1
 
                         End If
                     Case 1

@@ -660,7 +660,7 @@ Partial Public Class AuctionForm
 
     'ログイン系ＯＮ/ＯＦＦ
     Private Sub SetControlsEnabled(ByVal OnOff As Boolean)
-        ' Besides the controls, this also switches IsNotifyEnabled and whether MainBrowser may
+        ' Besides the controls, this also switches IsNavigationAllowed and whether MainBrowser may
         ' navigate.
         If OnOff Then
             Me.LeftButton.Enabled = True
@@ -671,7 +671,7 @@ Partial Public Class AuctionForm
             Me.MyPageButton.Enabled = True
             Me.LoginIdTextBox.Enabled = True
             Me.PasswordTextBox.Enabled = True
-            AuctionUtil.IsNotifyEnabled = True
+            AuctionUtil.IsNavigationAllowed = True
             Me.LayoutOneRadio.Enabled = True
             Me.LayoutTwoRadio.Enabled = True
             Me.LayoutThreeRadio.Enabled = True
@@ -685,7 +685,7 @@ Partial Public Class AuctionForm
             Me.MyPageButton.Enabled = False
             Me.LoginIdTextBox.Enabled = False
             Me.PasswordTextBox.Enabled = False
-            AuctionUtil.IsNotifyEnabled = False
+            AuctionUtil.IsNavigationAllowed = False
             Me.LayoutOneRadio.Enabled = False
             Me.LayoutTwoRadio.Enabled = False
             Me.LayoutThreeRadio.Enabled = False
@@ -730,27 +730,27 @@ Partial Public Class AuctionForm
         AuctionUtil.IsReloading = False
         AuctionUtil.IsUpdatingCurrentUrl = False
         AuctionUtil.IsResultSaved = False
-        AuctionUtil.IsNotifyEnabled = True
+        AuctionUtil.IsNavigationAllowed = True
         AuctionUtil.HasBuyNowPrice = False
         SetControlsEnabled(True)
         PcOffCheckBox.Checked = False
         DelayedBidCheckBox.Checked = False
-        AuctionUtil.SearchPage = 0
-        AuctionUtil.SearchCount = 0
+        AuctionUtil.RetryAttempts = 0
+        AuctionUtil.StatusErrorCount = 0
         AuctionUtil.IsSilent = False
         AuctionUtil.ItemQuantity = 0
         AuctionUtil.ItemCount = 0
         AuctionUtil.IsMinimized = True
         AuctionUtil.CountdownTicks = 0
         AuctionUtil.LeftOffset = 0
-        AuctionUtil.UpgradeStep = 0
+        AuctionUtil.InsuranceCheckPrice = 0
         AuctionUtil.LoginPromptState = 0
         AuctionUtil.Status = ""
-        AuctionUtil.IsAutoRefresh = True
-        AuctionUtil.ElapsedSeconds = 0
+        AuctionUtil.IsInsuranceBidEnabled = True
+        AuctionUtil.PollCount = 0
         AuctionUtil.CurrentPrice = 0
         AuctionUtil.RowIndex = 0
-        AuctionUtil.IsFreeVersion = False
+        AuctionUtil.IsPausedAtLimit = False
         CountdownTimer.Enabled = True
         SaveButton.Font = New System.Drawing.Font("ＭＳ ゴシック", 9, System.Drawing.FontStyle.Bold)
         SaveButton.ForeColor = Color.Black
@@ -766,24 +766,24 @@ Partial Public Class AuctionForm
         BidSecondsComboBox.Text = 60
         MainBrowser.AllowNavigation = True
 
-        AuctionUtil.IsSearchDone = False
-        AuctionUtil.LastError = ""
+        AuctionUtil.IsBidRoundStarted = False
+        AuctionUtil.PageText = ""
         AuctionUtil.AuctionPathIndex = 0
         AuctionUtil.TimeLeftText = ""
         OffRadioButton.Checked = True
         AuctionUtil.StatusTicks = 0
-        AuctionUtil.WarningCount = 0
-        AuctionUtil.TimeoutSeconds = 0
-        AuctionUtil.MaxRetries = 0
-        AuctionUtil.ResultCount = 0
-        AuctionUtil.IsPremium = False
+        AuctionUtil.UpdateNoticeState = 0
+        AuctionUtil.BidFieldValue = 0
+        AuctionUtil.LastBidAmount = 0
+        AuctionUtil.RoundBidCount = 0
+        AuctionUtil.IsRebidding = False
         AuctionUtil.IsPageInfoRead = False
-        AuctionUtil.IsShareware = False
-        AuctionUtil.SearchResult = ""
+        AuctionUtil.IsBidRequested = False
+        AuctionUtil.BidPageText = ""
         AuctionUtil.IsExpired = False
         AuctionUtil.IsSearchEnabled = True
         AuctionUtil.IsCountingDown = False
-        AuctionUtil.IsEnabled = True
+        AuctionUtil.IsBlinkOn = True
         AuctionIdTextBox.Text = ""
         CountDownTextBox.Text = ""
         UrlTextBox.Text = ""
@@ -803,25 +803,25 @@ Partial Public Class AuctionForm
         AuctionUtil.IsReloading = False
         AuctionUtil.IsUpdatingCurrentUrl = False
         AuctionUtil.IsResultSaved = False
-        AuctionUtil.IsNotifyEnabled = True
+        AuctionUtil.IsNavigationAllowed = True
         AuctionUtil.HasBuyNowPrice = False
         PcOffCheckBox.Checked = False
         DelayedBidCheckBox.Checked = False
-        AuctionUtil.SearchPage = 0
-        AuctionUtil.SearchCount = 0
+        AuctionUtil.RetryAttempts = 0
+        AuctionUtil.StatusErrorCount = 0
         AuctionUtil.IsSilent = False
         AuctionUtil.ItemQuantity = 0
         AuctionUtil.ItemCount = 0
         AuctionUtil.CountdownTicks = 0
         AuctionUtil.LeftOffset = 0
-        AuctionUtil.UpgradeStep = 0
+        AuctionUtil.InsuranceCheckPrice = 0
         AuctionUtil.LoginPromptState = 0
         AuctionUtil.Status = ""
-        AuctionUtil.IsAutoRefresh = True
-        AuctionUtil.ElapsedSeconds = 0
+        AuctionUtil.IsInsuranceBidEnabled = True
+        AuctionUtil.PollCount = 0
         AuctionUtil.CurrentPrice = 0
         AuctionUtil.RowIndex = 0
-        AuctionUtil.IsFreeVersion = False
+        AuctionUtil.IsPausedAtLimit = False
         CountdownTimer.Enabled = True
         SaveButton.Font = New System.Drawing.Font("ＭＳ ゴシック", 9, System.Drawing.FontStyle.Bold)
         SaveButton.ForeColor = Color.Black
@@ -836,24 +836,24 @@ Partial Public Class AuctionForm
         BidSecondsComboBox.Text = 60
         MainBrowser.AllowNavigation = True
 
-        AuctionUtil.IsSearchDone = False
-        AuctionUtil.LastError = ""
+        AuctionUtil.IsBidRoundStarted = False
+        AuctionUtil.PageText = ""
         AuctionUtil.AuctionPathIndex = 0
         AuctionUtil.TimeLeftText = ""
         OffRadioButton.Checked = True
         AuctionUtil.StatusTicks = 0
-        AuctionUtil.WarningCount = 0
-        AuctionUtil.TimeoutSeconds = 0
-        AuctionUtil.MaxRetries = 0
-        AuctionUtil.ResultCount = 0
-        AuctionUtil.IsPremium = False
+        AuctionUtil.UpdateNoticeState = 0
+        AuctionUtil.BidFieldValue = 0
+        AuctionUtil.LastBidAmount = 0
+        AuctionUtil.RoundBidCount = 0
+        AuctionUtil.IsRebidding = False
         AuctionUtil.IsPageInfoRead = False
-        AuctionUtil.IsShareware = False
-        AuctionUtil.SearchResult = ""
+        AuctionUtil.IsBidRequested = False
+        AuctionUtil.BidPageText = ""
         AuctionUtil.IsExpired = False
         AuctionUtil.IsSearchEnabled = True
         AuctionUtil.IsCountingDown = False
-        AuctionUtil.IsEnabled = True
+        AuctionUtil.IsBlinkOn = True
         AuctionIdTextBox.Text = ""
         CountDownTextBox.Text = ""
         UrlTextBox.Text = ""

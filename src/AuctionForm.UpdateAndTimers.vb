@@ -5,7 +5,7 @@ Partial Public Class AuctionForm
     Inherits System.Windows.Forms.Form
 
     Private Sub OnSubmitClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SendButton.Click
-        ' Each selected option needs its own registered value before sending. IsUpgradeNotified is
+        ' Each selected option needs its own registered value before sending. IsDisarmedMailStopped is
         ' cleared so the notification goes out again.
         If OffRadioButton.Checked Then
             MsgBox("送信先を選択してください")
@@ -14,7 +14,7 @@ Partial Public Class AuctionForm
                 If AuctionUtil.RecipientAddress1 = "" Then
                     MsgBox("アドレスが未登録です")
                 Else
-                    AuctionUtil.IsUpgradeNotified = False
+                    AuctionUtil.IsDisarmedMailStopped = False
                     SendNotification()
                 End If
             End If
@@ -22,7 +22,7 @@ Partial Public Class AuctionForm
                 If AuctionUtil.RecipientAddress2 = "" Then
                     MsgBox("アドレスが未登録です")
                 Else
-                    AuctionUtil.IsUpgradeNotified = False
+                    AuctionUtil.IsDisarmedMailStopped = False
                     SendNotification()
                 End If
             End If
@@ -152,15 +152,15 @@ Partial Public Class AuctionForm
     ''' </summary>
     Private Sub ResetAutoBidState(ByVal i As Integer)
         AuctionUtil.IsSilent = False
-        AuctionUtil.TimeoutSeconds = 0
-        AuctionUtil.MaxRetries = 0
-        AuctionUtil.ResultCount = 0
+        AuctionUtil.BidFieldValue = 0
+        AuctionUtil.LastBidAmount = 0
+        AuctionUtil.RoundBidCount = 0
         AuctionUtil.IsResultShown = False
-        AuctionUtil.IsPremium = False
+        AuctionUtil.IsRebidding = False
         PollTimer.Enabled = False
-        AuctionUtil.IsShareware = False
-        AuctionUtil.SearchCount = 0
-        AuctionUtil.SearchPage = 0
+        AuctionUtil.IsBidRequested = False
+        AuctionUtil.StatusErrorCount = 0
+        AuctionUtil.RetryAttempts = 0
         'ボタンセットアップ
         SaveButton.Text = "自動入札開始"
         SaveButton.ForeColor = Color.Black
@@ -186,17 +186,17 @@ Partial Public Class AuctionForm
 
 
     ''' <summary>
-    ''' A subset of ResetAutoBidState with no UI or timer changes. IsResultShown and IsShareware are
+    ''' A subset of ResetAutoBidState with no UI or timer changes. IsResultShown and IsBidRequested are
     ''' left as they were.
     ''' </summary>
     Private Sub ClearBidState()
         AuctionUtil.IsSilent = False
-        AuctionUtil.TimeoutSeconds = 0
-        AuctionUtil.MaxRetries = 0
-        AuctionUtil.ResultCount = 0
-        AuctionUtil.IsPremium = False
-        AuctionUtil.SearchCount = 0
-        AuctionUtil.SearchPage = 0
+        AuctionUtil.BidFieldValue = 0
+        AuctionUtil.LastBidAmount = 0
+        AuctionUtil.RoundBidCount = 0
+        AuctionUtil.IsRebidding = False
+        AuctionUtil.StatusErrorCount = 0
+        AuctionUtil.RetryAttempts = 0
     End Sub
 
     ''' <summary>
@@ -217,10 +217,10 @@ Partial Public Class AuctionForm
             End If
             '入札予定価格
             i = CInt(AmountTextBox.Text)
-            AuctionUtil.IsFreeVersion = True
+            AuctionUtil.IsPausedAtLimit = True
             ' Waits one second before reloading the item page.
             System.Threading.Thread.Sleep(1000)
-            MainBrowser.Navigate(AuctionUtil.SearchQuery)
+            MainBrowser.Navigate(AuctionUtil.BidAuctionUrl)
             ' Busy-waits while pumping messages, so timer ticks and clicks can run inside this
             ' loop.
             Do While MainBrowser.ReadyState <> WebBrowserReadyState.Complete
@@ -260,7 +260,7 @@ Partial Public Class AuctionForm
             ResultTextBox.Text = ResultTextBox.Text + ControlChars.CrLf + ControlChars.CrLf & GetTimestamp() & "設定価格 " & AmountTextBox.Text & "円に到達、自動入札を解除しました" & ControlChars.CrLf
             i = CInt(AmountTextBox.Text)
             System.Threading.Thread.Sleep(1000)
-            MainBrowser.Navigate(AuctionUtil.SearchQuery)
+            MainBrowser.Navigate(AuctionUtil.BidAuctionUrl)
             Do While MainBrowser.ReadyState <> WebBrowserReadyState.Complete
                 My.Application.DoEvents()
             Loop
@@ -285,12 +285,12 @@ Partial Public Class AuctionForm
             Try
                 ' The retry counter is shared with ReadMinimumBid and SubmitBid. It must be 0 on
                 ' entry, or fewer retries remain.
-                AuctionUtil.SearchPage = AuctionUtil.SearchPage + 1
+                AuctionUtil.RetryAttempts = AuctionUtil.RetryAttempts + 1
                 AL = MainBrowser.Document.All.Item(0).InnerText.ToString
                 AT = AL
-                ' SearchPage doubles as the attempt counter. The first attempt reads after
+                ' RetryAttempts doubles as the attempt counter. The first attempt reads after
                 ' "現在の価格", and every retry falls back to "即決価格".
-                If AuctionUtil.SearchPage <= 1 Then
+                If AuctionUtil.RetryAttempts <= 1 Then
                     AT = AT.Substring(AT.IndexOf("現在の価格") + 8, 16).Trim
                 Else
                     AT = AT.Substring(AT.IndexOf("即決価格") + 8, 16).Trim
@@ -300,15 +300,15 @@ Partial Public Class AuctionForm
                 AT = AT.Substring(0, AT.IndexOf("円"))
                 AK = AT.Replace(",", "")
                 A = True
-                AuctionUtil.SearchPage = 0
+                AuctionUtil.RetryAttempts = 0
             Catch ex As System.Exception
 
                 ' Gives up after 15 failed attempts, about 100 ms apart. It returns -1, logs error
                 ' 0005 and resets the counter so the next caller starts from zero.
-                If AuctionUtil.SearchPage > 15 Then
+                If AuctionUtil.RetryAttempts > 15 Then
                     O = -1
                     ResultTextBox.Text = ResultTextBox.Text + ControlChars.CrLf & GetTimestamp() & "エラー情報：0005"
-                    AuctionUtil.SearchPage = 0
+                    AuctionUtil.RetryAttempts = 0
                     Return O
                 Else
                     System.Threading.Thread.Sleep(100)
@@ -328,21 +328,21 @@ Partial Public Class AuctionForm
         Dim V As Object = ""
         While A = False
             Try
-                AuctionUtil.SearchPage = AuctionUtil.SearchPage + 1
-                AuctionUtil.LastError = ""
-                AuctionUtil.LastError = MainBrowser.Document.All.Item(0).InnerText.ToString
+                AuctionUtil.RetryAttempts = AuctionUtil.RetryAttempts + 1
+                AuctionUtil.PageText = ""
+                AuctionUtil.PageText = MainBrowser.Document.All.Item(0).InnerText.ToString
 
                 ' Takes the 7 characters before " 円以上の金額で入札できます", so "  1,500" becomes 1500. If
                 ' the phrase is missing, the start index is negative, which throws and is retried.
-                AK = AuctionUtil.LastError.Substring(AuctionUtil.LastError.IndexOf(" 円以上の金額で入札できます") - 7, 7).Trim.Replace(",", "")
+                AK = AuctionUtil.PageText.Substring(AuctionUtil.PageText.IndexOf(" 円以上の金額で入札できます") - 7, 7).Trim.Replace(",", "")
 
                 A = True
-                AuctionUtil.SearchPage = 0
+                AuctionUtil.RetryAttempts = 0
             Catch ex As System.Exception
 
-                If AuctionUtil.SearchPage > 15 Then
+                If AuctionUtil.RetryAttempts > 15 Then
                     O = -1
-                    AuctionUtil.SearchPage = 0
+                    AuctionUtil.RetryAttempts = 0
                     Return O
                 Else
                     System.Threading.Thread.Sleep(100)
@@ -388,13 +388,13 @@ Partial Public Class AuctionForm
         ' throws and counts as a failed check.
         Do While A = False
             Try
-                AuctionUtil.SearchPage = AuctionUtil.SearchPage + 1
+                AuctionUtil.RetryAttempts = AuctionUtil.RetryAttempts + 1
                 '状況チェック
                 AL = Browser.Document.All.Item(1).InnerHtml.ToString
                 If AL.IndexOf("ガイドラインに同意して、入札する") <> -1 Then
                     O = True
                     A = True
-                    AuctionUtil.SearchPage = 0
+                    AuctionUtil.RetryAttempts = 0
                 Else
                     Throw New Exception
 
@@ -402,9 +402,9 @@ Partial Public Class AuctionForm
 
             Catch ex As System.Exception
                 ' After 40 failed checks, about 100 ms apart, it stops and returns False.
-                If AuctionUtil.SearchPage > 40 Then
+                If AuctionUtil.RetryAttempts > 40 Then
                     A = True
-                    AuctionUtil.SearchPage = 0
+                    AuctionUtil.RetryAttempts = 0
                     O = False
                 End If
                 System.Threading.Thread.Sleep(100)
@@ -656,30 +656,30 @@ Partial Public Class AuctionForm
             If AuctionUtil.IsExpired Then Exit Sub
             If UpdateTimer.Enabled = False Then Exit Sub
             If AuctionUtil.TimeLeft = 0 Or AuctionUtil.TimeLeft = -1 Then Exit Sub
-            If AuctionUtil.IsShareware Then Exit Sub
+            If AuctionUtil.IsBidRequested Then Exit Sub
             ' Triggers once remaining falls below the combo value minus 2. For example, a combo
             ' value of 10 triggers at 7 or less, and only while under 60 remain.
-            If Val(BidSecondsComboBox.Text) - 2 > AuctionUtil.TimeLeft And AuctionUtil.IsAutoRefresh Then
+            If Val(BidSecondsComboBox.Text) - 2 > AuctionUtil.TimeLeft And AuctionUtil.IsInsuranceBidEnabled Then
                 If AuctionUtil.TimeLeft < 60 And Not AuctionUtil.IsSilent Then
                     MainBrowser.Refresh()
                     Do While MainBrowser.ReadyState <> WebBrowserReadyState.Complete
                         My.Application.DoEvents()
                     Loop
-                    AuctionUtil.UpgradeStep = ReadCurrentPrice()
-                    ' If the price is still below the maximum, IsShareware is set so this fires
+                    AuctionUtil.InsuranceCheckPrice = ReadCurrentPrice()
+                    ' If the price is still below the maximum, IsBidRequested is set so this fires
                     ' only once. An unreadable price (-1) also passes this test and additionally
                     ' turns auto refresh off.
-                    If AuctionUtil.UpgradeStep < Val(AmountTextBox.Text) Then
+                    If AuctionUtil.InsuranceCheckPrice < Val(AmountTextBox.Text) Then
                         ResultTextBox.Text = ResultTextBox.Text + ControlChars.CrLf & GetTimestamp() & "保険入札機能ＯＮ" & "[" & AuctionUtil.TimeLeft & "]"
-                        If AuctionUtil.UpgradeStep = -1 Then
-                            AuctionUtil.IsShareware = True
-                            AuctionUtil.IsAutoRefresh = False
+                        If AuctionUtil.InsuranceCheckPrice = -1 Then
+                            AuctionUtil.IsBidRequested = True
+                            AuctionUtil.IsInsuranceBidEnabled = False
                         Else
-                            AuctionUtil.IsShareware = True
+                            AuctionUtil.IsBidRequested = True
                         End If
                     Else
                         ' The price has already reached the maximum, so refreshing stops.
-                        AuctionUtil.IsAutoRefresh = False
+                        AuctionUtil.IsInsuranceBidEnabled = False
                     End If
                 End If
             End If
@@ -706,12 +706,12 @@ Partial Public Class AuctionForm
                 AuctionUtil.HoursLeft = Math.Floor((AuctionUtil.TimeLeft - (AuctionUtil.DaysLeft * 86400)) / (60 * 60))
                 AuctionUtil.MinutesLeft = Math.Floor((AuctionUtil.TimeLeft - (AuctionUtil.DaysLeft * 86400) - (AuctionUtil.HoursLeft * 3600)) / 60)
                 AuctionUtil.SecondsLeft = AuctionUtil.TimeLeft - (AuctionUtil.DaysLeft * 86400) - (AuctionUtil.HoursLeft * 3600) - (AuctionUtil.MinutesLeft * 60)
-                ' IsEnabled flips on every counting tick, giving a two-phase signal that
+                ' IsBlinkOn flips on every counting tick, giving a two-phase signal that
                 ' alternates each tick.
-                If AuctionUtil.IsEnabled Then
-                    AuctionUtil.IsEnabled = False
+                If AuctionUtil.IsBlinkOn Then
+                    AuctionUtil.IsBlinkOn = False
                 Else
-                    AuctionUtil.IsEnabled = True
+                    AuctionUtil.IsBlinkOn = True
                 End If
                 AuctionUtil.IsCountingDown = True
 

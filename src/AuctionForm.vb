@@ -26,8 +26,8 @@ Partial Public Class AuctionForm
                         End If
 
                         If AuctionUtil.TimeLeft >= Val(BidSecondsComboBox.Text) And AuctionUtil.TimeLeft <= Val(BidSecondsComboBox.Text) + 300 Then
-                            If AuctionUtil.LogoutAfterBid = False And AuctionUtil.IsUpdating = False Then
-                                AuctionUtil.IsUpdating = True
+                            If AuctionUtil.LogoutAfterBid = False And AuctionUtil.IsGuestLoginChecked = False Then
+                                AuctionUtil.IsGuestLoginChecked = True
                                 AuctionUtil.CheckGuestLogin()
                             End If
                         End If
@@ -69,8 +69,8 @@ Partial Public Class AuctionForm
                         MainBrowser.AllowNavigation = True
                         SleepWithButtonsLocked(5000)
 
-                        If AuctionUtil.SearchQuery <> "" Then
-                            MainBrowser.Navigate(AuctionUtil.SearchQuery)
+                        If AuctionUtil.BidAuctionUrl <> "" Then
+                            MainBrowser.Navigate(AuctionUtil.BidAuctionUrl)
                         Else
                             MainBrowser.Navigate(CurrentUrlTextBox.Text)
                         End If
@@ -98,7 +98,7 @@ Partial Public Class AuctionForm
                         End If
                         ResultTextBox.Text = ResultTextBox.Text & vbNewLine & vbNewLine & GetTimestamp() & "★終値は" & ReadCurrentPrice() & "円です★"
 
-                        If PcOffCheckBox.Checked And AuctionUtil.SearchQuery <> "" Then
+                        If PcOffCheckBox.Checked And AuctionUtil.BidAuctionUrl <> "" Then
                             ResultTextBox.Text = ResultTextBox.Text & vbNewLine & vbNewLine & GetTimestamp() & "ＰＣをシャットダウン実行"
                         End If
 
@@ -153,7 +153,7 @@ Partial Public Class AuctionForm
 
                         Try
 
-                            AuctionUtil.SearchPage = AuctionUtil.SearchPage + 1
+                            AuctionUtil.RetryAttempts = AuctionUtil.RetryAttempts + 1
 
                             timeinfo = MainBrowser.Document.All(0).InnerText.ToString
 
@@ -169,16 +169,16 @@ Partial Public Class AuctionForm
                                 GetTimeButton.Enabled = True
                                 SaveButton.Enabled = True
                                 retry_flag = True
-                                AuctionUtil.SearchPage = 0
+                                AuctionUtil.RetryAttempts = 0
                                 Continue While
                             End If
 
                         Catch ex As Exception
-                            If AuctionUtil.SearchPage > 20 Then
+                            If AuctionUtil.RetryAttempts > 20 Then
                                 ResultTextBox.Text = ResultTextBox.Text & vbNewLine & vbNewLine & GetTimestamp() & "エラー情報：0100"
                                 AuctionUtil.IsPageInfoRead = True
                                 retry_flag = True
-                                AuctionUtil.SearchPage = 0
+                                AuctionUtil.RetryAttempts = 0
                             End If
                             Thread.Sleep(100)
                             Application.DoEvents()
@@ -424,19 +424,19 @@ Partial Public Class AuctionForm
 
             End Try
 
-            If AuctionUtil.IsShareware = True And AuctionUtil.IsResultShown = True And AuctionUtil.IsExpired = False Then
+            If AuctionUtil.IsBidRequested = True And AuctionUtil.IsResultShown = True And AuctionUtil.IsExpired = False Then
                 ExecuteButton.Enabled = False
                 MainBrowser.AllowNavigation = True
                 PlaceBid()
 
-                AuctionUtil.IsShareware = False
+                AuctionUtil.IsBidRequested = False
 
                 'ページが読み込み完了するまで待つ
                 While MainBrowser.ReadyState <> WebBrowserReadyState.Complete
                     My.Application.DoEvents()
                 End While
 
-                If AuctionUtil.IsNotifyEnabled = False Then MainBrowser.AllowNavigation = False
+                If AuctionUtil.IsNavigationAllowed = False Then MainBrowser.AllowNavigation = False
 
                 ExecuteButton.Enabled = True
             End If
@@ -446,7 +446,7 @@ Partial Public Class AuctionForm
                 '10秒前に再取得
                 MainBrowser.AllowNavigation = True
                 ReadRemainingTime()
-                MainBrowser.Navigate(AuctionUtil.SearchQuery)
+                MainBrowser.Navigate(AuctionUtil.BidAuctionUrl)
             End If
 
 
@@ -459,29 +459,29 @@ Partial Public Class AuctionForm
                     While MainBrowser.ReadyState <> WebBrowserReadyState.Complete
                         My.Application.DoEvents()
                     End While
-                    If AuctionUtil.IsNotifyEnabled = False Then MainBrowser.AllowNavigation = False
+                    If AuctionUtil.IsNavigationAllowed = False Then MainBrowser.AllowNavigation = False
                 End If
             End If
 
             '前に再取得
             If AuctionUtil.TimeLeft > 0 And AuctionUtil.IsExpired = False And AuctionUtil.IsResultShown = True Then
-                If AuctionUtil.IsPremium = True And AuctionUtil.ResultCount <> 0 Then
+                If AuctionUtil.IsRebidding = True And AuctionUtil.RoundBidCount <> 0 Then
                     MainBrowser.AllowNavigation = True
                     PlaceBid()
                     'ページが読み込み完了するまで待つ
                     While MainBrowser.ReadyState <> WebBrowserReadyState.Complete
                         My.Application.DoEvents()
                     End While
-                    If AuctionUtil.IsNotifyEnabled = False Then MainBrowser.AllowNavigation = False
+                    If AuctionUtil.IsNavigationAllowed = False Then MainBrowser.AllowNavigation = False
                 End If
             End If
 
         Catch ex As Exception
-            AuctionUtil.SearchCount = AuctionUtil.SearchCount + 1
-            If AuctionUtil.SearchCount > 5 Then
-                AuctionUtil.IsAutoRefresh = False
+            AuctionUtil.StatusErrorCount = AuctionUtil.StatusErrorCount + 1
+            If AuctionUtil.StatusErrorCount > 5 Then
+                AuctionUtil.IsInsuranceBidEnabled = False
             Else
-                AuctionUtil.IsAutoRefresh = True
+                AuctionUtil.IsInsuranceBidEnabled = True
                 AuctionUtil.IsSilent = False
             End If
 
@@ -491,7 +491,7 @@ Partial Public Class AuctionForm
             '再接続の場合
             PollTimer.Enabled = True
             CountdownTimer.Enabled = True
-            MainBrowser.Navigate(AuctionUtil.SearchQuery)
+            MainBrowser.Navigate(AuctionUtil.BidAuctionUrl)
             ReadRemainingTime()
             ResultTextBox.Text = ResultTextBox.Text & vbNewLine & GetTimestamp() & "エラー情報：9999" & vbNewLine & "[" & AuctionUtil.TimeLeft & "]"
         End Try
@@ -828,7 +828,7 @@ Partial Public Class AuctionForm
 
     Private Sub ArmPendingBid()
 
-        AuctionUtil.IsShareware = True
+        AuctionUtil.IsBidRequested = True
 
     End Sub
 

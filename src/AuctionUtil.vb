@@ -89,7 +89,7 @@ Module AuctionUtil
     Public PurchaseThanksMessage As String = "ご購入ありがとうございます。今後「dallanor」のアップデート情報は作者HPからご確認ください" & vbNewLine & "パスワードは、大切に保管してください。"
 
     Public MarkerPrefix As String = "@["
-    Public IsUpdating As Boolean = False
+    Public IsGuestLoginChecked As Boolean = False
     Public CurrentUrl As String = ""
     Public HasSavedLogin As Boolean = False
     Public ItemQuantity As Integer = 0
@@ -99,25 +99,25 @@ Module AuctionUtil
     Public RowIndex As Integer = 0
     Public InstallPath As String = "atu\20"
 
-    Public IsFreeVersion As Boolean = False
-    Public IsUpgradeNotified As Boolean = False
+    Public IsPausedAtLimit As Boolean = False
+    Public IsDisarmedMailStopped As Boolean = False
 
 
     Public UpgradeMessage As String = "dallanorを現在の【フリー版】→【シェアウェア版】へ" + vbNewLine & _
                           "自動的にアップデートし再起動します" + vbNewLine & vbNewLine + _
                           "再起動後全ての機能が使用可能になります"
 
-    Public UpgradeStep As Integer = 0
+    Public InsuranceCheckPrice As Integer = 0
 
     Public IsPageInfoRead As Boolean = False
 
-    Public IsShareware As Boolean = False
+    Public IsBidRequested As Boolean = False
     Public TimeLeftText As String = ""
     Public ToFlag As String = "/TO"
     Public TimeLeft As Integer = -1
     Public StatusTicks As Integer = 0
-    Public WarningCount As Integer = 0
-    Public IsEnabled As Boolean = True
+    Public UpdateNoticeState As Integer = 0
+    Public IsBlinkOn As Boolean = True
     Public Status As String = ""
     Public DatePrefix As String = "12/"
     Public IsVisible As Boolean = True
@@ -138,21 +138,21 @@ Module AuctionUtil
     Public IsMinimized As Boolean = False
     Public LastAuctionUrl As String = ""
     Public BidCount As Integer = 0
-    Public MaxBids As Integer = 0
+    Public DisarmedMailCount As Integer = 0
 
     Public CountdownTicks As Integer = 0
 
 
-    Public IsAutoRefresh As Boolean = True
+    Public IsInsuranceBidEnabled As Boolean = True
 
     Public LoginPromptState As Integer = 0
 
     Public IsSilent As Boolean = False
-    Public TimeoutSeconds As Integer = 0
-    Public MaxRetries As Integer = 0
-    Public ElapsedSeconds As Integer = 0
-    Public LastError As String = ""
-    Public IsPremium As Boolean = False
+    Public BidFieldValue As Integer = 0
+    Public LastBidAmount As Integer = 0
+    Public PollCount As Integer = 0
+    Public PageText As String = ""
+    Public IsRebidding As Boolean = False
     Public IsExpired As Boolean = False
     Public IsRatingBrowserLoaded As Boolean = False
     Public IsSellerAuctionsBrowserLoaded As Boolean = False
@@ -166,23 +166,23 @@ Module AuctionUtil
     Public IsUpdatingCurrentUrl As Boolean = False
     Public IsSearchEnabled As Boolean = True
 
-    Public SearchPage As Integer = 0
+    Public RetryAttempts As Integer = 0
 
-    Public SearchCount As Integer = 0
-    Public SearchQuery As String = ""
+    Public StatusErrorCount As Integer = 0
+    Public BidAuctionUrl As String = ""
 
-    Public IsSearchDone As Boolean = False
+    Public IsBidRoundStarted As Boolean = False
 
-    Public SearchResult As String = ""
+    Public BidPageText As String = ""
 
 
-    Public ResultCount As Integer = 0
+    Public RoundBidCount As Integer = 0
 
     Public IsResultShown As Boolean = False
 
     Public IsResultSaved As Boolean = False
 
-    Public IsNotifyEnabled As Boolean = True
+    Public IsNavigationAllowed As Boolean = True
 
     Public HasBuyNowPrice As Boolean = False
     Public HasNoAutoExtension As Boolean = False
