@@ -191,7 +191,7 @@ Partial Public Class AuctionForm
             If Me.PhoneWatchCheckBox.Checked = True Then
                 CheckStartingBid()
             End If
-            If AuctionUtil.IsVisible = False Then
+            If AuctionUtil.SellerPanesEnabled = False Then
                 ' Disposed browsers cannot be used again, and disarming does not recreate them.
                 RatingBrowser.Dispose()
                 SellerAuctionsBrowser.Dispose()

@@ -57,51 +57,51 @@ Partial Public Class AuctionForm
 
         Try
 
-            If AuctionUtil.CookieText <> "" Then
-                Select Case AuctionUtil.ResponseText
+            If AuctionUtil.StartWidth <> "" Then
+                Select Case AuctionUtil.StartWindowState
                     Case "-1"
                         Me.WindowState = FormWindowState.Maximized
                     Case "-2"
                         Me.WindowState = FormWindowState.Maximized
                     Case "-3"
-                        Me.Size = New Size(CInt(AuctionUtil.CookieText), CInt(AuctionUtil.ReferrerUrl))
+                        Me.Size = New Size(CInt(AuctionUtil.StartWidth), CInt(AuctionUtil.StartHeight))
                 End Select
             End If
 
 
-            If AuctionUtil.ItemUrls(0) = "1" Then
+            If AuctionUtil.BidOptionsInfo(0) = "1" Then
                 OffRadioButton.Checked = True
-            ElseIf AuctionUtil.ItemUrls(0) = "2" Then
+            ElseIf AuctionUtil.BidOptionsInfo(0) = "2" Then
                 MailOneRadio.Checked = True
-            ElseIf AuctionUtil.ItemUrls(0) = "3" Then
+            ElseIf AuctionUtil.BidOptionsInfo(0) = "3" Then
                 MailTwoRadio.Checked = True
             End If
 
-            If AuctionUtil.ItemUrls(1) = "True" Then
+            If AuctionUtil.BidOptionsInfo(1) = "True" Then
                 PhoneWatchCheckBox.Checked = True
             Else
                 PhoneWatchCheckBox.Checked = False
             End If
 
-            If AuctionUtil.ItemUrls(2) = "True" Then
+            If AuctionUtil.BidOptionsInfo(2) = "True" Then
                 PcOffCheckBox.Checked = True
             Else
                 PcOffCheckBox.Checked = False
             End If
 
-            If AuctionUtil.ItemUrls(3) = "True" Then
+            If AuctionUtil.BidOptionsInfo(3) = "True" Then
                 DelayedBidCheckBox.Checked = True
             Else
                 DelayedBidCheckBox.Checked = False
             End If
 
-            BidSecondsComboBox.Text = AuctionUtil.ItemUrls(4)
-            UrlTextBox.Text = AuctionUtil.ItemUrls(5)
-            AuctionIdTextBox.Text = AuctionUtil.ItemUrls(6)
+            BidSecondsComboBox.Text = AuctionUtil.BidOptionsInfo(4)
+            UrlTextBox.Text = AuctionUtil.BidOptionsInfo(5)
+            AuctionIdTextBox.Text = AuctionUtil.BidOptionsInfo(6)
 
             If AuctionUtil.ShowLastPageAtStart = True Then
-                If AuctionUtil.ItemUrls(7) <> "" Then
-                    MainBrowser.Navigate(AuctionUtil.ItemUrls(7))
+                If AuctionUtil.BidOptionsInfo(7) <> "" Then
+                    MainBrowser.Navigate(AuctionUtil.BidOptionsInfo(7))
                 End If
             End If
 
@@ -122,26 +122,26 @@ Partial Public Class AuctionForm
 
 
             If AuctionUtil.ShowLastPageAtStart = True Then
-                If AuctionUtil.ItemUrls(7) <> "" Then
-                    If AuctionUtil.ItemUrls(7).IndexOf("auctions.yahoo.co.jp/jp/auction/") = -1 Then
+                If AuctionUtil.BidOptionsInfo(7) <> "" Then
+                    If AuctionUtil.BidOptionsInfo(7).IndexOf("auctions.yahoo.co.jp/jp/auction/") = -1 Then
                         NowActive = True
                     End If
                 End If
             End If
 
 
-            If AuctionUtil.IsVisible = True And NowActive = False Then
+            If AuctionUtil.SellerPanesEnabled = True And NowActive = False Then
 
-                Select Case AuctionUtil.ItemNames(5)
+                Select Case AuctionUtil.LayoutInfo(5)
                     Case 0
                         LayoutOneRadio.Checked = True
                         MainSplitter.Panel1Collapsed = False
                         RightSplitter.Panel1Collapsed = True
                         ContentSplitter.Panel1Collapsed = True
-                        MainSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(0))
-                        RightSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(2))
-                        ContentSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(3))
-                        OuterSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(4))
+                        MainSplitter.SplitterDistance = CInt(AuctionUtil.LayoutInfo(0))
+                        RightSplitter.SplitterDistance = CInt(AuctionUtil.LayoutInfo(2))
+                        ContentSplitter.SplitterDistance = CInt(AuctionUtil.LayoutInfo(3))
+                        OuterSplitter.SplitterDistance = CInt(AuctionUtil.LayoutInfo(4))
                     Case 1
                         LayoutTwoRadio.Checked = True
                         MainSplitter.Panel1Collapsed = False
@@ -149,10 +149,10 @@ Partial Public Class AuctionForm
                         ContentSplitter.Panel1Collapsed = False
                         AuctionUtil.LayoutIndex = 1
                         AuctionUtil.SavedLayoutIndex = 1
-                        MainSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(0))
-                        RightSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(2))
-                        ContentSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(3))
-                        OuterSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(4))
+                        MainSplitter.SplitterDistance = CInt(AuctionUtil.LayoutInfo(0))
+                        RightSplitter.SplitterDistance = CInt(AuctionUtil.LayoutInfo(2))
+                        ContentSplitter.SplitterDistance = CInt(AuctionUtil.LayoutInfo(3))
+                        OuterSplitter.SplitterDistance = CInt(AuctionUtil.LayoutInfo(4))
                     Case 2
                         LayoutThreeRadio.Checked = True
                         MainSplitter.Panel1Collapsed = True
@@ -160,10 +160,10 @@ Partial Public Class AuctionForm
                         ContentSplitter.Panel1Collapsed = False
                         AuctionUtil.LayoutIndex = 2
                         AuctionUtil.SavedLayoutIndex = 2
-                        MainSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(0))
-                        RightSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(2))
-                        ContentSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(3))
-                        OuterSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(4))
+                        MainSplitter.SplitterDistance = CInt(AuctionUtil.LayoutInfo(0))
+                        RightSplitter.SplitterDistance = CInt(AuctionUtil.LayoutInfo(2))
+                        ContentSplitter.SplitterDistance = CInt(AuctionUtil.LayoutInfo(3))
+                        OuterSplitter.SplitterDistance = CInt(AuctionUtil.LayoutInfo(4))
                 End Select
 
             Else
@@ -172,10 +172,10 @@ Partial Public Class AuctionForm
                 RightSplitter.Panel1Collapsed = True
                 ContentSplitter.Panel1Collapsed = True
 
-                MainSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(0))
-                RightSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(2))
-                ContentSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(3))
-                OuterSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(4))
+                MainSplitter.SplitterDistance = CInt(AuctionUtil.LayoutInfo(0))
+                RightSplitter.SplitterDistance = CInt(AuctionUtil.LayoutInfo(2))
+                ContentSplitter.SplitterDistance = CInt(AuctionUtil.LayoutInfo(3))
+                OuterSplitter.SplitterDistance = CInt(AuctionUtil.LayoutInfo(4))
 
             End If
 
@@ -267,7 +267,7 @@ Partial Public Class AuctionForm
                       ByVal e As System.EventArgs) Handles LayoutOneRadio.CheckedChanged
         Try
 
-            If AuctionUtil.IsVisible = True Then
+            If AuctionUtil.SellerPanesEnabled = True Then
 
                 AuctionUtil.LayoutIndex = 0
                 AuctionUtil.SavedLayoutIndex = 0
@@ -290,7 +290,7 @@ Partial Public Class AuctionForm
     Private Sub SwitchToLayoutTwo(ByVal sender As System.Object, _
                                       ByVal e As System.EventArgs) Handles LayoutTwoRadio.Click
         Try
-            If AuctionUtil.IsVisible = True Then
+            If AuctionUtil.SellerPanesEnabled = True Then
 
                 If AuctionUtil.IsOnAuctionPage = True Then
                     If AuctionUtil.AreSellerLinksRead = False Then
@@ -307,9 +307,9 @@ Partial Public Class AuctionForm
                     AuctionUtil.SavedLayoutIndex = 1
 
                     Try
-                        MainSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(0))
-                        RightSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(2))
-                        ContentSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(3))
+                        MainSplitter.SplitterDistance = CInt(AuctionUtil.LayoutInfo(0))
+                        RightSplitter.SplitterDistance = CInt(AuctionUtil.LayoutInfo(2))
+                        ContentSplitter.SplitterDistance = CInt(AuctionUtil.LayoutInfo(3))
                     Catch ex As Exception
                     End Try
 
@@ -367,7 +367,7 @@ Partial Public Class AuctionForm
     Private Sub SwitchToLayoutThree(ByVal sender As System.Object, _
                                   ByVal e As System.EventArgs) Handles LayoutThreeRadio.Click
         Try
-            If AuctionUtil.IsVisible = True Then
+            If AuctionUtil.SellerPanesEnabled = True Then
                 If AuctionUtil.IsOnAuctionPage = True Then
 
                     If AuctionUtil.AreSellerLinksRead = False Then
@@ -384,9 +384,9 @@ Partial Public Class AuctionForm
                     AuctionUtil.SavedLayoutIndex = 2
 
                     Try
-                        MainSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(0))
-                        RightSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(2))
-                        ContentSplitter.SplitterDistance = CInt(AuctionUtil.ItemNames(3))
+                        MainSplitter.SplitterDistance = CInt(AuctionUtil.LayoutInfo(0))
+                        RightSplitter.SplitterDistance = CInt(AuctionUtil.LayoutInfo(2))
+                        ContentSplitter.SplitterDistance = CInt(AuctionUtil.LayoutInfo(3))
                     Catch ex As Exception
                     End Try
 
@@ -441,7 +441,7 @@ Partial Public Class AuctionForm
     End Sub
     Private Sub HandleRatingBrowserNavigating(ByVal sender As System.Object, _
                                     ByVal e As System.Windows.Forms.WebBrowserNavigatingEventArgs) Handles RatingBrowser.Navigating
-        If AuctionUtil.IsVisible = True Then
+        If AuctionUtil.SellerPanesEnabled = True Then
             If RatingBrowser.StatusText <> "" And RatingBrowser.StatusText <> "ページが表示されました" And RatingBrowser.StatusText <> "完了" Then
                 If AuctionUtil.IsRatingBrowserLoaded = True Then
                     MainBrowser.Navigate(e.Url)
@@ -453,7 +453,7 @@ Partial Public Class AuctionForm
     Private Sub HandleSellerAuctionsBrowserNavigating(ByVal sender As System.Object, _
                             ByVal e As System.Windows.Forms.WebBrowserNavigatingEventArgs) Handles SellerAuctionsBrowser.Navigating
 
-        If AuctionUtil.IsVisible = True Then
+        If AuctionUtil.SellerPanesEnabled = True Then
 
             If SellerAuctionsBrowser.StatusText <> "" And SellerAuctionsBrowser.StatusText <> "ページが表示されました" And SellerAuctionsBrowser.StatusText <> "完了" Then
 
@@ -499,7 +499,7 @@ Partial Public Class AuctionForm
     Private Sub HandleQuestionBrowserNavigating(ByVal sender As System.Object,
                    ByVal e As System.Windows.Forms.WebBrowserNavigatingEventArgs) Handles QuestionBrowser.Navigating
 
-        If AuctionUtil.IsVisible = True Then
+        If AuctionUtil.SellerPanesEnabled = True Then
 
             If QuestionBrowser.StatusText <> "" And QuestionBrowser.StatusText <> "ページが表示されました" And QuestionBrowser.StatusText <> "完了" Then
 
@@ -575,16 +575,16 @@ Partial Public Class AuctionForm
 
 
             If AuctionUtil.AskPasswordForPersonalData = True Then
-                If AuctionUtil.IsTrialMode = False Then
+                If AuctionUtil.IsProtectionPasswordEntered = False Then
 
                     pg = InputBox("パスワードを入力して下さい", "認証フォーム", "", 200, 100)
 
                     If pg = AuctionUtil.ProtectionPassword Then
-                        AuctionUtil.IsTrialMode = True
+                        AuctionUtil.IsProtectionPasswordEntered = True
 
-                        If AuctionUtil.IsConfirmed = False Then
+                        If AuctionUtil.IsTradeContactFormOpen = False Then
                             newChild.Show()
-                            AuctionUtil.IsConfirmed = True
+                            AuctionUtil.IsTradeContactFormOpen = True
                             If inim = inil Then
                                 MainBrowser.Navigate(HWN)
                             End If
@@ -592,9 +592,9 @@ Partial Public Class AuctionForm
                         Exit Sub
                     End If
                 Else
-                    If AuctionUtil.IsConfirmed = False Then
+                    If AuctionUtil.IsTradeContactFormOpen = False Then
                         newChild.Show()
-                        AuctionUtil.IsConfirmed = True
+                        AuctionUtil.IsTradeContactFormOpen = True
                         If inim = inil Then
                             MainBrowser.Navigate(HWN)
                         End If
@@ -604,9 +604,9 @@ Partial Public Class AuctionForm
                 Exit Sub
             End If
 
-            If AuctionUtil.IsConfirmed = False Then
+            If AuctionUtil.IsTradeContactFormOpen = False Then
                 newChild.Show()
-                AuctionUtil.IsConfirmed = True
+                AuctionUtil.IsTradeContactFormOpen = True
                 If inim = inil Then
                     MainBrowser.Navigate(HWN)
                 End If

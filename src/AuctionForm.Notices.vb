@@ -711,9 +711,9 @@ Partial Public Class AuctionForm
 
                 End Select
 
-                ' Stores the running executable's file version in ConfirmText.
+                ' Stores the running executable's file version in FileVersionText.
                 versionInfo = FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetExecutingAssembly().Location)
-                AuctionUtil.ConfirmText = versionInfo.FileVersion.ToString
+                AuctionUtil.FileVersionText = versionInfo.FileVersion.ToString
                 If AuctionUtil.MinimizeToTray = True Then
                     TrayIcon.Visible = True
                 End If

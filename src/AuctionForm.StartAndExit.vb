@@ -9,15 +9,15 @@ Partial Public Class AuctionForm
         Dim dialog As Object = New BidDialog
         'セッションチェック
         If AuctionUtil.ProtectionPassword <> "" And AuctionUtil.AskPasswordForPersonalData Then
-            ' The password is asked once. A match sets IsTrialMode, and later clicks open settings
+            ' The password is asked once. A match sets IsProtectionPasswordEntered, and later clicks open settings
             ' directly. Cancel returns "", which never matches because ProtectionPassword is not empty
             ' here.
-            If Not AuctionUtil.IsTrialMode Then
+            If Not AuctionUtil.IsProtectionPasswordEntered Then
                 Dim s As String = ""
                 s = InputBox("パスワードを入力して下さい", "認証フォーム", "", 200, 100)
 
                 If s = AuctionUtil.ProtectionPassword Then
-                    AuctionUtil.IsTrialMode = True
+                    AuctionUtil.IsProtectionPasswordEntered = True
                     Dim yy As Object = New SettingsForm
                     yy.ShowDialog()
                 End If
@@ -108,7 +108,7 @@ Partial Public Class AuctionForm
         LoadStartInfo()
 
         '表示部分制御
-        If AuctionUtil.IsVisible = True Then
+        If AuctionUtil.SellerPanesEnabled = True Then
             Me.LayoutOneRadio.Visible = True
             Me.LayoutTwoRadio.Visible = True
             Me.LayoutThreeRadio.Visible = True
@@ -579,8 +579,8 @@ Partial Public Class AuctionForm
 
                 Select Case strBuf
 
-                    ' Width, height, window state and the trailing 0 go into CookieText,
-                    ' ReferrerUrl, ResponseText and RedirectUrl in that order, as strings.
+                    ' Width, height, window state and the trailing 0 go into StartWidth,
+                    ' StartHeight, StartWindowState and StartInfoLastField in that order, as strings.
                     Case "[1]"
 
                         '起動時のサイズと状態
@@ -589,24 +589,24 @@ Partial Public Class AuctionForm
                         starray = ReadLog.ReadLine.Split(CChar(","))
 
                         '起動時のサイズ
-                        AuctionUtil.CookieText = starray(0)
-                        AuctionUtil.ReferrerUrl = starray(1)
-                        AuctionUtil.ResponseText = starray(2)
-                        AuctionUtil.RedirectUrl = starray(3)
+                        AuctionUtil.StartWidth = starray(0)
+                        AuctionUtil.StartHeight = starray(1)
+                        AuctionUtil.StartWindowState = starray(2)
+                        AuctionUtil.StartInfoLastField = starray(3)
 
                     Case "[2]"
 
                         '自動入札設定情報
 
                         '全体を１つの配列として読み込み 
-                        AuctionUtil.ItemUrls = ReadLog.ReadLine.Split(CChar("*"))
+                        AuctionUtil.BidOptionsInfo = ReadLog.ReadLine.Split(CChar("*"))
 
                     Case "[3]"
 
                         'レイアウト情報
 
                         '全体を１つの配列として読み込み 
-                        AuctionUtil.ItemNames = ReadLog.ReadLine.Split(CChar("*"))
+                        AuctionUtil.LayoutInfo = ReadLog.ReadLine.Split(CChar("*"))
 
                 End Select
 
@@ -749,7 +749,7 @@ Partial Public Class AuctionForm
         AuctionUtil.IsInsuranceBidEnabled = True
         AuctionUtil.PollCount = 0
         AuctionUtil.CurrentPrice = 0
-        AuctionUtil.RowIndex = 0
+        AuctionUtil.MailHeaderRow = 0
         AuctionUtil.IsPausedAtLimit = False
         CountdownTimer.Enabled = True
         SaveButton.Font = New System.Drawing.Font("ＭＳ ゴシック", 9, System.Drawing.FontStyle.Bold)
@@ -820,7 +820,7 @@ Partial Public Class AuctionForm
         AuctionUtil.IsInsuranceBidEnabled = True
         AuctionUtil.PollCount = 0
         AuctionUtil.CurrentPrice = 0
-        AuctionUtil.RowIndex = 0
+        AuctionUtil.MailHeaderRow = 0
         AuctionUtil.IsPausedAtLimit = False
         CountdownTimer.Enabled = True
         SaveButton.Font = New System.Drawing.Font("ＭＳ ゴシック", 9, System.Drawing.FontStyle.Bold)

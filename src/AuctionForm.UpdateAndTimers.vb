@@ -473,21 +473,21 @@ Partial Public Class AuctionForm
 
 
     Private Sub StoreMailRecord(ByVal Main_MailData As TKMP.Net.MailData)
-        ' If the header cannot be read, nothing is stored and RowIndex stays put.
+        ' If the header cannot be read, nothing is stored and MailHeaderRow stays put.
         If Not Main_MailData.ReadHeader() Then
             Return
         End If
 
         Dim MR As New TKMP.Reader.MailReader(Main_MailData.HeaderStream, False)
-        ' One row per mail: date, From, Subject, then body. RowIndex advances only after all four
+        ' One row per mail: date, From, Subject, then body. MailHeaderRow advances only after all four
         ' columns are written.
-        AuctionUtil.SettingsTable(AuctionUtil.RowIndex, 0) = New TKMP.Reader.Header.DateTime(MR).Value.ToString("yyyy/MM/dd HH:mm")
-        AuctionUtil.SettingsTable(AuctionUtil.RowIndex, 1) = MR.HeaderCollection("From")
-        AuctionUtil.SettingsTable(AuctionUtil.RowIndex, 2) = MR.HeaderCollection("Subject")
+        AuctionUtil.MailHeaderTable(AuctionUtil.MailHeaderRow, 0) = New TKMP.Reader.Header.DateTime(MR).Value.ToString("yyyy/MM/dd HH:mm")
+        AuctionUtil.MailHeaderTable(AuctionUtil.MailHeaderRow, 1) = MR.HeaderCollection("From")
+        AuctionUtil.MailHeaderTable(AuctionUtil.MailHeaderRow, 2) = MR.HeaderCollection("Subject")
         Main_MailData.ReadBody()
         Dim MR2 As New TKMP.Reader.MailReader(Main_MailData.DataStream, False)
-        AuctionUtil.SettingsTable(AuctionUtil.RowIndex, 3) = MR2.MainText
-        AuctionUtil.RowIndex = AuctionUtil.RowIndex + 1
+        AuctionUtil.MailHeaderTable(AuctionUtil.MailHeaderRow, 3) = MR2.MainText
+        AuctionUtil.MailHeaderRow = AuctionUtil.MailHeaderRow + 1
     End Sub
 
     Private Sub ClosePopClient()

@@ -270,7 +270,7 @@ Partial Public Class AuctionForm
                         '**********************************************************************************************
                         '質問欄の記述
                         '質問一覧
-                        If AuctionUtil.IsVisible = True Then
+                        If AuctionUtil.SellerPanesEnabled = True Then
                             If LayoutTwoRadio.Checked Or LayoutThreeRadio.Checked Then
                                 AuctionUtil.RatingUrl = FindLinkByKind("HYOUKA")
                                 AuctionUtil.SellerAuctionsUrl = FindLinkByKind("SONOTA_AUC")
@@ -294,7 +294,7 @@ Partial Public Class AuctionForm
 
                         '**********************************************************************************************
                         '質問欄の記述
-                        If AuctionUtil.IsVisible = True Then
+                        If AuctionUtil.SellerPanesEnabled = True Then
                             If AuctionUtil.LayoutIndex <> 0 Then
                                 '質問一覧
                                 If AuctionUtil.RatingUrl <> "" Then

@@ -6,8 +6,8 @@ Module AuctionUtil
     Public CryptKeyBytes() As Byte
     Public CryptIvBytes() As Byte
 
-    Public ItemUrls() As String
-    Public ItemNames() As String
+    Public BidOptionsInfo() As String
+    Public LayoutInfo() As String
 
     Public TrialEndDate As Date
     Public DaysLeft As String
@@ -39,10 +39,10 @@ Module AuctionUtil
     Public LogoutAfterBid As Boolean = False
 
 
-    Public ShowWarnings As Boolean = False
+    Public IsTradeFormSemiTransparent As Boolean = False
 
     Public IsAutoLogin As Boolean = False
-    Public IsTrialMode As Boolean = False
+    Public IsProtectionPasswordEntered As Boolean = False
     Public SkipStartupPassword As Boolean = False
 
     Public SettingsLengthSum As Integer = 0
@@ -50,10 +50,10 @@ Module AuctionUtil
     Public PageIndex As Integer = 0
     Public PageUrl As String = ""
 
-    Public ReferrerUrl As String = ""
-    Public CookieText As String = ""
-    Public ResponseText As String = ""
-    Public RedirectUrl As String = ""
+    Public StartHeight As String = ""
+    Public StartWidth As String = ""
+    Public StartWindowState As String = ""
+    Public StartInfoLastField As String = ""
 
     Public SavedLayoutIndex As Integer = 1
     Public LinkSeparator As String = "/l;"
@@ -80,8 +80,8 @@ Module AuctionUtil
 
     Public KeySuffix As String = "kiS"
 
-    Public ConfirmText As String = ""
-    Public IsConfirmed As Boolean = False
+    Public FileVersionText As String = ""
+    Public IsTradeContactFormOpen As Boolean = False
     Public ValuePrefix As String = "Ge"
     Public FieldSeparator As String = ":p"
     Public ListSeparator As String = ",."
@@ -95,8 +95,8 @@ Module AuctionUtil
     Public ItemQuantity As Integer = 0
     Public RandomTag As String = "RAN"
     Public ItemCount As Integer = 0
-    Public SettingsTable(0, 3) As String
-    Public RowIndex As Integer = 0
+    Public MailHeaderTable(0, 3) As String
+    Public MailHeaderRow As Integer = 0
     Public InstallPath As String = "atu\20"
 
     Public IsPausedAtLimit As Boolean = False
@@ -120,7 +120,7 @@ Module AuctionUtil
     Public IsBlinkOn As Boolean = True
     Public Status As String = ""
     Public DatePrefix As String = "12/"
-    Public IsVisible As Boolean = True
+    Public SellerPanesEnabled As Boolean = True
     Public IsOnAuctionPage As Boolean = False
     Public AreSellerLinksRead As Boolean = False
     Public IsCountingDown As Boolean = False

@@ -232,8 +232,8 @@ Public Class TradeContactForm
             End If
 
             ' Setting Checked raises CheckedChanged, which applies the opacity and writes the same
-            ' value back to AuctionUtil.ShowWarnings.
-            If AuctionUtil.ShowWarnings = True Then
+            ' value back to AuctionUtil.IsTradeFormSemiTransparent.
+            If AuctionUtil.IsTradeFormSemiTransparent = True Then
                 SemiTransparentRadio.Checked = True
             Else
                 OpaqueRadio.Checked = True
@@ -369,7 +369,7 @@ Public Class TradeContactForm
 
     Private Sub TradeContactForm_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         ' The flag is cleared every time this form's Closing event runs.
-        AuctionUtil.IsConfirmed = False
+        AuctionUtil.IsTradeContactFormOpen = False
     End Sub
 
     Private Sub cmb評価_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmb評価.SelectedIndexChanged
@@ -439,14 +439,14 @@ Public Class TradeContactForm
     End Sub
 
     Private Sub SemiTransparentRadio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SemiTransparentRadio.CheckedChanged
-        ' The chosen opacity is kept in AuctionUtil.ShowWarnings and restored from it on Shown.
+        ' The chosen opacity is kept in AuctionUtil.IsTradeFormSemiTransparent and restored from it on Shown.
         Me.Opacity = 0.85
-        AuctionUtil.ShowWarnings = True
+        AuctionUtil.IsTradeFormSemiTransparent = True
     End Sub
 
     Private Sub OpaqueRadio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpaqueRadio.CheckedChanged
         Me.Opacity = 1
-        AuctionUtil.ShowWarnings = False
+        AuctionUtil.IsTradeFormSemiTransparent = False
     End Sub
 
     Private Sub ScreenSizeButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ScreenSizeButton.Click
