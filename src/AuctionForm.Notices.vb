@@ -496,7 +496,7 @@ Partial Public Class AuctionForm
             p.StandardInput.WriteLine("shutdown.exe -s -t 0")
 
             'しばらく待つ
-            SleepWithButtonsLocked(5000)
+            SleepWithTimersStopped(5000)
             'すべて終了する
             End
         End If

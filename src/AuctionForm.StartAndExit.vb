@@ -73,7 +73,7 @@ Partial Public Class AuctionForm
         'タイマーが動いている場合
         If AuctionUtil.LogoutAfterBid = True Then
             Call LogOutOfYahoo()
-            Call SleepWithButtonsLocked(1500)
+            Call SleepWithTimersStopped(1500)
         End If
 
         exitConfirmed = True
@@ -897,7 +897,7 @@ Partial Public Class AuctionForm
         'タイマーが動いている場合
         If AuctionUtil.LogoutAfterBid = True Then
             Call LogOutOfYahoo()
-            Call SleepWithButtonsLocked(1500)
+            Call SleepWithTimersStopped(1500)
         End If
 
     End Sub

@@ -4,7 +4,7 @@ Imports System.Text
 Partial Public Class AuctionForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnSubmitClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SendButton.Click
+    Private Sub OnSendClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SendButton.Click
         ' Each selected option needs its own registered value before sending. IsDisarmedMailStopped is
         ' cleared so the notification goes out again.
         If OffRadioButton.Checked Then
@@ -421,14 +421,14 @@ Partial Public Class AuctionForm
         AuctionUtil.TimeLeft = Val(BidSecondsComboBox.Text) + 305
     End Sub
 
-    Private Sub CopyFirstText(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DummyIdTextBox.TextChanged
+    Private Sub CopyDummyIdText(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DummyIdTextBox.TextChanged
         LoginIdTextBox.Text = DummyIdTextBox.Text
     End Sub
 
     ''' <summary>
     ''' Also handles DummyIdTextBox, so editing the ID copies the password text as well.
     ''' </summary>
-    Private Sub CopySecondText(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DummyPassTextBox.TextChanged, DummyIdTextBox.TextChanged
+    Private Sub CopyDummyPassText(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DummyPassTextBox.TextChanged, DummyIdTextBox.TextChanged
         PasswordTextBox.Text = DummyPassTextBox.Text
     End Sub
 

@@ -47,7 +47,7 @@ Partial Public Class AuctionForm
                 Application.DoEvents()
 
                 WaitForPageLoad()
-                SleepWithButtonsLocked(6000)
+                SleepWithTimersStopped(6000)
 
                 ReadRemainingTime()
 
@@ -67,7 +67,7 @@ Partial Public Class AuctionForm
                     If AuctionUtil.IsResultSaved And (AuctionUtil.TimeLeft = 0 Or AuctionUtil.TimeLeft = -1) Then
 
                         MainBrowser.AllowNavigation = True
-                        SleepWithButtonsLocked(5000)
+                        SleepWithTimersStopped(5000)
 
                         If AuctionUtil.BidAuctionUrl <> "" Then
                             MainBrowser.Navigate(AuctionUtil.BidAuctionUrl)
@@ -529,7 +529,7 @@ Partial Public Class AuctionForm
         AuctionUtil.IsMainBrowserLoaded = True
     End Sub
 
-    Public Sub SleepWithButtonsLocked(ByVal milliseconds As Integer)
+    Public Sub SleepWithTimersStopped(ByVal milliseconds As Integer)
         If AuctionUtil.IsSleeping = True Then Exit Sub
         AuctionUtil.IsSleeping = True
 
@@ -674,7 +674,7 @@ Partial Public Class AuctionForm
             item(0).SetAttribute("checked", "true")
             Browser.Document.Forms(0).InvokeMember("submit")
 
-            SleepWithButtonsLocked(1500)
+            SleepWithTimersStopped(1500)
 
             'クッキーをセットするため一旦更新する
             MainBrowser.Refresh()

@@ -353,7 +353,7 @@ Module AuctionUtil
 
             If pageText.IndexOf("ゲスト" + " さん") <> -1 Then
                 AutoLogin()
-                My.Forms.AuctionForm.SleepWithButtonsLocked(1500)
+                My.Forms.AuctionForm.SleepWithTimersStopped(1500)
                 My.Forms.AuctionForm.MainBrowser.Refresh()
             End If
         Catch ex As Exception

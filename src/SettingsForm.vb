@@ -590,7 +590,7 @@ Public Class SettingsForm
         objWr.Close()
         Me.Close()
     End Sub
-    Private Sub BtnNewk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _btnSoukinNIn.Click
+    Private Sub BtnSoukinNIn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _btnSoukinNIn.Click
         Dim frm As Object = New RemittanceAuthForm
         frm.ShowDialog()
         Me.Close()
