@@ -308,10 +308,10 @@ Public Class TradeContactForm
 
             ' Only the first element named "comment" or "rating" is filled. A missing page or
             ' element throws and lands in the Catch, which only refocuses.
-            inputElements = My.ApplicationServices.Forms.BrowserForm.Browser.Document.All.GetElementsByName("comment")
+            inputElements = My.Forms.AuctionForm.MainBrowser.Document.All.GetElementsByName("comment")
             inputElements(0).SetAttribute("VALUE", BodyTextBox.Text)
 
-            inputElements = My.ApplicationServices.Forms.BrowserForm.Browser.Document.All.GetElementsByName("rating")
+            inputElements = My.Forms.AuctionForm.MainBrowser.Document.All.GetElementsByName("rating")
             inputElements(0).SetAttribute("VALUE", index)
 
             cmbタイトル.Focus()
