@@ -26,14 +26,14 @@ Partial Class AuctionForm
         Me.AboutMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HintToolTip = New System.Windows.Forms.ToolTip(Me._components)
         Me.PanelToggleButton = New System.Windows.Forms.Button()
-        Me.ConfirmButton = New System.Windows.Forms.Button()
-        Me.CancelButton = New System.Windows.Forms.Button()
-        Me.NextButton = New System.Windows.Forms.Button()
+        Me.LeftButton2 = New System.Windows.Forms.Button()
+        Me.RightButton2 = New System.Windows.Forms.Button()
+        Me.RefreshButton2 = New System.Windows.Forms.Button()
         Me.LogComboBox = New System.Windows.Forms.ComboBox()
         Me.GetTimeButton = New System.Windows.Forms.Button()
         Me.CountDownTextBox = New System.Windows.Forms.TextBox()
         Me.PcOffCheckBox = New System.Windows.Forms.CheckBox()
-        Me.RefreshButton2 = New System.Windows.Forms.Button()
+        Me.RefreshButton = New System.Windows.Forms.Button()
         Me.LeftButton = New System.Windows.Forms.Button()
         Me.LoginButton = New System.Windows.Forms.Button()
         Me.RightButton = New System.Windows.Forms.Button()
@@ -297,53 +297,53 @@ Partial Class AuctionForm
         Me.HintToolTip.SetToolTip(Me.PanelToggleButton, "全画面表示にします")
         Me.PanelToggleButton.UseVisualStyleBackColor = False
         '
-        'ConfirmButton
+        'LeftButton2
         '
-        Me.ConfirmButton.Anchor = System.Windows.Forms.AnchorStyles.Top
-        Me.ConfirmButton.BackColor = System.Drawing.Color.Orange
-        Me.ConfirmButton.Font = New System.Drawing.Font("MS UI Gothic", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.ConfirmButton.ForeColor = System.Drawing.SystemColors.ControlLight
-        Me.ConfirmButton.Image = CType(resources.GetObject("BtnLeft2.Image"), System.Drawing.Image)
-        Me.ConfirmButton.Location = New System.Drawing.Point(429, -1)
-        Me.ConfirmButton.Name = "BtnLeft2"
-        Me.ConfirmButton.Size = New System.Drawing.Size(48, 22)
-        Me.ConfirmButton.TabIndex = 67
-        Me.ConfirmButton.TabStop = False
-        Me.HintToolTip.SetToolTip(Me.ConfirmButton, "戻ります。")
-        Me.ConfirmButton.UseVisualStyleBackColor = False
-        Me.ConfirmButton.Visible = False
+        Me.LeftButton2.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.LeftButton2.BackColor = System.Drawing.Color.Orange
+        Me.LeftButton2.Font = New System.Drawing.Font("MS UI Gothic", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.LeftButton2.ForeColor = System.Drawing.SystemColors.ControlLight
+        Me.LeftButton2.Image = CType(resources.GetObject("BtnLeft2.Image"), System.Drawing.Image)
+        Me.LeftButton2.Location = New System.Drawing.Point(429, -1)
+        Me.LeftButton2.Name = "BtnLeft2"
+        Me.LeftButton2.Size = New System.Drawing.Size(48, 22)
+        Me.LeftButton2.TabIndex = 67
+        Me.LeftButton2.TabStop = False
+        Me.HintToolTip.SetToolTip(Me.LeftButton2, "戻ります。")
+        Me.LeftButton2.UseVisualStyleBackColor = False
+        Me.LeftButton2.Visible = False
         '
-        'CancelButton
+        'RightButton2
         '
-        Me.CancelButton.Anchor = System.Windows.Forms.AnchorStyles.Top
-        Me.CancelButton.BackColor = System.Drawing.Color.Orange
-        Me.CancelButton.Font = New System.Drawing.Font("MS UI Gothic", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.CancelButton.ForeColor = System.Drawing.SystemColors.ControlLight
-        Me.CancelButton.Image = CType(resources.GetObject("BtnRight2.Image"), System.Drawing.Image)
-        Me.CancelButton.Location = New System.Drawing.Point(476, -1)
-        Me.CancelButton.Name = "BtnRight2"
-        Me.CancelButton.Size = New System.Drawing.Size(48, 22)
-        Me.CancelButton.TabIndex = 68
-        Me.CancelButton.TabStop = False
-        Me.HintToolTip.SetToolTip(Me.CancelButton, "進みます。")
-        Me.CancelButton.UseVisualStyleBackColor = False
-        Me.CancelButton.Visible = False
+        Me.RightButton2.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.RightButton2.BackColor = System.Drawing.Color.Orange
+        Me.RightButton2.Font = New System.Drawing.Font("MS UI Gothic", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.RightButton2.ForeColor = System.Drawing.SystemColors.ControlLight
+        Me.RightButton2.Image = CType(resources.GetObject("BtnRight2.Image"), System.Drawing.Image)
+        Me.RightButton2.Location = New System.Drawing.Point(476, -1)
+        Me.RightButton2.Name = "BtnRight2"
+        Me.RightButton2.Size = New System.Drawing.Size(48, 22)
+        Me.RightButton2.TabIndex = 68
+        Me.RightButton2.TabStop = False
+        Me.HintToolTip.SetToolTip(Me.RightButton2, "進みます。")
+        Me.RightButton2.UseVisualStyleBackColor = False
+        Me.RightButton2.Visible = False
         '
-        'NextButton
+        'RefreshButton2
         '
-        Me.NextButton.Anchor = System.Windows.Forms.AnchorStyles.Top
-        Me.NextButton.BackColor = System.Drawing.Color.Transparent
-        Me.NextButton.Font = New System.Drawing.Font("ＭＳ Ｐ明朝", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.NextButton.ForeColor = System.Drawing.Color.Red
-        Me.NextButton.Image = CType(resources.GetObject("btnRefresh2.Image"), System.Drawing.Image)
-        Me.NextButton.Location = New System.Drawing.Point(527, -1)
-        Me.NextButton.Name = "btnRefresh2"
-        Me.NextButton.Size = New System.Drawing.Size(63, 22)
-        Me.NextButton.TabIndex = 67
-        Me.NextButton.TabStop = False
-        Me.HintToolTip.SetToolTip(Me.NextButton, "画面を更新します。")
-        Me.NextButton.UseVisualStyleBackColor = False
-        Me.NextButton.Visible = False
+        Me.RefreshButton2.Anchor = System.Windows.Forms.AnchorStyles.Top
+        Me.RefreshButton2.BackColor = System.Drawing.Color.Transparent
+        Me.RefreshButton2.Font = New System.Drawing.Font("ＭＳ Ｐ明朝", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.RefreshButton2.ForeColor = System.Drawing.Color.Red
+        Me.RefreshButton2.Image = CType(resources.GetObject("btnRefresh2.Image"), System.Drawing.Image)
+        Me.RefreshButton2.Location = New System.Drawing.Point(527, -1)
+        Me.RefreshButton2.Name = "btnRefresh2"
+        Me.RefreshButton2.Size = New System.Drawing.Size(63, 22)
+        Me.RefreshButton2.TabIndex = 67
+        Me.RefreshButton2.TabStop = False
+        Me.HintToolTip.SetToolTip(Me.RefreshButton2, "画面を更新します。")
+        Me.RefreshButton2.UseVisualStyleBackColor = False
+        Me.RefreshButton2.Visible = False
         '
         'LogComboBox
         '
@@ -408,19 +408,19 @@ Partial Class AuctionForm
         Me.HintToolTip.SetToolTip(Me.PcOffCheckBox, "チェックを入れておくとオークション終了時にＰＣの電源を切ります")
         Me.PcOffCheckBox.UseVisualStyleBackColor = False
         '
-        'RefreshButton2
+        'RefreshButton
         '
-        Me.RefreshButton2.BackColor = System.Drawing.Color.Transparent
-        Me.RefreshButton2.Font = New System.Drawing.Font("ＭＳ Ｐ明朝", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.RefreshButton2.ForeColor = System.Drawing.Color.Red
-        Me.RefreshButton2.Image = CType(resources.GetObject("btnRefresh.Image"), System.Drawing.Image)
-        Me.RefreshButton2.Location = New System.Drawing.Point(278, 94)
-        Me.RefreshButton2.Name = "btnRefresh"
-        Me.RefreshButton2.Size = New System.Drawing.Size(72, 32)
-        Me.RefreshButton2.TabIndex = 13
-        Me.RefreshButton2.TabStop = False
-        Me.HintToolTip.SetToolTip(Me.RefreshButton2, "画面を更新します。")
-        Me.RefreshButton2.UseVisualStyleBackColor = False
+        Me.RefreshButton.BackColor = System.Drawing.Color.Transparent
+        Me.RefreshButton.Font = New System.Drawing.Font("ＭＳ Ｐ明朝", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.RefreshButton.ForeColor = System.Drawing.Color.Red
+        Me.RefreshButton.Image = CType(resources.GetObject("btnRefresh.Image"), System.Drawing.Image)
+        Me.RefreshButton.Location = New System.Drawing.Point(278, 94)
+        Me.RefreshButton.Name = "btnRefresh"
+        Me.RefreshButton.Size = New System.Drawing.Size(72, 32)
+        Me.RefreshButton.TabIndex = 13
+        Me.RefreshButton.TabStop = False
+        Me.HintToolTip.SetToolTip(Me.RefreshButton, "画面を更新します。")
+        Me.RefreshButton.UseVisualStyleBackColor = False
         '
         'LeftButton
         '
@@ -1111,7 +1111,7 @@ Partial Class AuctionForm
         Me.HeaderPanel.Controls.Add(Me.RightButton)
         Me.HeaderPanel.Controls.Add(Me.FirstPanel)
         Me.HeaderPanel.Controls.Add(Me.LeftButton)
-        Me.HeaderPanel.Controls.Add(Me.RefreshButton2)
+        Me.HeaderPanel.Controls.Add(Me.RefreshButton)
         Me.HeaderPanel.Controls.Add(Me.PcOffCheckBox)
         Me.HeaderPanel.Controls.Add(Me.CountDownTextBox)
         Me.HeaderPanel.Controls.Add(Me.GetTimeButton)
@@ -1574,11 +1574,11 @@ Partial Class AuctionForm
         Me.Controls.Add(Me.PanelToggleButton)
         Me.Controls.Add(Me.LayoutThreeRadio)
         Me.Controls.Add(Me.RemainingTimeLabel)
-        Me.Controls.Add(Me.NextButton)
+        Me.Controls.Add(Me.RefreshButton2)
         Me.Controls.Add(Me.StateLabel)
         Me.Controls.Add(Me.LayoutTwoRadio)
-        Me.Controls.Add(Me.ConfirmButton)
-        Me.Controls.Add(Me.CancelButton)
+        Me.Controls.Add(Me.LeftButton2)
+        Me.Controls.Add(Me.RightButton2)
         Me.Controls.Add(Me.LayoutOneRadio)
         Me.Controls.Add(Me.LeftSplitter)
         Me.Controls.Add(Me.PasswordTextBox)
@@ -1654,14 +1654,14 @@ Partial Class AuctionForm
     Friend WithEvents AboutMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents HintToolTip As System.Windows.Forms.ToolTip
     Friend WithEvents PanelToggleButton As System.Windows.Forms.Button
-    Friend WithEvents ConfirmButton As System.Windows.Forms.Button
-    Friend WithEvents CancelButton As System.Windows.Forms.Button
-    Friend WithEvents NextButton As System.Windows.Forms.Button
+    Friend WithEvents LeftButton2 As System.Windows.Forms.Button
+    Friend WithEvents RightButton2 As System.Windows.Forms.Button
+    Friend WithEvents RefreshButton2 As System.Windows.Forms.Button
     Friend WithEvents LogComboBox As System.Windows.Forms.ComboBox
     Friend WithEvents GetTimeButton As System.Windows.Forms.Button
     Friend WithEvents CountDownTextBox As System.Windows.Forms.TextBox
     Friend WithEvents PcOffCheckBox As System.Windows.Forms.CheckBox
-    Friend WithEvents RefreshButton2 As System.Windows.Forms.Button
+    Friend WithEvents RefreshButton As System.Windows.Forms.Button
     Friend WithEvents LeftButton As System.Windows.Forms.Button
     Friend WithEvents LoginButton As System.Windows.Forms.Button
     Friend WithEvents RightButton As System.Windows.Forms.Button

@@ -37,9 +37,9 @@ Partial Public Class AuctionForm
             MainSplitter.Panel1Collapsed = False
             LeftSplitter.Panel1Collapsed = True
             PanelToggleButton.Text = "◆"
-            ConfirmButton.Visible = True
-            CancelButton.Visible = True
-            NextButton.Visible = True
+            LeftButton2.Visible = True
+            RightButton2.Visible = True
+            RefreshButton2.Visible = True
             RemainingTimeLabel.Visible = True
             If AuctionUtil.IsResultSaved Then
                 StateLabel.Text = "入札待機中"
@@ -51,9 +51,9 @@ Partial Public Class AuctionForm
             MainSplitter.Panel1Collapsed = True
             LeftSplitter.Panel1Collapsed = True
             PanelToggleButton.Text = "◆"
-            ConfirmButton.Visible = True
-            CancelButton.Visible = True
-            NextButton.Visible = True
+            LeftButton2.Visible = True
+            RightButton2.Visible = True
+            RefreshButton2.Visible = True
             RemainingTimeLabel.Visible = True
             If AuctionUtil.IsResultSaved Then
                 StateLabel.Text = "入札待機中"
@@ -65,9 +65,9 @@ Partial Public Class AuctionForm
             MainSplitter.Panel1Collapsed = True
             LeftSplitter.Panel1Collapsed = True
             PanelToggleButton.Text = "◆"
-            ConfirmButton.Visible = True
-            CancelButton.Visible = True
-            NextButton.Visible = True
+            LeftButton2.Visible = True
+            RightButton2.Visible = True
+            RefreshButton2.Visible = True
             RemainingTimeLabel.Visible = True
             If AuctionUtil.IsResultSaved Then
                 StateLabel.Text = "入札待機中"
@@ -79,18 +79,18 @@ Partial Public Class AuctionForm
             MainSplitter.Panel1Collapsed = False
             LeftSplitter.Panel1Collapsed = False
             PanelToggleButton.Text = "◇"
-            ConfirmButton.Visible = False
-            CancelButton.Visible = False
-            NextButton.Visible = False
+            LeftButton2.Visible = False
+            RightButton2.Visible = False
+            RefreshButton2.Visible = False
             RemainingTimeLabel.Visible = False
             StateLabel.Text = ""
         ElseIf MainSplitter.Panel1Collapsed = True And RightSplitter.Panel1Collapsed = False And LeftSplitter.Panel1Collapsed = True Then
             MainSplitter.Panel1Collapsed = True
             LeftSplitter.Panel1Collapsed = False
             PanelToggleButton.Text = "◇"
-            ConfirmButton.Visible = False
-            CancelButton.Visible = False
-            NextButton.Visible = False
+            LeftButton2.Visible = False
+            RightButton2.Visible = False
+            RefreshButton2.Visible = False
             RemainingTimeLabel.Visible = False
             StateLabel.Text = ""
 
@@ -100,9 +100,9 @@ Partial Public Class AuctionForm
             MainSplitter.Panel1Collapsed = False
             LeftSplitter.Panel1Collapsed = False
             PanelToggleButton.Text = "◇"
-            ConfirmButton.Visible = False
-            CancelButton.Visible = False
-            NextButton.Visible = False
+            LeftButton2.Visible = False
+            RightButton2.Visible = False
+            RefreshButton2.Visible = False
             RemainingTimeLabel.Visible = False
             StateLabel.Text = ""
         End If
