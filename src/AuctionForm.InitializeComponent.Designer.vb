@@ -95,7 +95,7 @@ Partial Class AuctionForm
         Me.CountLabel = New System.Windows.Forms.Label()
         Me.MailOneRadio = New System.Windows.Forms.RadioButton()
         Me.StatusPanel = New System.Windows.Forms.Panel()
-        Me.TwelfthLabel = New System.Windows.Forms.Label()
+        Me.BoostBidLabel = New System.Windows.Forms.Label()
         Me.BidSecondsComboBox = New System.Windows.Forms.ComboBox()
         Me.DelayedBidLabel = New System.Windows.Forms.Label()
         Me.AmountTextBox = New System.Windows.Forms.TextBox()
@@ -104,19 +104,19 @@ Partial Class AuctionForm
         Me.YenLabel = New System.Windows.Forms.Label()
         Me.SecondsLabel = New System.Windows.Forms.Label()
         Me.MailTwoRadio = New System.Windows.Forms.RadioButton()
-        Me.TitleLabel2 = New System.Windows.Forms.Label()
+        Me.TimeLeftCaptionLabel = New System.Windows.Forms.Label()
         Me.BottomPanel = New System.Windows.Forms.Panel()
-        Me.EleventhLabel = New System.Windows.Forms.Label()
-        Me.ThirteenthLabel = New System.Windows.Forms.Label()
+        Me.AuctionIdLabel = New System.Windows.Forms.Label()
+        Me.UrlLabel = New System.Windows.Forms.Label()
         Me.AuctionIdTextBox = New System.Windows.Forms.TextBox()
         Me.UrlTextBox = New System.Windows.Forms.TextBox()
         Me.OffRadioButton = New System.Windows.Forms.RadioButton()
         Me.FirstPanel = New System.Windows.Forms.Panel()
         Me.DummyPassTextBox = New System.Windows.Forms.TextBox()
         Me.DummyIdTextBox = New System.Windows.Forms.TextBox()
-        Me.ThirdLabel = New System.Windows.Forms.Label()
-        Me.FourthLabel = New System.Windows.Forms.Label()
-        Me.FourteenthLabel = New System.Windows.Forms.Label()
+        Me.UserIdLabel = New System.Windows.Forms.Label()
+        Me.PasswordLabel = New System.Windows.Forms.Label()
+        Me.PcOffLabel = New System.Windows.Forms.Label()
         Me.ResetButton = New System.Windows.Forms.Button()
         Me.StateLabel = New System.Windows.Forms.Label()
         Me.RemainingTimeLabel = New System.Windows.Forms.Label()
@@ -1104,7 +1104,7 @@ Partial Class AuctionForm
         Me.HeaderPanel.Controls.Add(Me.BackButton)
         Me.HeaderPanel.Controls.Add(Me.MailTwoRadio)
         Me.HeaderPanel.Controls.Add(Me.MyPageButton)
-        Me.HeaderPanel.Controls.Add(Me.TitleLabel2)
+        Me.HeaderPanel.Controls.Add(Me.TimeLeftCaptionLabel)
         Me.HeaderPanel.Controls.Add(Me.BottomPanel)
         Me.HeaderPanel.Controls.Add(Me.OffRadioButton)
         Me.HeaderPanel.Controls.Add(Me.FavoriteButton)
@@ -1115,7 +1115,7 @@ Partial Class AuctionForm
         Me.HeaderPanel.Controls.Add(Me.PcOffCheckBox)
         Me.HeaderPanel.Controls.Add(Me.CountDownTextBox)
         Me.HeaderPanel.Controls.Add(Me.GetTimeButton)
-        Me.HeaderPanel.Controls.Add(Me.FourteenthLabel)
+        Me.HeaderPanel.Controls.Add(Me.PcOffLabel)
         Me.HeaderPanel.Controls.Add(Me.DetailPanel)
         Me.HeaderPanel.Controls.Add(Me.FooterPanel)
         Me.HeaderPanel.Location = New System.Drawing.Point(44, -3)
@@ -1215,7 +1215,7 @@ Partial Class AuctionForm
         '
         Me.StatusPanel.BackColor = System.Drawing.Color.SandyBrown
         Me.StatusPanel.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.StatusPanel.Controls.Add(Me.TwelfthLabel)
+        Me.StatusPanel.Controls.Add(Me.BoostBidLabel)
         Me.StatusPanel.Controls.Add(Me.BoostCheckBox)
         Me.StatusPanel.Controls.Add(Me.CalculatorButton)
         Me.StatusPanel.Controls.Add(Me.BidSecondsComboBox)
@@ -1233,17 +1233,17 @@ Partial Class AuctionForm
         Me.StatusPanel.Size = New System.Drawing.Size(370, 91)
         Me.StatusPanel.TabIndex = 43
         '
-        'TwelfthLabel
+        'BoostBidLabel
         '
-        Me.TwelfthLabel.AutoSize = True
-        Me.TwelfthLabel.BackColor = System.Drawing.Color.SandyBrown
-        Me.TwelfthLabel.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.TwelfthLabel.ForeColor = System.Drawing.Color.MediumVioletRed
-        Me.TwelfthLabel.Location = New System.Drawing.Point(70, 73)
-        Me.TwelfthLabel.Name = "Label12"
-        Me.TwelfthLabel.Size = New System.Drawing.Size(129, 12)
-        Me.TwelfthLabel.TabIndex = 73
-        Me.TwelfthLabel.Text = "Boost入札・・・・・・・・>"
+        Me.BoostBidLabel.AutoSize = True
+        Me.BoostBidLabel.BackColor = System.Drawing.Color.SandyBrown
+        Me.BoostBidLabel.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.BoostBidLabel.ForeColor = System.Drawing.Color.MediumVioletRed
+        Me.BoostBidLabel.Location = New System.Drawing.Point(70, 73)
+        Me.BoostBidLabel.Name = "Label12"
+        Me.BoostBidLabel.Size = New System.Drawing.Size(129, 12)
+        Me.BoostBidLabel.TabIndex = 73
+        Me.BoostBidLabel.Text = "Boost入札・・・・・・・・>"
         '
         'BidSecondsComboBox
         '
@@ -1347,22 +1347,22 @@ Partial Class AuctionForm
         Me.MailTwoRadio.Text = "Mail_2"
         Me.MailTwoRadio.UseVisualStyleBackColor = False
         '
-        'TitleLabel2
+        'TimeLeftCaptionLabel
         '
-        Me.TitleLabel2.AutoSize = True
-        Me.TitleLabel2.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.TitleLabel2.Location = New System.Drawing.Point(353, 98)
-        Me.TitleLabel2.Name = "Label1"
-        Me.TitleLabel2.Size = New System.Drawing.Size(53, 12)
-        Me.TitleLabel2.TabIndex = 12
-        Me.TitleLabel2.Text = "残り時間"
+        Me.TimeLeftCaptionLabel.AutoSize = True
+        Me.TimeLeftCaptionLabel.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.TimeLeftCaptionLabel.Location = New System.Drawing.Point(353, 98)
+        Me.TimeLeftCaptionLabel.Name = "Label1"
+        Me.TimeLeftCaptionLabel.Size = New System.Drawing.Size(53, 12)
+        Me.TimeLeftCaptionLabel.TabIndex = 12
+        Me.TimeLeftCaptionLabel.Text = "残り時間"
         '
         'BottomPanel
         '
         Me.BottomPanel.BackColor = System.Drawing.Color.DarkKhaki
         Me.BottomPanel.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.BottomPanel.Controls.Add(Me.EleventhLabel)
-        Me.BottomPanel.Controls.Add(Me.ThirteenthLabel)
+        Me.BottomPanel.Controls.Add(Me.AuctionIdLabel)
+        Me.BottomPanel.Controls.Add(Me.UrlLabel)
         Me.BottomPanel.Controls.Add(Me.AuctionIdTextBox)
         Me.BottomPanel.Controls.Add(Me.IdSearchButton)
         Me.BottomPanel.Controls.Add(Me.PageMoveButton)
@@ -1372,23 +1372,23 @@ Partial Class AuctionForm
         Me.BottomPanel.Size = New System.Drawing.Size(232, 45)
         Me.BottomPanel.TabIndex = 45
         '
-        'EleventhLabel
+        'AuctionIdLabel
         '
-        Me.EleventhLabel.AutoSize = True
-        Me.EleventhLabel.Location = New System.Drawing.Point(3, 25)
-        Me.EleventhLabel.Name = "Label11"
-        Me.EleventhLabel.Size = New System.Drawing.Size(55, 12)
-        Me.EleventhLabel.TabIndex = 48
-        Me.EleventhLabel.Text = "AuctionID"
+        Me.AuctionIdLabel.AutoSize = True
+        Me.AuctionIdLabel.Location = New System.Drawing.Point(3, 25)
+        Me.AuctionIdLabel.Name = "Label11"
+        Me.AuctionIdLabel.Size = New System.Drawing.Size(55, 12)
+        Me.AuctionIdLabel.TabIndex = 48
+        Me.AuctionIdLabel.Text = "AuctionID"
         '
-        'ThirteenthLabel
+        'UrlLabel
         '
-        Me.ThirteenthLabel.AutoSize = True
-        Me.ThirteenthLabel.Location = New System.Drawing.Point(30, 5)
-        Me.ThirteenthLabel.Name = "Label13"
-        Me.ThirteenthLabel.Size = New System.Drawing.Size(27, 12)
-        Me.ThirteenthLabel.TabIndex = 47
-        Me.ThirteenthLabel.Text = "URL"
+        Me.UrlLabel.AutoSize = True
+        Me.UrlLabel.Location = New System.Drawing.Point(30, 5)
+        Me.UrlLabel.Name = "Label13"
+        Me.UrlLabel.Size = New System.Drawing.Size(27, 12)
+        Me.UrlLabel.TabIndex = 47
+        Me.UrlLabel.Text = "URL"
         '
         'AuctionIdTextBox
         '
@@ -1435,8 +1435,8 @@ Partial Class AuctionForm
         Me.FirstPanel.Controls.Add(Me.DummyPassTextBox)
         Me.FirstPanel.Controls.Add(Me.DummyIdTextBox)
         Me.FirstPanel.Controls.Add(Me.LoginButton)
-        Me.FirstPanel.Controls.Add(Me.ThirdLabel)
-        Me.FirstPanel.Controls.Add(Me.FourthLabel)
+        Me.FirstPanel.Controls.Add(Me.UserIdLabel)
+        Me.FirstPanel.Controls.Add(Me.PasswordLabel)
         Me.FirstPanel.Location = New System.Drawing.Point(176, 49)
         Me.FirstPanel.Name = "Panel1"
         Me.FirstPanel.Size = New System.Drawing.Size(232, 45)
@@ -1466,35 +1466,35 @@ Partial Class AuctionForm
         Me.DummyIdTextBox.TabStop = False
         Me.DummyIdTextBox.UseSystemPasswordChar = True
         '
-        'ThirdLabel
+        'UserIdLabel
         '
-        Me.ThirdLabel.AutoSize = True
-        Me.ThirdLabel.Location = New System.Drawing.Point(18, 4)
-        Me.ThirdLabel.Name = "Label3"
-        Me.ThirdLabel.Size = New System.Drawing.Size(40, 12)
-        Me.ThirdLabel.TabIndex = 20
-        Me.ThirdLabel.Text = "UserID"
+        Me.UserIdLabel.AutoSize = True
+        Me.UserIdLabel.Location = New System.Drawing.Point(18, 4)
+        Me.UserIdLabel.Name = "Label3"
+        Me.UserIdLabel.Size = New System.Drawing.Size(40, 12)
+        Me.UserIdLabel.TabIndex = 20
+        Me.UserIdLabel.Text = "UserID"
         '
-        'FourthLabel
+        'PasswordLabel
         '
-        Me.FourthLabel.AutoSize = True
-        Me.FourthLabel.Location = New System.Drawing.Point(3, 23)
-        Me.FourthLabel.Name = "Label4"
-        Me.FourthLabel.Size = New System.Drawing.Size(55, 12)
-        Me.FourthLabel.TabIndex = 21
-        Me.FourthLabel.Text = "PassWord"
+        Me.PasswordLabel.AutoSize = True
+        Me.PasswordLabel.Location = New System.Drawing.Point(3, 23)
+        Me.PasswordLabel.Name = "Label4"
+        Me.PasswordLabel.Size = New System.Drawing.Size(55, 12)
+        Me.PasswordLabel.TabIndex = 21
+        Me.PasswordLabel.Text = "PassWord"
         '
-        'FourteenthLabel
+        'PcOffLabel
         '
-        Me.FourteenthLabel.AutoSize = True
-        Me.FourteenthLabel.BackColor = System.Drawing.Color.Peru
-        Me.FourteenthLabel.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.FourteenthLabel.ForeColor = System.Drawing.Color.Indigo
-        Me.FourteenthLabel.Location = New System.Drawing.Point(411, 78)
-        Me.FourteenthLabel.Name = "Label14"
-        Me.FourteenthLabel.Size = New System.Drawing.Size(103, 12)
-        Me.FourteenthLabel.TabIndex = 52
-        Me.FourteenthLabel.Text = "終了電源ＯFF ・・> "
+        Me.PcOffLabel.AutoSize = True
+        Me.PcOffLabel.BackColor = System.Drawing.Color.Peru
+        Me.PcOffLabel.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.PcOffLabel.ForeColor = System.Drawing.Color.Indigo
+        Me.PcOffLabel.Location = New System.Drawing.Point(411, 78)
+        Me.PcOffLabel.Name = "Label14"
+        Me.PcOffLabel.Size = New System.Drawing.Size(103, 12)
+        Me.PcOffLabel.TabIndex = 52
+        Me.PcOffLabel.Text = "終了電源ＯFF ・・> "
         '
         'ResetButton
         '
@@ -1721,7 +1721,7 @@ Partial Class AuctionForm
     Friend WithEvents CountLabel As System.Windows.Forms.Label
     Friend WithEvents MailOneRadio As System.Windows.Forms.RadioButton
     Friend WithEvents StatusPanel As System.Windows.Forms.Panel
-    Friend WithEvents TwelfthLabel As System.Windows.Forms.Label
+    Friend WithEvents BoostBidLabel As System.Windows.Forms.Label
     Friend WithEvents BidSecondsComboBox As System.Windows.Forms.ComboBox
     Friend WithEvents DelayedBidLabel As System.Windows.Forms.Label
     Friend WithEvents AmountTextBox As System.Windows.Forms.TextBox
@@ -1730,19 +1730,19 @@ Partial Class AuctionForm
     Friend WithEvents YenLabel As System.Windows.Forms.Label
     Friend WithEvents SecondsLabel As System.Windows.Forms.Label
     Friend WithEvents MailTwoRadio As System.Windows.Forms.RadioButton
-    Friend WithEvents TitleLabel2 As System.Windows.Forms.Label
+    Friend WithEvents TimeLeftCaptionLabel As System.Windows.Forms.Label
     Friend WithEvents BottomPanel As System.Windows.Forms.Panel
-    Friend WithEvents EleventhLabel As System.Windows.Forms.Label
-    Friend WithEvents ThirteenthLabel As System.Windows.Forms.Label
+    Friend WithEvents AuctionIdLabel As System.Windows.Forms.Label
+    Friend WithEvents UrlLabel As System.Windows.Forms.Label
     Friend WithEvents AuctionIdTextBox As System.Windows.Forms.TextBox
     Friend WithEvents UrlTextBox As System.Windows.Forms.TextBox
     Friend WithEvents OffRadioButton As System.Windows.Forms.RadioButton
     Friend WithEvents FirstPanel As System.Windows.Forms.Panel
     Friend WithEvents DummyPassTextBox As System.Windows.Forms.TextBox
     Friend WithEvents DummyIdTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents ThirdLabel As System.Windows.Forms.Label
-    Friend WithEvents FourthLabel As System.Windows.Forms.Label
-    Friend WithEvents FourteenthLabel As System.Windows.Forms.Label
+    Friend WithEvents UserIdLabel As System.Windows.Forms.Label
+    Friend WithEvents PasswordLabel As System.Windows.Forms.Label
+    Friend WithEvents PcOffLabel As System.Windows.Forms.Label
     Friend WithEvents ResetButton As System.Windows.Forms.Button
     Friend WithEvents StateLabel As System.Windows.Forms.Label
     Friend WithEvents RemainingTimeLabel As System.Windows.Forms.Label
