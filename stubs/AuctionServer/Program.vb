@@ -181,7 +181,7 @@ Module Program
             Dim a = Find(m.Groups(1).Value)
             If a Is Nothing Then Html(ctx, 404, "エラー", user, "<p>このオークションは存在しません。</p>") Else ItemPage(ctx, a, user)
         ElseIf path = "/jp/show/countdown" Then
-            Dim a = Find(Get1(q, "aID"))
+            Dim a = Find(QueryValue(q, "aID"))
             Send(ctx, If(a Is Nothing, 404, 200), "text/html; charset=utf-8",
                  "<html><head><script>" & vbLf & "var timeLeft = " & If(a Is Nothing, 0, a.SecondsLeft) & ";" & vbLf &
                  "var countdownStarted = true;" & vbLf & "</script></head><body>countdown</body></html>")
@@ -189,30 +189,30 @@ Module Program
             BidPreview(ctx, q, user)
         ElseIf path = "/jp/config/placebid" Then
             PlaceBidPage(ctx, q, user)
-        ElseIf path = "/jp/show/searchoptions" AndAlso Get1(q, "searchAuction") <> "" Then
-            Redirect(ctx, "http://page.auctions.yahoo.co.jp/jp/auction/" & Uri.EscapeDataString(Get1(q, "searchAuction").Trim()))
+        ElseIf path = "/jp/show/searchoptions" AndAlso QueryValue(q, "searchAuction") <> "" Then
+            Redirect(ctx, "http://page.auctions.yahoo.co.jp/jp/auction/" & Uri.EscapeDataString(QueryValue(q, "searchAuction").Trim()))
         ElseIf path = "/jp/show/searchoptions" Then
             Html(ctx, 200, "条件を指定して検索", user,
                  "<form method=""get"" action=""http://auctions.yahoo.co.jp/jp/show/searchoptions"">" &
                  "オークションID <input type=""text"" name=""searchAuction""> <input type=""submit"" name=""submit"" value=""検索""></form>")
         ElseIf path = "/search/search" Then
-            Dim word = Get1(q, "va") & Get1(q, "p")
-            Html(ctx, 200, "検索結果", user, "<p>「" & H(word) & "」の検索結果</p>" &
+            Dim word = QueryValue(q, "va") & QueryValue(q, "p")
+            Html(ctx, 200, "検索結果", user, "<p>「" & HtmlEscape(word) & "」の検索結果</p>" &
                  List(Auctions.Values.Where(Function(x) x.Title.Contains(word) AndAlso Not x.Ended)))
         ElseIf path.EndsWith("/show/mystatus") Then
-            MyStatus(ctx, host, Get1(q, "select"), user)
+            MyStatus(ctx, host, QueryValue(q, "select"), user)
         ElseIf path = "/jp/show/rating" Then
-            Html(ctx, 200, "評価の詳細", user, "<p>" & H(Get1(q, "userID")) & " の評価</p><p>直近の評価の内訳</p><ul><li>非常に良い 10</li><li>悪い 0</li></ul>")
+            Html(ctx, 200, "評価の詳細", user, "<p>" & HtmlEscape(QueryValue(q, "userID")) & " の評価</p><p>直近の評価の内訳</p><ul><li>非常に良い 10</li><li>悪い 0</li></ul>")
         ElseIf path = "/jp/show/leavefeedback" Then
             ' The rating form: its "rating" and "comment" elements are what the trade-contact helper fills.
-            Html(ctx, 200, "評価の入力", user, "<form method=""post"" action=""https://auctions.yahoo.co.jp/jp/show/leavefeedback""><input type=""hidden"" name=""aID"" value=""" & H(Get1(q, "aID")) & """>" &
+            Html(ctx, 200, "評価の入力", user, "<form method=""post"" action=""https://auctions.yahoo.co.jp/jp/show/leavefeedback""><input type=""hidden"" name=""aID"" value=""" & HtmlEscape(QueryValue(q, "aID")) & """>" &
                  "<select name=""rating"">" & String.Concat(Enumerable.Range(1, 5).Reverse().Select(Function(i) "<option value=""" & i & """>" & i & "</option>")) & "</select>" &
                  "<textarea name=""comment""></textarea><input type=""submit"" value=""評価を公開する""></form>")
         ElseIf path.StartsWith("/seller/") Then
             Dim s = Uri.UnescapeDataString(path.Substring(8))
-            Html(ctx, 200, "出品者のオークション", user, "<p>" & H(s) & " の出品</p>" & List(Auctions.Values.Where(Function(x) x.Seller = s AndAlso Not x.Ended)))
+            Html(ctx, 200, "出品者のオークション", user, "<p>" & HtmlEscape(s) & " の出品</p>" & List(Auctions.Values.Where(Function(x) x.Seller = s AndAlso Not x.Ended)))
         ElseIf path = "/jp/show/qanda" Then
-            Dim a = Find(Get1(q, "aID"))
+            Dim a = Find(QueryValue(q, "aID"))
             Dim n = If(a Is Nothing, 0, a.Questions)
             Html(ctx, 200, "質問と回答", user, "<p>全項目を表示</p><ul>" &
                  String.Concat(Enumerable.Range(1, n).Select(Function(i) "<li>質問" & i & " 回答済み</li>")) & "</ul>")
@@ -225,14 +225,14 @@ Module Program
 
     ' Test hooks, plain text: a rival's bid, the state of an auction, moving its end.
     Sub StandIn(ctx As HttpListenerContext, path As String, q As Dictionary(Of String, String))
-        Dim a = Find(Get1(q, "aID"))
+        Dim a = Find(QueryValue(q, "aID"))
         If a Is Nothing Then Send(ctx, 404, "text/plain", "no such auction") : Return
         Dim result = "ok"
         If path = "/_stand-in/bid" Then
-            Dim name = If(Get1(q, "name") = "", "rival", Get1(q, "name"))
-            result = PlaceBid(a, name, Integer.Parse(Get1(q, "max")))
+            Dim name = If(QueryValue(q, "name") = "", "rival", QueryValue(q, "name"))
+            result = PlaceBid(a, name, Integer.Parse(QueryValue(q, "max")))
         ElseIf path = "/_stand-in/end" Then
-            a.EndTime = DateTime.Now.AddSeconds(Double.Parse(Get1(q, "in")))
+            a.EndTime = DateTime.Now.AddSeconds(Double.Parse(QueryValue(q, "in")))
         ElseIf path <> "/_stand-in/state" Then
             Send(ctx, 404, "text/plain", "unknown") : Return
         End If
@@ -246,26 +246,26 @@ Module Program
     Sub ItemPage(ctx As HttpListenerContext, a As Auction, user As String)
         Dim yen = Function(n As Integer) n.ToString("#,0") & "円"
         Dim sb As New StringBuilder()
-        sb.Append("<script>var pageData = {""items"":{""productName"":""" & H(a.Title) & """,""productCategoryID"":""0"",""auctionID"":""" & H(a.Id) &
+        sb.Append("<script>var pageData = {""items"":{""productName"":""" & HtmlEscape(a.Title) & """,""productCategoryID"":""0"",""auctionID"":""" & HtmlEscape(a.Id) &
                   """,""price"":" & a.Price & ",""nextBid"":{""price"":" & a.NextBid & ",""unit"":" & (StepUp(a.Price) - a.Price) & "}}};</script>" & vbLf)
-        sb.Append("<h1>" & H(a.Title) & "</h1>" & vbLf)
+        sb.Append("<h1>" & HtmlEscape(a.Title) & "</h1>" & vbLf)
         If a.Ended Then sb.Append("<p><b>このオークションは終了しています</b></p>" & vbLf)
         sb.Append("<p>現在価格 " & yen(a.Price) & "（税 0 円）</p>" & vbLf)
         sb.Append("<dl><dt>現在</dt><dd class=""Price__value"">" & yen(a.Price) & "<span class=""Price__tax"">（税 0 円）</span></dd></dl>" & vbLf)
         sb.Append("<p class=""decTxtAucPrice""><span data-k=""endprice"">" & yen(a.Price) & "</span></p>" & vbLf)
         If a.BuyNow > 0 Then sb.Append("<p>即決価格 " & yen(a.BuyNow) & "</p>" & vbLf)
         sb.Append("<h2>入札件数・最高額入札者</h2><p>入札件数 " & a.BidCount & "</p>" & vbLf)
-        sb.Append("<p>最高額入札者 " & H(If(a.Leader = "", "なし", a.Leader)).PadRight(10) & "</p>" & vbLf)
+        sb.Append("<p>最高額入札者 " & HtmlEscape(If(a.Leader = "", "なし", a.Leader)).PadRight(10) & "</p>" & vbLf)
         If user <> "" AndAlso a.Leader = user AndAlso Not a.Ended Then sb.Append("<p><b>あなたが現在の最高額入札者です</b></p>" & vbLf)
-        If a.Ended AndAlso a.Leader <> "" Then sb.Append("<p>落札者 " & H(a.Leader) & " / 評価：10</p>" & vbLf)
+        If a.Ended AndAlso a.Leader <> "" Then sb.Append("<p>落札者 " & HtmlEscape(a.Leader) & " / 評価：10</p>" & vbLf)
         sb.Append("<dl><dt>個数</dt><dd>" & a.Quantity & "<!-- -->個</dd>" & vbLf)
         sb.Append("<dt>終了日時</dt><dd>" & a.EndTime.ToString("M月d日 HH時mm分ss秒") & "</dd>" & vbLf)
         sb.Append("<dt>自動延長</dt><dd>自動延長： " & If(a.AutoExt, "あり", "なし") & "</dd>" & vbLf)
-        sb.Append("<dt>オークションID</dt><dd>" & H(a.Id) & "</dd></dl>" & vbLf)
-        sb.Append("<h2>支払い方法</h2><ul>" & String.Concat(a.Payments.Select(Function(p) "<li>" & H(p) & "</li>")) & "</ul>" & vbLf)
-        sb.Append("<p>出品者 " & H(a.Seller) & " <a href=""https://auctions.yahoo.co.jp/jp/show/rating?userID=" & U(a.Seller) & """>評価の詳細</a> " &
-                  "<a href=""https://auctions.yahoo.co.jp/seller/" & U(a.Seller) & """>出品者のその他のオークションを見る</a> " &
-                  "<a href=""https://auctions.yahoo.co.jp/jp/show/qanda?aID=" & U(a.Id) & """>出品者への質問</a></p>" & vbLf)
+        sb.Append("<dt>オークションID</dt><dd>" & HtmlEscape(a.Id) & "</dd></dl>" & vbLf)
+        sb.Append("<h2>支払い方法</h2><ul>" & String.Concat(a.Payments.Select(Function(p) "<li>" & HtmlEscape(p) & "</li>")) & "</ul>" & vbLf)
+        sb.Append("<p>出品者 " & HtmlEscape(a.Seller) & " <a href=""https://auctions.yahoo.co.jp/jp/show/rating?userID=" & UrlEscape(a.Seller) & """>評価の詳細</a> " &
+                  "<a href=""https://auctions.yahoo.co.jp/seller/" & UrlEscape(a.Seller) & """>出品者のその他のオークションを見る</a> " &
+                  "<a href=""https://auctions.yahoo.co.jp/jp/show/qanda?aID=" & UrlEscape(a.Id) & """>出品者への質問</a></p>" & vbLf)
         If a.Questions > 0 Then
             sb.Append("<h2>出品者への質問 （" & a.Questions & "件）</h2><ul>" &
                       String.Concat(Enumerable.Range(1, a.Questions).Select(Function(i) "<li>質問" & i & " 回答済み</li>")) & "</ul>" & vbLf)
@@ -274,7 +274,7 @@ Module Program
             ' forms[1]: the bid form. button[0] of bidButtonGroup opens the bid; button[1] of
             ' modalArea submits inputPrice (as "Price") to the bid preview.
             sb.Append("<form id=""bidForm"" method=""post"" action=""" & PreviewUrl & """>" & vbLf &
-                      "<input type=""hidden"" name=""aID"" value=""" & H(a.Id) & """><input type=""hidden"" name=""setPrice"" value=""" & a.NextBid & """>" & vbLf &
+                      "<input type=""hidden"" name=""aID"" value=""" & HtmlEscape(a.Id) & """><input type=""hidden"" name=""setPrice"" value=""" & a.NextBid & """>" & vbLf &
                       "<div id=""bidButtonGroup""><button type=""button"">入札する</button>" &
                       If(a.BuyNow > 0, "<button type=""button"">今すぐ落札</button>", "") & "</div>" & vbLf &
                       "<div id=""modalArea"">入札金額 <input type=""text"" id=""inputPrice"" name=""Price"" value=""" & a.NextBid & """> 円 " &
@@ -284,19 +284,19 @@ Module Program
     End Sub
 
     Sub BidPreview(ctx As HttpListenerContext, q As Dictionary(Of String, String), user As String)
-        Dim a = Find(Get1(q, "aID"))
+        Dim a = Find(QueryValue(q, "aID"))
         Dim price = ParsePrice(q)
         If Not Check(ctx, a, price, user) Then Return
         Html(ctx, 200, "入札内容の確認", user,
-             "<h1>入札内容の確認</h1><p>" & H(a.Title) & "</p><p>入札金額 " & price.ToString("#,0") & "円</p>" & vbLf &
+             "<h1>入札内容の確認</h1><p>" & HtmlEscape(a.Title) & "</p><p>入札金額 " & price.ToString("#,0") & "円</p>" & vbLf &
              "<form method=""post"" action=""" & PlaceUrl & """>" &
-             "<input type=""hidden"" name=""aID"" value=""" & H(a.Id) & """><input type=""hidden"" name=""Price"" value=""" & price & """>" &
+             "<input type=""hidden"" name=""aID"" value=""" & HtmlEscape(a.Id) & """><input type=""hidden"" name=""Price"" value=""" & price & """>" &
              "<input type=""submit"" class=""SubmitBox__button SubmitBox__button--bid"" value=""入札する""></form>" & vbLf,
              "<link rel=""canonical"" href=""" & PreviewUrl & """>")
     End Sub
 
     Sub PlaceBidPage(ctx As HttpListenerContext, q As Dictionary(Of String, String), user As String)
-        Dim a = Find(Get1(q, "aID"))
+        Dim a = Find(QueryValue(q, "aID"))
         Dim price = ParsePrice(q)
         If Not Check(ctx, a, price, user) Then Return
         Dim r = PlaceBid(a, user, price)
@@ -305,14 +305,14 @@ Module Program
         If r = "low" Then
             body = "<p>入札できませんでした。入札金額が低すぎます。" & a.NextBid.ToString("#,0") & "円以上で入札してください。</p>"
         ElseIf a.Leader = user Then
-            Html(ctx, 200, "入札結果", user, "<h1>入札を受け付けました</h1><p>" & H(a.Title) & "</p><p><b>あなたが現在の最高額入札者です</b></p>" &
+            Html(ctx, 200, "入札結果", user, "<h1>入札を受け付けました</h1><p>" & HtmlEscape(a.Title) & "</p><p><b>あなたが現在の最高額入札者です</b></p>" &
                  "<p>現在価格 " & a.Price.ToString("#,0") & "円</p>") : Return
         Else
             body = "<p>入札を受け付けましたが、ほかの入札者の入札額を下回っています。</p>"
         End If
         ' Re-bid form, forms[1]: the element "Bid" holds the lowest price that can be bid now.
-        Html(ctx, 200, "入札結果", user, body & vbLf & "<p>" & H(a.Title) & "</p><p>現在価格 " & a.Price.ToString("#,0") & "円</p>" & vbLf &
-             "<form method=""post"" action=""" & PlaceUrl & """><input type=""hidden"" name=""aID"" value=""" & H(a.Id) & """>" &
+        Html(ctx, 200, "入札結果", user, body & vbLf & "<p>" & HtmlEscape(a.Title) & "</p><p>現在価格 " & a.Price.ToString("#,0") & "円</p>" & vbLf &
+             "<form method=""post"" action=""" & PlaceUrl & """><input type=""hidden"" name=""aID"" value=""" & HtmlEscape(a.Id) & """>" &
              "再入札 <input type=""text"" name=""Bid"" value=""" & a.NextBid & """> 円</form>" & vbLf &
              "<script>var sbutton = document.getElementsByName('Bid')[0]; var sbtn = document.createElement('input');" &
              " sbtn.type = 'submit'; sbtn.value = '再入札する'; sbutton.form.appendChild (sbtn);</script>" & vbLf)
@@ -336,24 +336,24 @@ Module Program
 
     Sub LoginPage(ctx As HttpListenerContext, q As Dictionary(Of String, String), user As String)
         Dim cookie = ctx.Request.Cookies(CookieName)
-        If Get1(q, "logout") = "1" Then
+        If QueryValue(q, "logout") = "1" Then
             If cookie IsNot Nothing Then Sessions.Remove(cookie.Value)
             ctx.Response.AddHeader("Set-Cookie", CookieName & "=; Domain=.yahoo.co.jp; Path=/; Expires=Thu, 01 Jan 1970 00:00:00 GMT")
             Html(ctx, 200, "ログアウト", "", "<p>ログアウトしました。</p>") : Return
         End If
-        Dim login = Get1(q, "login").Trim()
-        If ctx.Request.HttpMethod = "POST" AndAlso login <> "" AndAlso Get1(q, "passwd") <> "" Then
+        Dim login = QueryValue(q, "login").Trim()
+        If ctx.Request.HttpMethod = "POST" AndAlso login <> "" AndAlso QueryValue(q, "passwd") <> "" Then
             Dim sid = Guid.NewGuid().ToString("N")
             Sessions(sid) = login
             ctx.Response.AddHeader("Set-Cookie", CookieName & "=" & sid & "; Domain=.yahoo.co.jp; Path=/")
-            Html(ctx, 200, "ログイン", login, "<p>ログインしました。</p><p><a href=""" & H(If(Get1(q, ".done") = "", "http://auctions.yahoo.co.jp/jp/", Get1(q, ".done"))) & """>戻る</a></p>", "", False)
+            Html(ctx, 200, "ログイン", login, "<p>ログインしました。</p><p><a href=""" & HtmlEscape(If(QueryValue(q, ".done") = "", "http://auctions.yahoo.co.jp/jp/", QueryValue(q, ".done"))) & """>戻る</a></p>", "", False)
             Return
         End If
         ' forms[0]: login, passwd, .persistent (no search form on this page).
         Html(ctx, 200, "ログイン - Yahoo! JAPAN", user,
              If(ctx.Request.HttpMethod = "POST", "<p>IDとパスワードを入力してください。</p>", "") &
              "<form method=""post"" action=""https://login.yahoo.co.jp/config/login?.src=auc"">" &
-             "<input type=""hidden"" name="".done"" value=""" & H(Get1(q, ".done")) & """>" &
+             "<input type=""hidden"" name="".done"" value=""" & HtmlEscape(QueryValue(q, ".done")) & """>" &
              "ID <input type=""text"" name=""login""> パスワード <input type=""password"" name=""passwd""> " &
              "<input type=""checkbox"" name="".persistent"" value=""y""> ログインしたままにする " &
              "<input type=""submit"" value=""ログイン""></form>", "", False)
@@ -380,8 +380,8 @@ Module Program
     ' ---- helpers -----------------------------------------------------------------------------
     Function List(items As IEnumerable(Of Auction)) As String
         Return "<table border=""1""><tr><th>オークションID</th><th>商品名</th><th>価格</th><th>最高額入札者</th><th>出品者</th></tr>" &
-            String.Concat(items.Select(Function(a) "<tr><td>" & H(a.Id) & "</td><td><a href=""https://page.auctions.yahoo.co.jp/jp/auction/" & U(a.Id) & """>" &
-                H(a.Title) & "</a></td><td>" & a.Price.ToString("#,0") & "円</td><td>" & H(a.Leader) & "</td><td>" & H(a.Seller) & "</td></tr>")) & "</table>"
+            String.Concat(items.Select(Function(a) "<tr><td>" & HtmlEscape(a.Id) & "</td><td><a href=""https://page.auctions.yahoo.co.jp/jp/auction/" & UrlEscape(a.Id) & """>" &
+                HtmlEscape(a.Title) & "</a></td><td>" & a.Price.ToString("#,0") & "円</td><td>" & HtmlEscape(a.Leader) & "</td><td>" & HtmlEscape(a.Seller) & "</td></tr>")) & "</table>"
     End Function
 
     ' A page: the header search form is forms[0] (elements va, submit) unless withSearch is False;
@@ -389,9 +389,9 @@ Module Program
     Sub Html(ctx As HttpListenerContext, status As Integer, title As String, user As String, body As String,
              Optional head As String = "", Optional withSearch As Boolean = True)
         Dim who = If(user = "", "ゲスト さん <a href=""https://login.yahoo.co.jp/config/login?.lg=jp&amp;.intl=jp&amp;.src=auc&amp;.done=http://auctions.yahoo.co.jp/jp"">ログインする</a>",
-                     H(user) & " さん <a href=""http://login.yahoo.co.jp/config/login?.lg=jp&amp;.intl=jp&amp;logout=1&amp;.src=auc&amp;.done=http://auctions.yahoo.co.jp/jp"">ログアウト</a>")
+                     HtmlEscape(user) & " さん <a href=""http://login.yahoo.co.jp/config/login?.lg=jp&amp;.intl=jp&amp;logout=1&amp;.src=auc&amp;.done=http://auctions.yahoo.co.jp/jp"">ログアウト</a>")
         Send(ctx, status, "text/html; charset=utf-8",
-             "<!DOCTYPE html>" & vbLf & "<html lang=""ja""><head><meta charset=""utf-8""><title>" & H(title) & "</title>" & head & "</head><body>" & vbLf &
+             "<!DOCTYPE html>" & vbLf & "<html lang=""ja""><head><meta charset=""utf-8""><title>" & HtmlEscape(title) & "</title>" & head & "</head><body>" & vbLf &
              If(withSearch, "<form method=""get"" action=""http://auctions.yahoo.co.jp/search/search""><input type=""text"" name=""va""> <input type=""submit"" name=""submit"" value=""検索""></form>" & vbLf, "") &
              "<p>" & who & "</p>" & vbLf & body & "</body></html>" & vbLf)
     End Sub
@@ -426,7 +426,7 @@ Module Program
 
     Function ParsePrice(q As Dictionary(Of String, String)) As Integer
         Dim n As Integer
-        Dim s = If(Get1(q, "Price") <> "", Get1(q, "Price"), Get1(q, "Bid")).Replace(",", "").Trim()
+        Dim s = If(QueryValue(q, "Price") <> "", QueryValue(q, "Price"), QueryValue(q, "Bid")).Replace(",", "").Trim()
         Return If(Integer.TryParse(s, n), n, -1)
     End Function
 
@@ -441,17 +441,17 @@ Module Program
         Return d
     End Function
 
-    Function Get1(q As Dictionary(Of String, String), key As String) As String
+    Function QueryValue(q As Dictionary(Of String, String), key As String) As String
         Dim v As String = Nothing
         Return If(q.TryGetValue(key, v), v, "")
     End Function
 
-    Function H(s As String) As String
+    Function HtmlEscape(s As String) As String
         ' Only the five markup characters: the pages keep Japanese text as it is.
         Return s.Replace("&", "&amp;").Replace("<", "&lt;").Replace(">", "&gt;").Replace("""", "&quot;").Replace("'", "&#39;")
     End Function
 
-    Function U(s As String) As String
+    Function UrlEscape(s As String) As String
         Return Uri.EscapeDataString(s)
     End Function
 End Module
