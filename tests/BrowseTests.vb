@@ -18,7 +18,7 @@ Friend Module 閲覧
     End Sub
 End Module
 
-''' <summary>WebView1 の閲覧（仕事 3）と、お気に入りで保存した開始ページ（起動時の設定読込）。</summary>
+''' <summary>WebView1 の閲覧と、お気に入りで保存した開始ページ（起動時の設定読込）。</summary>
 Public Class BrowseTests
     Private Const 商品 As String = "https://page.auctions.yahoo.co.jp/jp/auction/t100000002"
     Private Const 一覧 As String = "http://auctions.yahoo.co.jp/jp/"

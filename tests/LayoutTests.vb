@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-''' <summary>画面の配置（仕事 15）: パネルの開閉、Rad_1/2/3 の切替、出品者の欄のアドレス (RES_ADDRESS)。</summary>
+''' <summary>画面の配置: パネルの開閉、Rad_1/2/3 の切替、出品者の欄のアドレス (RES_ADDRESS)。</summary>
 Public Class LayoutTests
     Private Const 一覧 As String = "http://auctions.yahoo.co.jp/jp/"
     Private Const 商品 As String = "https://page.auctions.yahoo.co.jp/jp/auction/t100000002"

@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-''' <summary>評価補助 Form評価 から開く評価拒否リスト Form評価拒否リスト（仕事 23）: NO_ASSESS.dat への記録と読込。</summary>
+''' <summary>評価補助 Form評価 から開く評価拒否リスト Form評価拒否リスト: NO_ASSESS.dat への記録と読込。</summary>
 Public Class RatingListTests
     <Fact>
     Public Sub 評価拒否リストを記録し開き直すと読み込まれる()

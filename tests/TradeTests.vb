@@ -1,4 +1,4 @@
-''' <summary>取引連絡補助 Form取引連絡（仕事 21）: 定型文の保存・読込・削除、コピー、評価ページへの貼付け、表示の調整。</summary>
+''' <summary>取引連絡補助 Form取引連絡: 定型文の保存・読込・削除、コピー、評価ページへの貼付け、表示の調整。</summary>
 Public Class TradeTests
     Private Const 評価ページ As String = "https://auctions.yahoo.co.jp/jp/show/leavefeedback?aID=t100000002"
 
