@@ -196,7 +196,7 @@ Partial Public Class AuctionForm
                     newChild.Show()
                     newChild.SaveSettings()
                     MsgBox("バージョンアップが正常に完了しました")
-                    Dim c As Object = New AboutBox()
+                    Dim c As New AboutBox()
                     c.ShowDialog()
                 End If
             End If
@@ -563,7 +563,7 @@ Partial Public Class AuctionForm
             Exit Sub
         End If
 
-        Dim newChild As Object = New TradeContactForm
+        Dim newChild As New TradeContactForm
         Dim HWN As String
 
         HWN = "http://closeduser.auctions.yahoo.co.jp/jp/show/mystatus?select=won"

@@ -536,7 +536,7 @@ Partial Public Class AuctionForm
                         End If
                     End If
 
-                    Dim setup2_Form As Object = New SettingsForm()
+                    Dim setup2_Form As New SettingsForm()
                     MsgBox("初期設定を行ってください。保存情報は暗号化で保護されます" + vbCr + _
                                  "「保護パスワードを設定すると個人設定を保護できます」")
                     setup2_Form.ShowDialog()

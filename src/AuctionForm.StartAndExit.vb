@@ -18,22 +18,22 @@ Partial Public Class AuctionForm
 
                 If s = AuctionUtil.ProtectionPassword Then
                     AuctionUtil.IsProtectionPasswordEntered = True
-                    Dim yy As Object = New SettingsForm
+                    Dim yy As New SettingsForm
                     yy.ShowDialog()
                 End If
             Else
-                Dim 設定 As Object = New SettingsForm
+                Dim 設定 As New SettingsForm
                 設定.ShowDialog()
             End If
         Else
-            Dim 設定 As Object = New SettingsForm
+            Dim 設定 As New SettingsForm
             設定.ShowDialog()
         End If
     End Sub
 
     Private Sub OnHelpButtonClick(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles HelpMenuItem.Click
 
-        Dim 起動時の状態 As Object = New AboutBox
+        Dim 起動時の状態 As New AboutBox
         起動時の状態.ShowDialog()
 
     End Sub

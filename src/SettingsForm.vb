@@ -591,7 +591,7 @@ Public Class SettingsForm
         Me.Close()
     End Sub
     Private Sub BtnSoukinNIn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _btnSoukinNIn.Click
-        Dim frm As Object = New RemittanceAuthForm
+        Dim frm As New RemittanceAuthForm
         frm.ShowDialog()
         Me.Close()
     End Sub
