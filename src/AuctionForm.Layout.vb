@@ -259,7 +259,7 @@ Partial Public Class AuctionForm
                     ByVal e As System.EventArgs) Handles BidSecondsComboBox.Leave
 
         If BidSecondsComboBox.Text.Trim = "" Then
-            BidSecondsComboBox.Text = CStr(60)
+            BidSecondsComboBox.Text = "60"
         End If
 
     End Sub

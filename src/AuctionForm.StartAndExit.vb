@@ -484,11 +484,11 @@ Partial Public Class AuctionForm
 
             '設定情報をセット
             If Me.OffRadioButton.Checked Then
-                設定情報(0) = CStr(1)
+                設定情報(0) = "1"
             ElseIf Me.MailOneRadio.Checked Then
-                設定情報(0) = CStr(2)
+                設定情報(0) = "2"
             ElseIf Me.MailTwoRadio.Checked Then
-                設定情報(0) = CStr(3)
+                設定情報(0) = "3"
             End If
 
             If Me.PhoneWatchCheckBox.Checked Then
@@ -586,7 +586,7 @@ Partial Public Class AuctionForm
                         '起動時のサイズと状態
 
                         '全体を１つの配列として読み込む 
-                        starray = ReadLog.ReadLine.Split(CChar(","))
+                        starray = ReadLog.ReadLine.Split(","c)
 
                         '起動時のサイズ
                         AuctionUtil.StartWidth = starray(0)
@@ -599,14 +599,14 @@ Partial Public Class AuctionForm
                         '自動入札設定情報
 
                         '全体を１つの配列として読み込み 
-                        AuctionUtil.BidOptionsInfo = ReadLog.ReadLine.Split(CChar("*"))
+                        AuctionUtil.BidOptionsInfo = ReadLog.ReadLine.Split("*"c)
 
                     Case "[3]"
 
                         'レイアウト情報
 
                         '全体を１つの配列として読み込み 
-                        AuctionUtil.LayoutInfo = ReadLog.ReadLine.Split(CChar("*"))
+                        AuctionUtil.LayoutInfo = ReadLog.ReadLine.Split("*"c)
 
                 End Select
 

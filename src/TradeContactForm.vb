@@ -380,7 +380,7 @@ Public Class TradeContactForm
         Dim strlen As Integer
         ' The counter shows AuctionUtil.GetShiftJisByteCount rather than Text.Length.
         strlen = AuctionUtil.GetShiftJisByteCount(BodyTextBox.Text)
-        LengthTextBox.Text = CType(strlen, String) & "/字"
+        LengthTextBox.Text = strlen & "/字"
     End Sub
 
     Private Sub cmbタイトル_PreviewKeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles cmbタイトル.PreviewKeyDown
