@@ -111,7 +111,6 @@ Partial Public Class AuctionForm
 
     Private Function DownloadPage(ByVal ls As String)
         Dim b As Encoding
-        Dim O As Object = Nothing
         Dim strlocal As String
         Dim s As StreamReader
         Dim LString As Stream
@@ -132,18 +131,15 @@ Partial Public Class AuctionForm
         Finally
             aws.Dispose()
         End Try
-        O = strlocal
-        Return O
+        Return strlocal
     End Function
 
     Public Function GetTimestamp() As Object
-        Dim Jo_Time As Object = Nothing
         Dim Jo As DateTime
         Jo = DateTime.Now
         Dim TS As TimeSpan = Jo.TimeOfDay
         ' TimeSpan text starts "hh:mm", so 14:05:09 becomes "[14:05]".
-        Jo_Time = "[" & TS.ToString.Substring(0, 5) & "]"
-        Return Jo_Time
+        Return "[" & TS.ToString.Substring(0, 5) & "]"
     End Function
 
     ''' <summary>
