@@ -216,15 +216,15 @@ Partial Public Class Form1
 
                             Try
                                 If NyuusatuMaeKingakuSet.IndexOf("あなたが現在の最高額入札者です") <> -1 Then
-                                    ' The text is taken from 14 after the start of
-                                    ' "Price__value" (12 letters plus 2) through the next 円, and then cut at 円. For
+                                    ' Sixteen characters are taken, starting 14 after the start of
+                                    ' "Price__value" (12 letters plus 2), as fnc_GetSEPrice does, and then cut at 円. For
                                     ' example, `">1,200円<` gives "1,200", which becomes "1200".
-                                    click_kekka = NyuusatuMaeKingakuSet.Substring(NyuusatuMaeKingakuSet.IndexOf("Price__value") + 14, NyuusatuMaeKingakuSet.IndexOf("円", NyuusatuMaeKingakuSet.IndexOf("Price__value") + 14) - NyuusatuMaeKingakuSet.IndexOf("Price__value") - 13)
+                                    click_kekka = NyuusatuMaeKingakuSet.Substring(NyuusatuMaeKingakuSet.IndexOf("Price__value") + 14, 16)
                                 Else
-                                    click_kekka = NyuusatuMaeKingakuSet.Substring(NyuusatuMaeKingakuSet.IndexOf("Price__value") + 14, NyuusatuMaeKingakuSet.IndexOf("円", NyuusatuMaeKingakuSet.IndexOf("Price__value") + 14) - NyuusatuMaeKingakuSet.IndexOf("Price__value") - 13)
+                                    click_kekka = NyuusatuMaeKingakuSet.Substring(NyuusatuMaeKingakuSet.IndexOf("Price__value") + 14, 16)
                                 End If
 
-                                ' If no 円 follows the price, the length is negative,
+                                ' If no 円 is among the sixteen characters, IndexOf returns -1,
                                 ' Substring throws, and the Catch uses int_yobi
                                 ' instead.
                                 click_kekka = click_kekka.Substring(0, click_kekka.IndexOf("円"))
