@@ -376,9 +376,8 @@ Partial Public Class Form1
 
                                 ' スラッシュの後ろの部分を取得
                                 auctionID = fullURL.Substring(lastSlashIndex + 1)
-                                ' Only the literal text "?u=" is removed; any characters after it
-                                ' stay in auctionID.
-                                auctionID = auctionID.Replace("?u=", "")
+                                ' A query after the ID (e.g. "?u=seller") is cut off.
+                                auctionID = auctionID.Split("?"c)(0)
 
                                 Time("")
 

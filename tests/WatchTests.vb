@@ -19,6 +19,10 @@ Public Class WatchTests
                                              End Sub)
             Assert.EndsWith("/jp/auction/t100000004", Ui(Function() f.WebView1.Source.AbsoluteUri))
             Assert.Equal("dallanor  /  商品 : 試験用のカメラ", Ui(Function() f.Text))
+
+            ' アドレスの ID の後ろの問い合わせは ID に入らない
+            読込(f, Sub() f.WebView1.CoreWebView2.Navigate(商品 & "t100000001?u=seller1"))
+            WaitFor(Function() dallanor.Module1.auctionID = "t100000001", 20)
         Finally
             ログアウト(f)
         End Try
