@@ -36,7 +36,7 @@ Public Class Form取引連絡
 
             'ピリオドの位置が:
             '1.ピリオドが見つからない:saveabject=objectnameをそのままファイル名に
-            '2.先頭の場合:ファイル名がない状態なので保存できない
+            '2.先頭の場合:.より前は空になる
             '3.それ以外:.より前を使用する
 
             'ファイル名の長さを取得する
@@ -44,10 +44,9 @@ Public Class Form取引連絡
             Dim FileNameLen As Integer = pubRet.Length
 
             Dim tmpFileName As String = ""
-            ' Only the text before the first period becomes the file name, so "memo.v2.txt" is
-            ' saved as "memo". Loading and deleting look the file up by the full title, so a title
-            ' with a period is not found again under the same text. A title that starts with a
-            ' period gives an empty name, no file is written, and the outer Catch reports it.
+            ' tmpFileName is the text before the first period, but the file is named after the
+            ' whole title, so loading and deleting find it by the same text and "01.お礼" and
+            ' "01.発送" stay two files.
             If cntピリオド <> -1 Then
                 '区切り文字あり=拡張子の場合
                 'ファイル名の.より前を取得
@@ -57,7 +56,7 @@ Public Class Form取引連絡
                 tmpFileName = objectname
             End If
 
-            Dim saveabject As String = ValidFileName(tmpFileName)
+            Dim saveabject As String = ValidFileName(objectname)
 
             'ログ保管フォルダが存在する場合はファイル一覧を取得する
             If System.IO.Directory.Exists(LOG_FILE2) = True Then

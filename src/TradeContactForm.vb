@@ -30,14 +30,14 @@ Public Class TradeContactForm
             index1 = st.IndexOf(".")
             index2 = st.Length
 
-            ' Only the part before the first "." becomes the file name, so "01.取引連絡" is saved as
-            ' "01" and any extension is dropped.
+            ' strFile is first the part before the first ".", but the file is named after the whole
+            ' title, so "01.取引連絡" is found again by the same text and "01.お礼" stays apart.
             If index1 <> -1 Then
                 strFile = st.Substring(0, index1)
             Else
                 strFile = st
             End If
-            strFile = SanitizeFileName(strFile)
+            strFile = SanitizeFileName(st)
             Dim count As Integer = 0
             If System.IO.Directory.Exists(strLogFolderPath) Then
                 count = System.IO.Directory.GetFiles(strLogFolderPath).Length

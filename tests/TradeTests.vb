@@ -44,10 +44,10 @@ Public Class TradeTests
             Assert.Equal("48/字", Ui(Function() t.txtlen.Text))
             押す(t.btn登録)
             Ui(Sub()
-                   題名(t).Text = "02入金確認"
+                   題名(t).Text = "02.入金確認"
                    t.txt本文.Text = 本文2
                    t.btn登録.PerformClick()
-                   題名(t).Text = "02入金確認"
+                   題名(t).Text = "02.入金確認"
                    t.txt本文.Text = 本文2 & "！"
                    t.btn登録.PerformClick()
                End Sub)
@@ -79,7 +79,7 @@ Public Class TradeTests
             押す(t.btn_gamensize)
             Assert.Equal(637, Ui(Function() t.Height))
 
-            For Each 題 In {"01発送連絡", "02入金確認"}
+            For Each 題 In {"01発送連絡", "02.入金確認"}
                 ClearMessages()
                 SyncLock Messages
                     Answers.Enqueue(DialogResult.Yes)
