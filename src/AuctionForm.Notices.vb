@@ -420,7 +420,7 @@ Partial Public Class AuctionForm
 
             '送信するデータの表示文字コード
             afrom_d = EncodeHeader(アカウント名, e_h)
-            ' TKMP sends on port 587 and authenticates with AUTH LOGIN, unlike the SMTP path.
+            ' TKMP sends on port 587 and authenticates with AUTH LOGIN after STARTTLS, unlike the SMTP path.
             from_a = メールアドレス
             '最後の587っていうのはポート番号
             port_moji = 587
@@ -443,6 +443,7 @@ Partial Public Class AuctionForm
             ' The login uses the name and code read from settings [21] and [22].
             auth_moji = New TKMP.Net.AuthLogin(AuctionUtil.MailAccountName, AuctionUtil.MailAccountPassword)
             Dim client As TKMP.Net.SmtpClient = New TKMP.Net.SmtpClient(送受信ＳＶ, port_moji, auth_moji)
+            client.AuthenticationProtocol = TKMP.Net.AuthenticationProtocols.TLS
 
             ' A failed connection is logged and returns without sending.
             If client.Connect = False Then

@@ -197,6 +197,7 @@ Partial Public Class Form1
             logon = New TKMP.Net.AuthLogin(infoMailUserID, infoMailPass)
             EN = 2743
             Dim smtp As New TKMP.Net.SmtpClient(you_smtp, you_port, logon)
+            smtp.AuthenticationProtocol = TKMP.Net.AuthenticationProtocols.TLS
             EN = 2746
             ' A failed connection is logged and returns without an exception, so the caller cannot
             ' tell that the mail was not sent.

@@ -885,6 +885,7 @@ Public Class SettingsForm
             mailmsg.MainPart = New TKMP.Writer.TextPart("メール送信テスト")
             Dim logon As TKMP.Net.ISmtpLogon = New TKMP.Net.AuthLogin(Me._txtMail_U_ID.Text, Me._txtMailPass.Text)
             Dim sender As New TKMP.Net.SmtpClient(Me._txtSMTP.Text, port, logon)
+            sender.AuthenticationProtocol = TKMP.Net.AuthenticationProtocols.TLS
             If Not sender.Connect Then
                 MessageBox.Show("接続に失敗しました。")
                 Exit Sub

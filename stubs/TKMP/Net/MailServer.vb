@@ -33,6 +33,7 @@ Namespace TKMP.Net
             If protocol = AuthenticationProtocols.SSL OrElse port = 465 OrElse port = 993 OrElse port = 995 Then
                 Return SecureSocketOptions.SslOnConnect
             End If
+            If protocol = AuthenticationProtocols.TLS Then Return SecureSocketOptions.StartTls
             Return SecureSocketOptions.StartTlsWhenAvailable
         End Function
 
