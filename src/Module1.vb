@@ -789,7 +789,7 @@ Module Module1
                 Exit Sub
 
             End If
-            infoIEMaxVer = CInt("0000")
+            infoIEMaxVer = CInt(Split(Microsoft.Win32.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\Microsoft\Internet Explorer", "svcVersion", "0"), ".")(0))
 
             If infoIEMaxVer < 11 Then
 
@@ -822,7 +822,7 @@ Module Module1
 
                 intTempIE = subKey.GetValue("dallanor.EXE")
                 Try
-                    If intTempIE = 0 Then
+                    If intTempIE = 0 And infoIEMaxVer <> 0 Then
                         Dim subKey1 As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Microsoft\Internet Explorer\Main\FeatureControl\FEATURE_BROWSER_EMULATION")
                         Dim subKey2 As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Microsoft\Internet Explorer\Main\FeatureControl\FEATURE_DOCUMENT_COMPATIBLE_MODE")
                         subKey1.SetValue(Path.GetFileName(Application.ExecutablePath), Convert.ToInt32(infoIEMaxVer) * 1000)
