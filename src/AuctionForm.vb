@@ -77,6 +77,9 @@ Partial Public Class AuctionForm
 
                         '*******************************************************************************************
                         'ページが読み込み完了するまで待つ
+                        While MainBrowser.ReadyState <> WebBrowserReadyState.Complete
+                            My.Application.DoEvents()
+                        End While
                         Dim html As String = ""
                         Dim retry_flag As Boolean = False
                         While retry_flag = False
@@ -792,7 +795,7 @@ Partial Public Class AuctionForm
             AuctionUtil.IsUpdatingCurrentUrl = False
 
         Catch ex As Exception
-
+            AuctionUtil.IsUpdatingCurrentUrl = False
         End Try
 
     End Sub
